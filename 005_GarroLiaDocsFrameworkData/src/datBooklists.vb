@@ -1,0 +1,1 @@
+Imports GarroLia.Docs.Framework.Core

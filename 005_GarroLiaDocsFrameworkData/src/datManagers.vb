@@ -1,0 +1,4 @@
+Public Class datManagers
+
+
+End Class

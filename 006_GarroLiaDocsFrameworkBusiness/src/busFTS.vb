@@ -1,0 +1,3 @@
+Public Class busFTS
+
+End Class
