@@ -169,6 +169,32 @@ Public Class datDocuments
     End Sub
 
     ''' <summary>
+    ''' Inserts a document row, created now, not checked out, and returns its new DocumentID.
+    ''' </summary>
+    Public Function AddDocRecord(ByVal CabinetID As Integer, ByVal FolderID As Integer, ByVal Name As String, ByVal CreatedBy As Integer, ByVal Extension As String, ByVal FileSize As Double, ByVal Type As Byte, ByVal AttachedToID As Integer) As Integer
+        Dim Sql As String = "INSERT INTO Documents (CabinetID,FolderID,Name,CreatedBy,Extension,FileSize,Type,AttachedToID,CreatedOn,CheckedOut,CheckedOutBy) " & _
+            "VALUES (@CabinetID,@FolderID,@Name,@CreatedBy,@Extension,@FileSize,@Type,@AttachedToID,@CreatedOn,0,0)"
+        Dim Names() As String = {"@CabinetID", "@FolderID", "@Name", "@CreatedBy", "@Extension", "@FileSize", "@Type", "@AttachedToID", "@CreatedOn"}
+        Dim Values() As Object = {CabinetID, FolderID, Name, CreatedBy, Extension, FileSize, Type, AttachedToID, Now}
+        Dim Value As Integer
+        Select Case SharedItems.DataConnType
+            Case SharedItems.DataConnectionType.SQLCE
+                Dim Parameters(8) As SqlCeParameter
+                For i As Integer = 0 To 8
+                    Parameters(i) = New SqlCeParameter(Names(i), Values(i))
+                Next
+                datAccess.ExecSQLCE(Sql, Value, Parameters, Nothing, 1, 90, True)
+            Case SharedItems.DataConnectionType.SQLSERVER
+                Dim Parameters(8) As SqlClient.SqlParameter
+                For i As Integer = 0 To 8
+                    Parameters(i) = New SqlClient.SqlParameter(Names(i), Values(i))
+                Next
+                datAccess.ExecSQLServer(Sql & ";SELECT SCOPE_IDENTITY();", Value, Parameters, Nothing, 1)
+        End Select
+        Return Value
+    End Function
+
+    ''' <summary>
     ''' Renames one document by DocumentID, and the parameterised branches store the name
     ''' exactly as passed.
     ''' </summary>

@@ -13,7 +13,7 @@ Public Class datUsers
         Dim sb As New StringBuilder
         sb.Append("Select * FROM Accounts ORDER BY UserName")
         Select Case DataConnType
-            Case DataConnectionType.CE
+            Case DataConnectionType.SQLCE
                 datAccess.ExecSQLCE(sb.ToString, intRowsReturned, Nothing, dtUsers, 0, 90, False)
             Case DataConnectionType.SQLServer
                 datAccess.ExecSQLServer(sb.ToString, intRowsReturned, Nothing, dtUsers, 0, 90)
@@ -30,7 +30,7 @@ Public Class datUsers
             .Append("WHERE UserID = @UserID")
         End With
         Select Case DataConnType
-            Case DataConnectionType.CE
+            Case DataConnectionType.SQLCE
                 Dim parmArray(0) As SqlCeParameter
                 parmArray(0) = New SqlCeParameter("@UserID", SqlDbType.Int)
                 parmArray(0).Value = UserID
@@ -48,7 +48,7 @@ Public Class datUsers
         Dim intRowsReturned As Integer
         Dim sb As New StringBuilder
         Select Case DataConnType
-            Case DataConnectionType.CE
+            Case DataConnectionType.SQLCE
                 With sb
                     .Append("UPDATE Accounts SET ")
                     .Append("IsDisabled = 0 ")
@@ -76,7 +76,7 @@ Public Class datUsers
         Dim intRowsReturned As Integer
         Dim sb As New StringBuilder
         Select Case DataConnType
-            Case DataConnectionType.CE
+            Case DataConnectionType.SQLCE
                 With sb
                     .Append("UPDATE Accounts SET ")
                     .Append("UserName = @UserName, Password = @Password, IsDisabled = @IsDisabled ")
@@ -116,7 +116,7 @@ Public Class datUsers
         Dim intRowsReturned As Integer
         Dim sb As New StringBuilder
         Select Case DataConnType
-            Case DataConnectionType.CE
+            Case DataConnectionType.SQLCE
                 With sb
                     .Append("INSERT INTO Accounts ")
                     .Append("(UserName,Password,IsDisabled)")
@@ -170,7 +170,7 @@ Public Class datUsers
         Dim sb As New StringBuilder
         Dim dtUsers As New DataTable
         Select Case DataConnType
-            Case DataConnectionType.CE
+            Case DataConnectionType.SQLCE
                 sb.Append("Select * FROM Accounts WHERE (Username = @Username) AND (Password = @Password)")
                 Dim parmArray(1) As SqlCeParameter
                 parmArray(0) = New SqlCeParameter("@Username", UserName)

@@ -446,6 +446,11 @@ ByVal TimeoutSeconds As Integer) As DataTable
 
 #End Region
 
+    ''' <summary>The database kind this server runs, so each client sends the same dialect.</summary>
+    Public Function GetDBConnectionTypeOnTheServer() As Integer
+        Return SharedItems.DataConnType
+    End Function
+
     'Test web method
     Public Function TestList(ByVal lst As List(Of Integer)) As String
         Return lst.Item(2).ToString

@@ -314,7 +314,7 @@ Public Class busDocuments
 
         Try
             Dim busAudits As New busAudit
-            busAudits.AuditItem(DocInfo.CabinetID, DocInfo.FolderID, DocInfo.DocumentID, CommomStructures.AuditItem.Document, CommomStructures.AuditAction.Deleted)
+            busAudits.AuditItem(DocInfo.CabinetID, DocInfo.FolderID, DocInfo.DocumentID, CommomStructures.AuditItem.Document, CommomStructures.AuditAction.Delete)
         Catch ex As Exception
 
         End Try
@@ -435,7 +435,7 @@ Public Class busDocuments
             Try
                 'audit the action
                 Dim Audits As New busAudit
-                Audits.AuditItem(CabinetID, FolderID, DocID, CommomStructures.AuditItem.Document, CommomStructures.AuditAction.Added)
+                Audits.AuditItem(CabinetID, FolderID, DocID, CommomStructures.AuditItem.Document, CommomStructures.AuditAction.Create)
             Catch ex As Exception
 
             End Try
@@ -582,7 +582,7 @@ Public Class busDocuments
             Dim x2TotalBytesSaved As Double = NumberOfBytesRead
 
             While NumberOfBytesRead > 0
-                Dim NumberOfBytesSaved As Integer = cs1.SaveEotFile(strGuid, arrFileByteArray, NumberOfBytesRead)
+                cs1.SaveEotFile(strGuid, arrFileByteArray, NumberOfBytesRead)
                 NumberOfBytesRead = sourceFI.Read(arrFileByteArray, 0, SharedItems.ChunkSize)
 
                 x2TotalBytesSaved = x2TotalBytesSaved + NumberOfBytesRead
