@@ -55,11 +55,11 @@ Public Class frmAddSubFolder
             If chkAttachIT.Checked Then
                 'Create the sub folder record
                 NewDocumentID = bus.AddDocRecord(CabinetID, FolderID, txtNewSubFolderName.Text.Trim, _
-                    SharedItems.UserID, "dir", 0, CommonClasses.Document.enumDocumentType.Directory, AttachedToID)
+                    SharedItems.UserID, "dir", 0, CommonClasses.Document.enumDocumentType.Folder, AttachedToID)
             Else
                 'Create the sub folder record
                 NewDocumentID = bus.AddDocRecord(CabinetID, FolderID, txtNewSubFolderName.Text.Trim, _
-                    SharedItems.UserID, "dir", 0, CommonClasses.Document.enumDocumentType.Directory)
+                    SharedItems.UserID, "dir", 0, CommonClasses.Document.enumDocumentType.Folder)
             End If
 
             ' Reached only after AddDocRecord returns. On an exception the message is shown,

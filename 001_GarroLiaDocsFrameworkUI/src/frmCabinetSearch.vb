@@ -248,13 +248,13 @@ Public Class frmCabinetSearch
 
                     'if the file is NOT found, then pull it from the data layer
                     If System.IO.File.Exists(strFilePathAndName.Trim) = False Then
-                        ' When no local copy exists, the document is fetched as the TempFile
-                        ' type instead of the Normal type used below.
-                        strFilePathAndName = oDocs.GetDocument(oDocument, busDocuments.GetDocumentType.TempFile)
+                        ' When no local copy exists, the document is fetched as the Preview
+                        ' type instead of the View type used below.
+                        strFilePathAndName = oDocs.GetDocument(oDocument, busDocuments.GetDocumentType.Preview)
                     End If
                 Else
                     'if the document is NOT checked out, get it from the data layer
-                    strFilePathAndName = oDocs.GetDocument(oDocument, busDocuments.GetDocumentType.Normal)
+                    strFilePathAndName = oDocs.GetDocument(oDocument, busDocuments.GetDocumentType.View)
                 End If
 
                 'open the file associated with that extension

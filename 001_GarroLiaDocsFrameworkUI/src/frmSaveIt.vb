@@ -143,7 +143,7 @@ Partial Public Class frmSaveIt
                 ' The selected document is read again here to tell a sub folder apart from an
                 ' ordinary document in the label.
                 Dim d As Document = IDocuments.GetSelectedDocumentInfo
-                If d.Type = Document.enumDocumentType.SubFolder Then
+                If d.Type = Document.enumDocumentType.Folder Then
                     lblGoing2Attach2.Text = String.Format("Attaching to Sub Folder: {0}", d.Name.Trim)
                 Else
                     lblGoing2Attach2.Text = String.Format("Attaching to document: {0}", d.Name.Trim)

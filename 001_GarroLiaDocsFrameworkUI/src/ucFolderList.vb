@@ -213,7 +213,7 @@ Public Class ucFolderList
             ' page size.
             Dim ScreenRowCount As Integer = GetMaxNodesThatWillCurrentlyFit() '----calculate current screen row count based on screen size.
             Select Case SharedItems.DataConnType
-                Case SharedItems.DataConnectionType.msSQL
+                Case SharedItems.DataConnectionType.SQLCE
                     ' Database storage has no paging and instead caps the result at the spin box
                     ' value, which the designer limits to 1 through 25000.
                     busFolder.GetFolders(CabinetIDProperty, GetSearchIndexID, SearchValueProperty, CInt(barbtnUDMaxReturnCount.EditValue), dt)
@@ -242,7 +242,7 @@ Public Class ucFolderList
                     End If
                 Case SharedItems.DataConnectionType.Oracle
                     Exit Sub
-                Case SharedItems.DataConnectionType.DelimitedFile
+                Case SharedItems.DataConnectionType.FirstFiler
                     ' Delimited-file storage returns only the requested page, sized to the rows
                     ' that fit. Each row also carries the overall TotalRows count.
                     busFolder.GetFolders(CabinetIDProperty, GetSearchIndexID, SearchValueProperty, PageNumber, ScreenRowCount, dt)
@@ -303,7 +303,7 @@ Public Class ucFolderList
             busCab.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
             ' Hands the cabinet's index names to the search control, under the cabinet's
             ' DisplayIdx.
-            IFolderSearchStyle.ColIndexNames(CabInfo.DisplayIdx) = dtIndexNames
+            IFolderSearchStyle.lupIndexDataTableProperty(CabInfo.DisplayIdx) = dtIndexNames
         Catch ex As Exception
         End Try
     End Sub
@@ -429,7 +429,7 @@ Public Class ucFolderList
         Select Case SharedItems.DataConnType
             ' Database searches are not paged, so the paging items are hidden and the max-match
             ' spin box is shown instead.
-            Case SharedItems.DataConnectionType.msSQL
+            Case SharedItems.DataConnectionType.SQLCE
                 barlblPageStatus.Visibility = BarItemVisibility.Never
                 barbtnNext.Visibility = BarItemVisibility.Never
                 barbtnPrevious.Visibility = BarItemVisibility.Never
@@ -441,7 +441,7 @@ Public Class ucFolderList
                 barbtnUDMaxReturnCount.EditValue = SharedItems.MaxReturnCountForSQL
             ' Delimited-file searches are paged by screen rows, so the paging items are shown and
             ' the max-match items are hidden.
-            Case SharedItems.DataConnectionType.DelimitedFile
+            Case SharedItems.DataConnectionType.FirstFiler
                 barlblPageStatus.Visibility = BarItemVisibility.Always
                 barbtnNext.Visibility = BarItemVisibility.Always
                 barbtnPrevious.Visibility = BarItemVisibility.Always

@@ -43,7 +43,7 @@ Public Class ucFolderListSearchStyleB
     ''' </summary>
     Default Property lupIndexDataTableProperty(ByVal DisplayIdx As Integer) As DataTable
         Get
-            Return CType(lupIndexList.Properties.DataSource, Data.DataTable)
+            Return CType(lupIndexList.Properties.DataSource, DataTable)
         End Get
         Set(ByVal Value As DataTable)
             lupIndexList.Properties.DataSource = Value

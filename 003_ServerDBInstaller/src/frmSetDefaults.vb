@@ -170,7 +170,7 @@ Public Class frmSetDefaults
             ' Compact branch: only the in-process SharedItems values change. The server config
             ' file is left as is, because WriteServerConfigFileSQLConnection treats this same
             ' compact text as the file's default content.
-            SharedItems.DataConnType = SharedItems.DataConnectionType.SQLCompact
+            SharedItems.DataConnType = SharedItems.DataConnectionType.SQLCE
             SharedItems.SQLConnectionString = "Data Source=|DataDirectory|\GarroLiaDocsDatabase.sdf;Max Database Size = 4091"
         Else
             SharedItems.DataConnType = SharedItems.DataConnectionType.SQLServer

@@ -506,7 +506,7 @@ Public Class busDocuments
         Return strReturn
     End Function
 
-    Public Function AddDocRecord(ByVal CabinetID As Integer, ByVal FolderID As Integer, ByVal Name As String, ByVal CreatedBy As Integer, ByVal Extension As String, ByVal FileSize As Double, ByVal Type As CommonClasses.Document.enumDocumentType, ByVal AttachedToID As Integer) As Integer
+    Public Function AddDocRecord(ByVal CabinetID As Integer, ByVal FolderID As Integer, ByVal Name As String, ByVal CreatedBy As Integer, ByVal Extension As String, ByVal FileSize As Double, ByVal Type As CommonClasses.Document.enumDocumentType, Optional ByVal AttachedToID As Integer = 0) As Integer
         'creates an entry in the DB for the given document
         Dim datDoc As New datDocuments
         Return datDoc.AddDocRecord(CabinetID, FolderID, Name, CreatedBy, Extension, FileSize, Type, AttachedToID)
@@ -688,6 +688,7 @@ Public Class busDocuments
             CopyDocumentAndItsAttachments(DocRec, DestCabinetID, DestFolderID, NewDocID)
 
         Next
+        Return NewDocID
 
     End Function
 

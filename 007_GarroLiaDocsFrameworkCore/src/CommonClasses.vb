@@ -16,6 +16,7 @@ Public Class CommonClasses
         Public CheckedOut As Boolean
         Public CheckedOutByUserID As Integer
         Public AttachedToID As Integer
+        Public PathToDocument As String
     End Class
 
     ''' <summary>One index value of a folder being created, with the index's type.</summary>

@@ -251,6 +251,7 @@ Namespace Vintasoft.Imaging
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then ThumbnailViewer = Nothing
             MyBase.Dispose(disposing)
             If disposing Then Images.Dispose()
         End Sub

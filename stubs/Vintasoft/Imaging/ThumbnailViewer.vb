@@ -62,6 +62,10 @@ Namespace Vintasoft.Imaging
                 SelectedIndices.Clear()
                 If value >= 0 AndAlso value < Images.Count Then SelectedIndices.Add(value)
                 SetFocused(value)
+                If FocusedIndex >= 0 AndAlso Not ClientRectangle.Contains(CellBounds(FocusedIndex)) Then
+                    Dim r = CellBounds(FocusedIndex)
+                    AutoScrollPosition = New Point(r.X - AutoScrollPosition.X - mMargin.Left, r.Y - AutoScrollPosition.Y - mMargin.Top)
+                End If
                 Invalidate()
             End Set
         End Property

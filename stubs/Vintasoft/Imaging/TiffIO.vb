@@ -74,7 +74,7 @@ Namespace Vintasoft.Imaging
                     For i = 0 To img.GetFrameCount(dimension) - 1
                         img.SelectActiveFrame(dimension, i)
                         Dim b As New Bitmap(img)
-                        b.SetResolution(img.HorizontalResolution, img.VerticalResolution)
+                        ImageOps.CopyResolution(b, img)
                         result.Add(b)
                     Next
                 End Using
@@ -146,7 +146,7 @@ Namespace Vintasoft.Imaging
         End Function
 
         ' Writes the pages as one TIFF: 1-bit pages stay bitonal, grey 8-bit pages stay grey, others become 24-bit RGB.
-        Friend Sub WriteAll(path As String, pages As IList(Of Bitmap), compression As Vintasoft.Imaging.Tiff.TiffCompression)
+        Friend Sub WriteAll(path As String, pages As IList(Of Bitmap), packing As Vintasoft.Imaging.Tiff.TiffCompression)
             Using t = Global.BitMiracle.LibTiff.Classic.Tiff.Open(path, "w")
                 If t Is Nothing Then Throw New IOException("Cannot write " & path)
                 For p = 0 To pages.Count - 1
@@ -163,10 +163,10 @@ Namespace Vintasoft.Imaging
                     Dim dark0 = mode <> 1 OrElse src.Palette.Entries(0).GetBrightness() < 0.5F
                     t.SetField(TiffTag.PHOTOMETRIC, If(mode = 24, Photometric.RGB, If(dark0, Photometric.MINISBLACK, Photometric.MINISWHITE)))
                     t.SetField(TiffTag.PLANARCONFIG, PlanarConfig.CONTIG)
-                    t.SetField(TiffTag.COMPRESSION, If(compression = Vintasoft.Imaging.Tiff.TiffCompression.LZW, Compression.LZW, Compression.NONE))
+                    t.SetField(TiffTag.COMPRESSION, If(packing = Vintasoft.Imaging.Tiff.TiffCompression.LZW, Compression.LZW, Compression.NONE))
                     t.SetField(TiffTag.ROWSPERSTRIP, t.DefaultStripSize(0))
-                    t.SetField(TiffTag.XRESOLUTION, src.HorizontalResolution)
-                    t.SetField(TiffTag.YRESOLUTION, src.VerticalResolution)
+                    t.SetField(TiffTag.XRESOLUTION, If(src.HorizontalResolution > 0, src.HorizontalResolution, 96.0F))
+                    t.SetField(TiffTag.YRESOLUTION, If(src.VerticalResolution > 0, src.VerticalResolution, 96.0F))
                     t.SetField(TiffTag.RESOLUTIONUNIT, ResUnit.INCH)
                     Dim bd = bmp.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, bmp.PixelFormat)
                     Dim line((w * mode + 7) \ 8 - 1) As Byte

@@ -43,7 +43,7 @@ Namespace Vintasoft.Imaging
             Dim nw = CInt(Math.Ceiling(Math.Abs(w * Math.Cos(r)) + Math.Abs(h * Math.Sin(r))))
             Dim nh = CInt(Math.Ceiling(Math.Abs(w * Math.Sin(r)) + Math.Abs(h * Math.Cos(r))))
             Dim res As New Bitmap(nw, nh, PixelFormat.Format24bppRgb)
-            res.SetResolution(Bitmap.HorizontalResolution, Bitmap.VerticalResolution)
+            ImageOps.CopyResolution(res, Bitmap)
             Using g = Graphics.FromImage(res)
                 g.Clear(Color.White)
                 g.TranslateTransform(nw / 2.0F, nh / 2.0F)
@@ -63,7 +63,7 @@ Namespace Vintasoft.Imaging
             Dim r = Rectangle.Intersect(Rectangle.Round(rect), New Rectangle(0, 0, Bitmap.Width, Bitmap.Height))
             If r.Width <= 0 OrElse r.Height <= 0 Then Throw New ArgumentException("The crop rectangle lies outside the image.")
             Dim res = Bitmap.Clone(r, Bitmap.PixelFormat)
-            res.SetResolution(Bitmap.HorizontalResolution, Bitmap.VerticalResolution)
+            ImageOps.CopyResolution(res, Bitmap)
             Replace(res)
         End Sub
 
@@ -100,9 +100,14 @@ Namespace Vintasoft.Imaging
     End Class
 
     Friend Module ImageOps
+        ' libgdiplus leaves a resolution of 0 where a file gives none; such images keep the default.
+        Friend Sub CopyResolution(dst As Bitmap, src As Image)
+            If src.HorizontalResolution > 0 AndAlso src.VerticalResolution > 0 Then dst.SetResolution(src.HorizontalResolution, src.VerticalResolution)
+        End Sub
+
         Friend Function ToRgb(src As Bitmap) As Bitmap
             Dim res As New Bitmap(src.Width, src.Height, PixelFormat.Format24bppRgb)
-            res.SetResolution(src.HorizontalResolution, src.VerticalResolution)
+            ImageOps.CopyResolution(res, src)
             Using g = Graphics.FromImage(res)
                 g.Clear(Color.White)
                 g.DrawImage(src, 0, 0, src.Width, src.Height)
@@ -116,7 +121,7 @@ Namespace Vintasoft.Imaging
             Dim rgb = ToRgb(src)
             Dim sd = rgb.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
             Dim res As New Bitmap(w, h, If(bits = 8, PixelFormat.Format8bppIndexed, PixelFormat.Format1bppIndexed))
-            res.SetResolution(src.HorizontalResolution, src.VerticalResolution)
+            ImageOps.CopyResolution(res, src)
             If bits = 8 Then TiffIO.SetGreyPalette(res)
             Dim dd = res.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.WriteOnly, res.PixelFormat)
             Dim inRow(sd.Stride - 1) As Byte, outRow(dd.Stride - 1) As Byte

@@ -92,7 +92,7 @@ Namespace Vintasoft.Twain
                 If MaxImages > 0 AndAlso acquired.Count >= MaxImages Then Exit For
                 Using img = Image.FromStream(New MemoryStream(File.ReadAllBytes(f)))
                     Dim b As New Bitmap(img)
-                    b.SetResolution(img.HorizontalResolution, img.VerticalResolution)
+                    Vintasoft.Imaging.ImageOps.CopyResolution(b, img)
                     acquired.Add(b)
                 End Using
                 RaiseEvent ImageAcquired(Me, EventArgs.Empty)
