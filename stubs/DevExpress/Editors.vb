@@ -599,7 +599,6 @@ Namespace DevExpress.XtraEditors
     Public Class SimpleButton
         Inherits Button
         Private Shared tips As ToolTip
-        Public ReadOnly Property Appearance As New Utils.AppearanceObject
         Private st As Utils.SuperToolTip
         Public Property SuperTip As Utils.SuperToolTip
             Get
@@ -611,9 +610,6 @@ Namespace DevExpress.XtraEditors
                 tips.SetToolTip(Me, If(value Is Nothing, Nothing, value.ToString()))
             End Set
         End Property
-        Public Sub New()
-            AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
-        End Sub
     End Class
 
     ' A button whose right part opens DropDownControl (a PopupMenu); the rest clicks as usual.
@@ -666,9 +662,7 @@ Namespace DevExpress.XtraEditors
     Public Class PanelControl
         Inherits Panel
         Private bs As BorderStyles = BorderStyles.Default
-        Public ReadOnly Property Appearance As New Utils.AppearanceObject
         Public Sub New()
-            AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
             SetStyle(ControlStyles.ResizeRedraw, True)
         End Sub
         Public Shadows Property BorderStyle As BorderStyles

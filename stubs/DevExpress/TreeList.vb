@@ -381,7 +381,6 @@ Namespace DevExpress.XtraTreeList
         Public ReadOnly Property ViewInfo As TreeListViewInfo
         Public ReadOnly Property RepositoryItems As New List(Of RepositoryItem)
         Public Property StateImageList As Object
-        Public ReadOnly Property Appearance As New Utils.AppearanceObject
 
         Public Sub New()
             cols = New TreeListColumnCollection(Me)
@@ -445,12 +444,36 @@ Namespace DevExpress.XtraTreeList
                     n.Values(cols(i)) = arr(i)
                 Next
             End If
-            If parentNode Is Nothing Then rootNodes.AddQuiet(n) Else parentNode.Nodes.AddQuiet(n)
-            StructureChanged()
+            Dim siblings = If(parentNode Is Nothing, rootNodes, parentNode.Nodes)
+            Dim prev As TreeListNode = If(siblings.Count > 0, siblings(siblings.Count - 1), parentNode)
+            siblings.AddQuiet(n)
+            If lockCount > 0 OrElse dirty OrElse colsDirty Then
+                StructureChanged()
+            ElseIf IsShown(n) Then
+                While prev IsNot Nothing AndAlso prev IsNot parentNode AndAlso prev.Expanded AndAlso prev.HasChildren
+                    prev = prev.Nodes(prev.Nodes.Count - 1)
+                End While
+                Dim i = If(prev Is Nothing, 0, flat.IndexOf(prev) + 1)
+                Dim r As New DataGridViewRow
+                r.CreateCells(Me) : r.Height = RowTemplate.Height : FillRow(r, n)
+                flat.Insert(i, n)
+                MyBase.Rows.Insert(i, r)
+                If parentNode IsNot Nothing Then InvalidateRow(flat.IndexOf(parentNode))
+            ElseIf parentNode IsNot Nothing AndAlso flat.Contains(parentNode) Then
+                InvalidateRow(flat.IndexOf(parentNode))
+            End If
             RaiseNodeChanged(n, NodeChangeTypeEnum.Add)
             Return n
         End Function
 
+        Private Function IsShown(ByVal n As TreeListNode) As Boolean
+            Dim p = n.ParentNode
+            While p IsNot Nothing
+                If Not p.Expanded Then Return False
+                p = p.ParentNode
+            End While
+            Return True
+        End Function
         Public Sub ClearNodes()
             rootNodes.Clear()
         End Sub

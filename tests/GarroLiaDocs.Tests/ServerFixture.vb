@@ -14,11 +14,24 @@ Public Class ServerFixture
         AppDomain.CurrentDomain.SetData("DataDirectory", DataFolder)
         Dim licence As String = Path.Combine(My.Application.Info.DirectoryPath, "versionconfig.dat")
         If File.Exists(licence) Then File.Delete(licence)
-        GarroLia.Docs.Server.ServerProgram.Start(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GarroLia.Docs.Server.exe.config"))
+        ' Free ports, so runs side by side and a server started by hand do not collide.
+        SharedItems.RemotingPortDocumentTransfer = FreePort()
+        SharedItems.RemotingPortAccessRemote = FreePort()
+        Dim config As String = Path.Combine(DataFolder, "GarroLia.Docs.Server.exe.config")
+        File.WriteAllText(config, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GarroLia.Docs.Server.exe.config")) _
+            .Replace("""55650""", """" & SharedItems.RemotingPortDocumentTransfer & """").Replace("""55651""", """" & SharedItems.RemotingPortAccessRemote & """"))
+        GarroLia.Docs.Server.ServerProgram.Start(config)
         Dim users As New busUsers
         users.CreateUser("admin", "secret", False)
         users.ValidateLogin("admin", "secret")
     End Sub
+
+    Private Shared Function FreePort() As Integer
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        FreePort = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+    End Function
 
     ''' <summary>Touching this runs the shared constructor once.</summary>
     Public Shared Sub Ensure()
