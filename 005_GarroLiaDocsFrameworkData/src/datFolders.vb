@@ -47,7 +47,7 @@ Public Class datFolders
                     datAccess.ExecSQLCE(mycommand.Trim, maxFilenum)
                     Return maxFilenum
                 Else
-                    Return 1
+                    Return 0
                 End If
             Case SharedItems.DataConnectionType.SQLSERVER
                 sql.Append("IF (SELECT MAX(IndexID" & IndexID & ") FROM Folders" & CabinetID & ") > 0 ")
@@ -94,7 +94,7 @@ Public Class datFolders
                         .Append(",[IndexID" & IndexInfo(i).IndexID.ToString & "]")
                     Next
                     .Append(") VALUES (")
-                    .Append("0,'" & CDate(Now()) & "'," & UserID.ToString & ",'" & CDate(Now()) & "',0")
+                    .Append(UserID.ToString & ",'" & CDate(Now()) & "',0,'" & CDate(Now()) & "',0")
                     For i = 0 To IndexInfo.Count - 1
                         If IndexInfo(i).IndexType = 2 Then
                             .Append("," & Convert.ToString(GetMaxIndexID(CabinetID, IndexInfo(i).IndexID) + 1) & "")
@@ -115,7 +115,7 @@ Public Class datFolders
                         .Append(",[IndexID" & IndexInfo(i).IndexID.ToString & "]")
                     Next
                     .Append(") VALUES (")
-                    .Append("0,'" & CDate(Now()) & "'," & UserID.ToString & ",'" & CDate(Now()) & "',0")
+                    .Append(UserID.ToString & ",'" & CDate(Now()) & "',0,'" & CDate(Now()) & "',0")
                     For i = 0 To IndexInfo.Count - 1
                         If IndexInfo(i).IndexType = 2 Then
                             .Append("," & Convert.ToString(GetMaxIndexID(CabinetID, IndexInfo(i).IndexID) + 1) & "")
@@ -257,7 +257,7 @@ Public Class datFolders
             Case SharedItems.DataConnectionType.SQLCE
                 With sql
                     .Append("UPDATE Folders" & CabinetID.ToString & " SET ")
-                    .Append("CreatedBy=" & UserID.ToString & ",")
+                    .Append("UpdatedBy=" & UserID.ToString & ",")
                     For i = 0 To IndexInfo.Count - 1
                         .Append("IndexID" & IndexInfo(i).IndexID.ToString & "='" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
                         If i <> IndexInfo.Count - 1 Then
@@ -274,7 +274,7 @@ Public Class datFolders
             Case SharedItems.DataConnectionType.SQLSERVER
                 With sql
                     .Append("UPDATE [Folders" & CabinetID.ToString & "] SET ")
-                    .Append("[CreatedBy]=" & UserID.ToString & ",")
+                    .Append("[UpdatedBy]=" & UserID.ToString & ",")
                     For i = 0 To IndexInfo.Count - 1
                         .Append("[IndexID" & IndexInfo(i).IndexID.ToString & "]='" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
                         If i <> IndexInfo.Count - 1 Then

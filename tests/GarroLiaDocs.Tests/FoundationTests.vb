@@ -22,6 +22,7 @@ Public Class FoundationTests
         Dim ex As Exception = Assert.Throws(Of Exception)(Sub() users.ValidateLogin("clerk", "pw1"))
         Assert.Contains("disabled", ex.Message)
         users.ValidateLogin("admin", "secret")
+        users.LogOut()
     End Sub
 
     <Fact>
