@@ -115,7 +115,7 @@ Public Class frmMgtEditCabinet
         tlstIndexes.FocusedNode = trNode2
         ' Focusing the new node and opening its editor lets the user type the name straight away.
         tlstIndexes.ShowEditor()
-        TabsDirty = True
+        IndexesDirty = True
     End Sub
     Private Sub batbtnAddNumeric_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles batbtnAddNumeric.ItemClick
         Dim trNode As TreeListNode = Nothing
@@ -123,7 +123,7 @@ Public Class frmMgtEditCabinet
         trNode2.Tag = "<<<NEWINDEX_NUMERIC>>>"
         tlstIndexes.FocusedNode = trNode2
         tlstIndexes.ShowEditor()
-        TabsDirty = True
+        IndexesDirty = True
     End Sub
     Private Sub barbtnDateTime_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnDateTime.ItemClick
         Dim trNode As TreeListNode = Nothing
@@ -131,7 +131,7 @@ Public Class frmMgtEditCabinet
         trNode2.Tag = "<<<NEWINDEX_DATETIME>>>"
         tlstIndexes.FocusedNode = trNode2
         tlstIndexes.ShowEditor()
-        TabsDirty = True
+        IndexesDirty = True
     End Sub
     ''' <summary>
     ''' A cabinet may hold at most one AutoID index, so the tree is scanned for an AutoID type
@@ -152,7 +152,7 @@ Public Class frmMgtEditCabinet
             trNode2.Tag = "<<<NEWINDEX_AUTOID>>>"
             tlstIndexes.FocusedNode = trNode2
             tlstIndexes.ShowEditor()
-            TabsDirty = True
+            IndexesDirty = True
         End If
 
     End Sub

@@ -94,13 +94,14 @@ Public Class frmMgtUsers
                 ' is made with the same UserID.
                 If GetIsDisabled = True Then
                     objUsers.EnableUser(GetSelectedUserID)
-                    ' Only the focused cell's text is set, which avoids a full reload through
-                    ' DisplayUsers.
+                    ' Only the focused cell's text and the Tag's row are set, which avoids a full
+                    ' reload through DisplayUsers.
                     tlstUsers.FocusedNode.SetValue("tcolDisabled", ("No"))
                 Else
                     objUsers.DisableUser(GetSelectedUserID)
                     tlstUsers.FocusedNode.SetValue("tcolDisabled", ("Yes"))
                 End If
+                DirectCast(tlstUsers.FocusedNode.Tag, DataRow)("IsDisabled") = Not GetIsDisabled
             End If
         Catch ex As Exception
             XtraMessageBox.Show(ex.Message, MsgCaption, Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)

@@ -639,10 +639,8 @@ Public Class datCabinets
         Dim sb As New StringBuilder
         Select Case DataConnType
             Case DataConnectionType.SQLCE
-                sb.Append("IF EXISTS (SELECT * FROM sys.indexes WHERE object_id = OBJECT_ID(N'[dbo].[Folders" & CabinetID.ToString & "]') AND name = N'IX_FoldersIdx" & IndexID.ToString & "')")
-                sb.Append("DROP INDEX [IX_FoldersIdx" & IndexID.ToString & "] ON [dbo].[Folders" & CabinetID.ToString & "];")
-                sb.Append("IF EXISTS (SELECT * FROM sys.objects WHERE name = N'DF_Folders" & CabinetID.ToString & "_IndexID" & IndexID.ToString & "') ALTER TABLE [dbo].[Folders" & CabinetID.ToString & "] DROP CONSTRAINT [DF_Folders" & CabinetID.ToString & "_IndexID" & IndexID.ToString & "];")
-                sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " DROP COLUMN INDEXID" & IndexID.ToString & ";")
+                datAccess.ExecSQLCE("DROP INDEX [IX_FoldersIdx" & IndexID.ToString & "] ON [Folders" & CabinetID.ToString & "]", intErr, Nothing, Nothing, execType.NonQuery, 90)
+                datAccess.ExecSQLCE("ALTER TABLE Folders" & CabinetID.ToString & " DROP COLUMN IndexID" & IndexID.ToString, intErr, Nothing, Nothing, execType.NonQuery, 90)
 
             Case DataConnectionType.SQLSERVER
                 ' SQL Server refuses to drop a column that an index or a default constraint still

@@ -10,7 +10,7 @@ Public Module ServerProgram
 
     Public Sub Main()
         Start(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile)
-        Console.WriteLine("GarroLia Docs Server is serving on ports " & SharedItems.RemotingPortDocumentTransfer & " and " & SharedItems.RemotingPortAccessRemote & ". Stop it with Ctrl+C.")
+        Console.WriteLine("GarroLia Docs Server is serving. Stop it with Ctrl+C.")
         Threading.Thread.Sleep(Threading.Timeout.Infinite)
     End Sub
 

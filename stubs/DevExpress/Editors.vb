@@ -136,6 +136,7 @@ Namespace DevExpress.XtraEditors
         Private Sub ButtonClicked(ByVal eb As EditorButton)
             If eb.Kind = ButtonPredefines.Combo OrElse eb.Kind = ButtonPredefines.DropDown Then ShowPopup()
             CType(props, RepositoryItemButtonEdit).RaiseButton(Me, eb)
+            props.RaiseClick(Me)
         End Sub
 
         ' Entries offered by the drop-down list (text and the value it stands for).
@@ -661,7 +662,12 @@ Namespace DevExpress.XtraEditors
 
     Public Class PanelControl
         Inherits Panel
+        Implements ISupportInitialize
         Private bs As BorderStyles = BorderStyles.Default
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Public Sub New()
             SetStyle(ControlStyles.ResizeRedraw, True)
         End Sub
