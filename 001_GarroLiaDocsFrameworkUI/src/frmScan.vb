@@ -24,8 +24,8 @@ Public Class frmScan
     End Sub
 
     ''' <summary>
-    ''' Rejects a blank name, hands the worker its inputs, then hides the form rather than closing
-    ''' it, so the form is still there when RunWorkerCompleted fires.
+    ''' Rejects a blank name, hands the worker its inputs, then ends the dialog, which hides the
+    ''' form without disposing it, so the form is still there when RunWorkerCompleted fires.
     ''' </summary>
     Private Sub btnScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScan.Click
         Try
@@ -41,7 +41,8 @@ Public Class frmScan
             args.DocName = txtDocumentName.Text.Trim
             args.Extension = "tif"
             BackgroundWorker1.RunWorkerAsync(args)
-            Me.Visible = False
+            ' Ends ShowDialog as hiding does on Windows; a hidden modal form leaves its owner disabled on Mono.
+            Me.DialogResult = DialogResult.Cancel
         Catch ex As Exception
             XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try

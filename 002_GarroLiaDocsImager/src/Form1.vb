@@ -766,6 +766,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub NewExit()
         Try
+            ' Mono's Application.Exit raises Closing too; the close it starts must go through.
+            ExitPending = True
             If AreImagesDirty = False Then
                 Application.Exit()
                 Exit Sub
