@@ -181,7 +181,7 @@ Partial Class frmCabinetContainer
         Me.BarSubItem3.Caption = "Tools"
         Me.BarSubItem3.Glyph = My.Resources.Resources.Tools_Document
         Me.BarSubItem3.Id = 10
-        Me.BarSubItem3.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.barsubbtnCabinetSearch)})
+        Me.BarSubItem3.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.barsubbtnCabinetSearch), New DevExpress.XtraBars.LinkPersistInfo(Me.BarButtonItem1)})
         Me.BarSubItem3.Name = "BarSubItem3"
         '
         'barsubbtnCabinetSearch
@@ -213,7 +213,7 @@ Partial Class frmCabinetContainer
         '
         'BarButtonItem1
         '
-        Me.BarButtonItem1.Caption = "Tools"
+        Me.BarButtonItem1.Caption = "Import Folders From CSV"
         Me.BarButtonItem1.Id = 9
         Me.BarButtonItem1.Name = "BarButtonItem1"
         '

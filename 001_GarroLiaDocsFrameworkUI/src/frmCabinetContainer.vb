@@ -319,7 +319,7 @@ Public Class frmCabinetContainer
     ''' <summary>
     ''' Toggles the second panel of the selected cabinet's folder splitter. Both panels visible
     ''' becomes Panel1 only, which clears ShowFolderIndexes and ShowFolderNotes. Otherwise both
-    ''' panels are shown again and ShowFolderNotes is set.
+    ''' panels are shown again and ShowFolderIndexes is set.
     ''' </summary>
     Private Sub barchkFolderIndexes_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barchkFolderIndexes.ItemClick
         Try
@@ -333,7 +333,7 @@ Public Class frmCabinetContainer
                     ShowFolderNotes = False
                 Else
                     CabinetForm.spltFoldersMain.PanelVisibility = SplitPanelVisibility.Both
-                    ShowFolderNotes = True
+                    ShowFolderIndexes = True
                 End If
 
 
@@ -486,6 +486,10 @@ Public Class frmCabinetContainer
 
     Private Sub barsubbtnCabinetSearch_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barsubbtnCabinetSearch.ItemClick
         OpenCabinetSearch()
+    End Sub
+
+    Private Sub BarButtonItem1_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem1.ItemClick
+        Call New frmImportFolders().ShowDialog()
     End Sub
 
     ''' <summary>

@@ -89,6 +89,15 @@ Public Class ucFolderList
             '--------------------------------------------------------------------------------
             'PURPOSE: Assign Folder to style B seach
             '--------------------------------------------------------------------------------
+            Dim dt As New DataTable : Dim busFolder As New busFolders
+            busFolder.GetFolder(CabinetIDProperty, value, dt)
+            If dt.Rows.Count = 0 Then Exit Property
+            Timer1.Enabled = False
+            SearchValueProperty = dt.Rows(0)("IndexID" & GetSearchIndexID.ToString).ToString
+            DoFolderSearch(1)
+            For Each nde As TreeListNode In tlstFolders.Nodes
+                If CInt(CType(nde.Tag, DataRow)("FolderID")) = value Then tlstFolders.SetFocusedNode(nde) : Exit For
+            Next
         End Set
     End Property
 
@@ -412,6 +421,7 @@ Public Class ucFolderList
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
+        StandaloneBarDockControl1.Dock = DockStyle.Bottom : tlstFolders.Dock = DockStyle.Fill : tlstFolders.BringToFront()
         IFolderSearchStyle = New ucFolderListSearchStyleB
         IFolderSearchStyle.Dock = DockStyle.Fill
         ' Panel2 is the fixed lower pane of the vertical split, with a minimum height of 46, so

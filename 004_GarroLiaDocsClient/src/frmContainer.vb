@@ -260,9 +260,10 @@ Public Class frmContainer
             If fLogin.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Me.Refresh()
             Else
-                ' Setting ShutItDown before Close makes OnFormClosing skip the exit prompt.
+                ' Setting ShutItDown before Close makes OnFormClosing skip the exit prompt. The close
+                ' is queued, since Mono cannot finish showing a form closed inside its Load.
                 SharedItems.ShutItDown = True
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             End If
 
         Catch ex As Exception
