@@ -55,6 +55,8 @@ Namespace System.Data.SqlServerCe
                 If t Is GetType(DateTime) AndAlso s IsNot Nothing Then
                     Dim d As DateTime
                     If DateTime.TryParse(s, CultureInfo.CurrentCulture, DateTimeStyles.None, d) Then Return d
+                    ' Blank text in a datetime column reads as the compact database stores it: 1900-01-01.
+                    If s.Trim.Length = 0 Then Return New DateTime(1900, 1, 1)
                     Return DateTime.Parse(s, CultureInfo.InvariantCulture)
                 End If
                 If t Is GetType(Boolean) AndAlso s IsNot Nothing Then Return s = "1" OrElse s.Equals("true", StringComparison.OrdinalIgnoreCase)

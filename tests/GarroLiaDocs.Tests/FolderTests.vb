@@ -10,12 +10,12 @@ Public Class FolderTests
     End Sub
 
     ''' <summary>One value per index as frmAddEditFolder sends them (the auto-ID one typed 2 and blank).</summary>
-    Friend Shared Function NewFolder(ByVal CabinetID As Integer, ByVal Name As String) As Integer
+    Friend Shared Function NewFolder(ByVal CabinetID As Integer, ByVal Name As String, Optional ByVal Born As String = "2001-02-03") As Integer
         Dim indexes As New DataTable
         Call New busCabinets().GetCabinetIndexNames(CabinetID, indexes)
         Dim values As New List(Of Folder)
         For Each r As DataRow In indexes.Rows
-            Dim value As String = If(r("Name").ToString = "Name", Name, If(r("Name").ToString = "Born", "2001-02-03", ""))
+            Dim value As String = If(r("Name").ToString = "Name", Name, If(r("Name").ToString = "Born", Born, ""))
             values.Add(New Folder With {.IndexID = CInt(r("IndexID")), .IndexType = CInt(r("Type")), .IndexValue = value})
         Next
         Return New busFolders().CreateFolder(CabinetID, values)
@@ -48,6 +48,15 @@ Public Class FolderTests
         Assert.All(docs.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(CInt(Document.enumDocumentType.Folder), CInt(r("Type"))))
         Assert.True(Directory.Exists(FolderOnDisk(cab, second)))
         Assert.Equal(2, New busFolders().GetCabinetFolderCount(cab))
+    End Sub
+
+    <Fact>
+    Public Sub FolderWithABlankDateIsListed()
+        Dim cab As Integer = TestData.NewCabinet("Undated")
+        NewFolder(cab, "Nobody", "")
+        Dim dt As New DataTable
+        Call New busFolders().GetFolders(cab, New busCabinets().GetCabinetInfo(cab).DisplayIdx, "", 10, dt)
+        Assert.Equal(New Date(1900, 1, 1), CDate(dt.Rows(0)(IndexColumn(cab, "Born"))))
     End Sub
 
     <Fact>
