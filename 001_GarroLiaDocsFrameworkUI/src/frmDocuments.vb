@@ -19,7 +19,8 @@ Public Class frmDocuments
     Public WithEvents tlstDocuments As New TreeList
     Public SCCMain As New SplitContainerControl
     Public IPreview As New frmPreview
-    Friend WithEvents tsDocuments As New ToolStrip
+    Friend tsDocuments As New ToolStrip
+    Friend WithEvents tsbPreview As New ToolStripButton("Preview") With {.CheckOnClick = True, .Name = "tsbPreview"}
 
     Private CabinetID As Integer
     Private FolderID As Integer
@@ -48,8 +49,12 @@ Public Class frmDocuments
         IPreview.Show()
         If HidePreview OrElse Not SharedItems.PreviewEnabled Then SCCMain.PanelVisibility = SplitPanelVisibility.Panel1
         For Each item As String In New String() {"Open", "Import", "Scan", "New Sub Folder", "Rename", "Properties", "Check Out", "Check In", "Undo Check Out", "Delete", "Refresh"}
-            tsDocuments.Items.Add(item).Name = "tsb" & item.Replace(" ", "")
+            Dim button As ToolStripItem = tsDocuments.Items.Add(item)
+            button.Name = "tsb" & item.Replace(" ", "")
+            AddHandler button.Click, Sub() RunCommand(item)
         Next
+        tsbPreview.Checked = SCCMain.PanelVisibility <> SplitPanelVisibility.Panel1
+        tsDocuments.Items.Add(tsbPreview)
         tsDocuments.Visible = Not PickOnly
         Me.Controls.Add(SCCMain)
         Me.Controls.Add(tsDocuments)
@@ -118,7 +123,7 @@ Public Class frmDocuments
     Private Sub tlstDocuments_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles tlstDocuments.DoubleClick
         If PickOnly Then
             RaiseEvent DocumentDoubleClicked(CabinetID, FolderID, SelectedID)
-        ElseIf SelectedID() > 0 Then
+        ElseIf SelectedID() > 0 AndAlso GetSelectedDocumentInfo.Type = Document.enumDocumentType.eDocument Then
             RunCommand("Open")
         End If
     End Sub
@@ -133,8 +138,9 @@ Public Class frmDocuments
         End Try
     End Sub
 
-    Private Sub tsDocuments_ItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles tsDocuments.ItemClicked
-        RunCommand(e.ClickedItem.Text)
+    Private Sub tsbPreview_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles tsbPreview.CheckedChanged
+        SharedItems.PreviewEnabled = tsbPreview.Checked
+        SCCMain.PanelVisibility = If(tsbPreview.Checked, SplitPanelVisibility.Both, SplitPanelVisibility.Panel1)
     End Sub
 
     Private Sub RunCommand(ByVal Command As String)
@@ -157,9 +163,12 @@ Public Class frmDocuments
                     Reload()
                 Case Else
                     Dim doc As Document = GetSelectedDocumentInfo()
+                    ' The checked-out working copy, which Check In sends back.
+                    Dim localCopy As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "GarroLiaDocs", "C" & doc.CabinetID & "D" & doc.DocumentID & "." & doc.Extension)
+                    If (Command = "Check In" OrElse Command = "Undo Check Out") AndAlso Not (doc.CheckedOut AndAlso doc.CheckedOutByUserID = SharedItems.UserID) Then Throw New Exception("The document is not checked out to you.")
                     Select Case Command
                         Case "Open"
-                            Process.Start(busDocs.GetDocument(doc, If(doc.CheckedOut, busDocuments.GetDocumentType.CheckOut, busDocuments.GetDocumentType.View)))
+                            Process.Start(If(doc.CheckedOut AndAlso IO.File.Exists(localCopy), localCopy, busDocs.GetDocument(doc, busDocuments.GetDocumentType.View)))
                         Case "Rename"
                             Dim frm As New frmEditRecord
                             frm.DocumentInformation = doc
@@ -168,8 +177,8 @@ Public Class frmDocuments
                             Call New frmDocProperties(doc).ShowDialog()
                         Case "Check Out"
                             busDocs.CheckOutDocument(doc)
-                            Process.Start(busDocs.GetDocument(doc, busDocuments.GetDocumentType.CheckOut))
                             Reload()
+                            Process.Start(busDocs.GetDocument(doc, busDocuments.GetDocumentType.CheckOut))
                         Case "Check In"
                             busDocs.CheckInDocument(doc)
                             Reload()

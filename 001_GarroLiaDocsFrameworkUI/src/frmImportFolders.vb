@@ -38,6 +38,8 @@ Public Class frmImportFolders
             Dim sql As String = "Select Top 1 * FROM [" & fi.Name.ToString.Trim & "]"
 
             Dim DT As New DataTable
+            ' Mono's OleDb stub throws from its finalizer too, which would end the program later.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then Throw New NotImplementedException("OleDb is not implemented.")
             Dim oconn As New OleDbConnection(strConn)
             Dim AD As New OleDbDataAdapter(sql, oconn)
             AD.Fill(DT)
@@ -107,7 +109,6 @@ Public Class frmImportFolders
         Try
             Dim dt As New DataTable
             Dim bus As New busCabinets
-            ' The cabinet comes from CabinetIDProperty, not from the lookup's current edit value.
             bus.GetCabinetIndexNamesNoAutoIndexes(CabinetIDProperty, dt)
             replupIndexes.DataSource = dt
             replupIndexes.DisplayMember = "Name"
@@ -136,12 +137,41 @@ Public Class frmImportFolders
         InitialReadOfCSVData()
     End Sub
 
+    ''' <summary>
+    ''' One folder per CSV row: each listed column (in file order) fills the index mapped to it;
+    ''' the cabinet's other indexes go in blank, auto-ID ones numbered by CreateFolder.
+    ''' </summary>
     Private Sub ImportIT()
-
+        Try
+            Dim indexes As New DataTable
+            Call New busCabinets().GetCabinetIndexNames(CabinetID, indexes)
+            Dim created As Integer
+            Using csv As New FileIO.TextFieldParser(txtSourceFilePath.Text)
+                csv.SetDelimiters(",")
+                If chkFirstRowIsHeader.Checked Then csv.ReadFields()
+                While Not csv.EndOfData
+                    Dim row() As String = csv.ReadFields()
+                    Dim values As New List(Of CommonClasses.Folder)
+                    For Each idx As DataRow In indexes.Rows
+                        Dim value As String = ""
+                        For i As Integer = 0 To Math.Min(TreeList1.Nodes.Count, row.Length) - 1
+                            If Convert.ToString(TreeList1.Nodes(i).GetValue("tcolFilerExpressIndex")) = idx("IndexID").ToString Then value = row(i)
+                        Next
+                        values.Add(New CommonClasses.Folder With {.IndexID = CInt(idx("IndexID")), .IndexType = CInt(idx("Type")), .IndexValue = value})
+                    Next
+                    Call New busFolders().CreateFolder(CabinetID, values)
+                    created += 1
+                End While
+            End Using
+            MessageBox.Show(created & " folder(s) created.", SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            MessageBox.Show("Could not import the file. The error was:" & ControlChars.NewLine & ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub lupCabients_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lupCabients.EditValueChanged
         ' Changing the cabinet reloads the index choices.
+        CabinetID = CInt(lupCabients.EditValue)
         LoadIndexes()
     End Sub
 

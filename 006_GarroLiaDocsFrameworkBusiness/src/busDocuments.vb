@@ -122,9 +122,9 @@ Public Class busDocuments
             Dim FullContainerPath As String = IO.Path.Combine(strContainerPath, FolderIDD)
             Dim FullFileNameForContainter As String = IO.Path.Combine(FullContainerPath, strCFD)
 
-            'update file size 
+            'the server's file is unchanged, so its size stays
             Dim datdocs As New datDocuments
-            datdocs.DocumentCheckOutIn(DocInfo.DocumentID, SharedItems.UserID, False, My.Computer.FileSystem.GetFileInfo(strFullFileNameInClientTempDir).Length)
+            datdocs.DocumentCheckOutIn(DocInfo.DocumentID, SharedItems.UserID, False, CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer).GetFileSize(FullFileNameForContainter))
 
             'delete file on clients pc
             Try

@@ -1,23 +1,27 @@
 ' Stands in for the DSOFramer ActiveX control that hosts Office documents (COM is not available): a plain control
-' that names the opened document instead of rendering it.
+' that shows RTF and CSV files in a read-only text box and names any other opened document.
 Public Class AxFramerControl
     Inherits UserControl
     Implements ISupportInitialize
-    Private ReadOnly label As New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter}
+    Private ReadOnly box As New RichTextBox With {.Dock = DockStyle.Fill, .ReadOnly = True, .BorderStyle = BorderStyle.None}
 
     Public Sub New()
-        Controls.Add(label)
+        Controls.Add(box)
     End Sub
 
     Public Property OcxState As AxHost.State
 
     Public Sub Open(document As Object)
         Dim file = CStr(document)
-        label.Text = IO.Path.GetFileName(file) & Environment.NewLine & Environment.NewLine & file & Environment.NewLine & Environment.NewLine & "(Office documents are not displayed here.)"
+        Select Case IO.Path.GetExtension(file).ToLower()
+            Case ".rtf" : box.LoadFile(file, RichTextBoxStreamType.RichText)
+            Case ".csv" : box.LoadFile(file, RichTextBoxStreamType.PlainText)
+            Case Else : box.Text = IO.Path.GetFileName(file) & Environment.NewLine & Environment.NewLine & "(Office documents are not displayed here.)"
+        End Select
     End Sub
 
     Public Sub Close()
-        label.Text = ""
+        box.Clear()
     End Sub
 
     Public Sub BeginInit() Implements ISupportInitialize.BeginInit
