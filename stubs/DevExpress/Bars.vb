@@ -280,6 +280,11 @@ Namespace DevExpress.XtraBars
             AddHandler ed.EditValueChanged, Sub(s, e) If Not syncing Then EditValue = ed.EditValue
             Return New ToolStripControlHost(ed) With {.AutoSize = False, .Width = Width, .Height = 20}
         End Function
+        ' Mono leaves a hidden host's editor on screen, so it is hidden with its item.
+        Friend Overrides Sub UpdateView(ByVal v As ToolStripItem)
+            MyBase.UpdateView(v)
+            CType(v, ToolStripControlHost).Control.Visible = v.Available
+        End Sub
         Protected Overrides Sub OnClick()
         End Sub
     End Class
