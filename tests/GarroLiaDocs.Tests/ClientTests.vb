@@ -86,7 +86,7 @@ Public Class ClientTests
                            Try
                                Assert.Contains("expired", Attempt("admin", "secret"))
                            Finally
-                               lic.SaveEncrptedFile("Unregistered", 2, Date.Now.AddDays(30))
+                               File.Delete(Path.Combine(Path.GetDirectoryName(GetType(busOther).Assembly.Location), "versionconfig.dat"))
                            End Try
                            login.Close()
                            Dim main As frmContainer = Nothing
