@@ -86,7 +86,7 @@ Public Class ClientTests
                            Try
                                Assert.Contains("expired", Attempt("admin", "secret"))
                            Finally
-                               File.Delete(Path.Combine(Path.GetDirectoryName(GetType(busOther).Assembly.Location), "versionconfig.dat"))
+                               File.Delete(ServerFixture.Licence)
                            End Try
                            login.Close()
                            Dim main As frmContainer = Nothing

@@ -10,8 +10,6 @@ Public Class SeatTests
         Return CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
     End Function
 
-    ''' <summary>The trial file beside the Business assembly (its My.Application folder), shadow-copied or not.</summary>
-    Private Shared ReadOnly Licence As String = Path.Combine(Path.GetDirectoryName(GetType(busOther).Assembly.Location), "versionconfig.dat")
 
     Private Shared Function Seats() As DataRow()
         Return Transfer().GetActiveUsrs().Rows.Cast(Of DataRow).ToArray()
@@ -46,7 +44,7 @@ Public Class SeatTests
             Dim ex As Exception = Assert.Throws(Of Exception)(Function() New busUsers().ValidateLogin("admin", "secret"))
             Assert.Equal("Registration expired.", ex.Message)
         Finally
-            File.Delete(Licence)
+            File.Delete(ServerFixture.Licence)
         End Try
         Assert.False(Transfer().HasServerExpired())
     End Sub
@@ -59,7 +57,7 @@ Public Class SeatTests
 
     <Fact>
     Public Sub RequestCodeIsGeneratedAndAKeyThatDoesNotDecodeIsRefused()
-        Assert.Equal(File.ReadAllText(Licence), Transfer().GenerateNewCode())
+        Assert.Equal(File.ReadAllText(ServerFixture.Licence), Transfer().GenerateNewCode())
         Dim request As String = New busOther().Decrypt(Straighten(Transfer().GetNewCode("Unregistered")))
         Assert.Matches("^MACADDRESS=.+;MAXUSERS=0;ExpiresOn=\d{4}-\d\d-\d\d$", request)
         Assert.ThrowsAny(Of Exception)(Function() New busOther().Decrypt(Straighten("NOT-A-REAL-ACTIVATION-KEY-0123456789")))

@@ -6,14 +6,15 @@ Public Class ServerFixture
 
     Public Shared ReadOnly DataFolder As String
     Public Shared ReadOnly ContainerRoot As String
+    ''' <summary>The server's trial file, beside the Business assembly (its My.Application folder), shadow-copied or not.</summary>
+    Public Shared ReadOnly Licence As String = Path.Combine(Path.GetDirectoryName(GetType(busOther).Assembly.Location), "versionconfig.dat")
 
     Shared Sub New()
         DataFolder = Path.Combine(Path.GetTempPath(), "GarroLiaTests" & Guid.NewGuid.ToString("N"))
         ContainerRoot = Path.Combine(DataFolder, "Store")
         Directory.CreateDirectory(ContainerRoot)
         AppDomain.CurrentDomain.SetData("DataDirectory", DataFolder)
-        Dim licence As String = Path.Combine(My.Application.Info.DirectoryPath, "versionconfig.dat")
-        If File.Exists(licence) Then File.Delete(licence)
+        If File.Exists(Licence) Then File.Delete(Licence)
         ' Free ports, so runs side by side and a server started by hand do not collide.
         SharedItems.RemotingPortDocumentTransfer = FreePort()
         SharedItems.RemotingPortAccessRemote = FreePort()
