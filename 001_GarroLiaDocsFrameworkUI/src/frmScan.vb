@@ -37,7 +37,7 @@ Public Class frmScan
             Dim args As New BGArgs
             args.CabinetID = CabinetID
             args.FolderID = FolderID
-            args.AttachedToID = AttachedToID
+            args.AttachedToID = If(chkAttachTo.Checked, AttachedToID, 0)
             args.DocName = txtDocumentName.Text.Trim
             args.Extension = "tif"
             BackgroundWorker1.RunWorkerAsync(args)

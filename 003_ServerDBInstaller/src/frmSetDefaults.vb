@@ -1087,6 +1087,11 @@ Public Class frmSetDefaults
         InitializeComponent()
     End Sub
 
+    ''' <summary>The start: the wizard runs as a dialog, so a successful Finish (DialogResult OK) closes it and ends the program.</summary>
+    Public Shared Sub Main()
+        Call New frmSetDefaults().ShowDialog()
+    End Sub
+
     Private Sub SetFolderPermissions()
 
     End Sub

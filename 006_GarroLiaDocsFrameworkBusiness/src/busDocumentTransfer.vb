@@ -177,6 +177,7 @@ Public Class busDocumentTransfer
 
     Public Function GetActiveUsrs() As DataTable
         If SharedItems.ActiveUsers IsNot Nothing Then
+            DropLapsedSeats()
             Dim LogDT As New DataTable()
             Dim UniqueID As New DataColumn("UniqueID", Type.GetType("System.String"))
             Dim UserName As New DataColumn("UserName", Type.GetType("System.String"))
@@ -229,6 +230,7 @@ Public Class busDocumentTransfer
         Dim inside As New busOther
         Dim MAXUSRCOUNT As Integer = inside.GetMaxUserCount
 
+        DropLapsedSeats()
         If SharedItems.ActiveUsers.Count < MAXUSRCOUNT Then
             Dim NewID As String
             Dim NewUser As CommomStructures.UserLog
@@ -245,6 +247,11 @@ Public Class busDocumentTransfer
             Return "MAXUSERCOUNTREACHED"
         End If
     End Function
+
+    ''' <summary>Gives back the seats whose lease (TimeStamp) has run out: their clients ended without logging out.</summary>
+    Private Sub DropLapsedSeats()
+        SharedItems.ActiveUsers.RemoveAll(Function(user) user.TimeStamp < DateTime.Now)
+    End Sub
 
     Public Function Logout(ByVal UniqueID As String) As Boolean
         Dim Flag As Boolean = False

@@ -93,14 +93,25 @@ Public Class ImagerTests
     <Fact>
     Public Sub OpenedFileIsShownAndEditsAreSavedBack()
         Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".tif")
+        ' Red above, blue below.
         Using b As New Bitmap(120, 50)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(Color.Red)
+                g.FillRectangle(Brushes.Blue, 0, 25, 120, 25)
+            End Using
             b.Save(file, ImageFormat.Tiff)
         End Using
         Dim f As Form1 = StartImager("/open", file)
         Assert.Equal(1, f.ImageViewer1.Images.Count)
+        Application.DoEvents()
+        Click(f, "Flip Vertical")
         Click(f, "Rotate Right")
         SaveAndExit(f)
         Assert.Equal({50}, PageWidths(file))
+        ' Flipped, blue is on top, and a right turn takes the top to the right.
+        Using img As New Bitmap(file)
+            Assert.Equal({Color.Red.ToArgb, Color.Blue.ToArgb}, {img.GetPixel(5, 60).ToArgb, img.GetPixel(45, 60).ToArgb})
+        End Using
     End Sub
 
     <Fact>
@@ -172,6 +183,11 @@ Public Class ImagerTests
             Dim stored As String = Path.Combine(FolderTests.FolderOnDisk(cab, folder), "C" & cab & "D" & CInt(row("DocumentID")) & ".tif")
             Assert.Equal({100, 200}, PageWidths(stored))
             Assert.Empty(dt.Select("Name = 'Empty'"))
+            ' Scan with Contract focused in the documents panel, "Attach To: Contract" unticked: filed at the top.
+            Assert.Empty(ScanThroughClient(cab, folder, "Loose", CInt(row("DocumentID"))))
+            dt.Clear()
+            Call New busDocuments().GetDocumentRecords(cab, folder, 0, dt)
+            Assert.Single(dt.Select("Name = 'Loose'"))
         Finally
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", home)
         End Try
@@ -186,13 +202,14 @@ Public Class ImagerTests
         Next
     End Sub
 
-    ''' <summary>Names a document in frmScan and clicks Scan; the Imager it starts is closed by its window's close box.</summary>
-    Private Shared Function ScanThroughClient(ByVal CabinetID As Integer, ByVal FolderID As Integer, ByVal Name As String) As List(Of String)
-        Dim frm As New frmScan(CabinetID, FolderID, 0)
+    ''' <summary>Names a document in frmScan, unticks "Attach To" and clicks Scan; the Imager it starts is closed by its window's close box.</summary>
+    Private Shared Function ScanThroughClient(ByVal CabinetID As Integer, ByVal FolderID As Integer, ByVal Name As String, Optional ByVal FocusedID As Integer = 0) As List(Of String)
+        Dim frm As New frmScan(CabinetID, FolderID, FocusedID)
         Dim closer As Threading.Tasks.Task = Threading.Tasks.Task.Run(AddressOf CloseImagerWindow)
         Return UiHelper.RunWithDialogs(Sub()
                                            AddHandler frm.Shown, Sub()
                                                                      frm.txtDocumentName.Text = Name
+                                                                     frm.chkAttachTo.Checked = False
                                                                      frm.btnScan.PerformClick()
                                                                  End Sub
                                            frm.ShowDialog()

@@ -37,6 +37,33 @@ Public Class SeatTests
         SharedItems.LoginUniqueID = fixtureSeat
     End Sub
 
+    ''' <summary>Lets a seat's lease run out, as it does when its client ends without logging out.</summary>
+    Private Shared Sub Lapse(ByVal UniqueID As String)
+        Dim i As Integer = SharedItems.ActiveUsers.FindIndex(Function(u) u.UniqueID = UniqueID)
+        Dim seat As CommomStructures.UserLog = SharedItems.ActiveUsers(i)
+        seat.TimeStamp = DateTime.Now.AddSeconds(-1)
+        SharedItems.ActiveUsers(i) = seat
+    End Sub
+
+    <Fact>
+    Public Sub LapsedSeatIsGivenBackBeforeLoginCountsAndActiveUsersLists()
+        For Each extra As DataRow In Seats().Skip(1)
+            Transfer().Logout(extra("UniqueID").ToString)
+        Next
+        Dim fixtureSeat As String = Seats().Single()("UniqueID").ToString
+        Dim users As New busUsers
+        Try
+            users.ValidateLogin("admin", "secret")
+            Lapse(SharedItems.LoginUniqueID)
+            ' The trial's second seat is free again.
+            users.ValidateLogin("admin", "secret")
+            Lapse(SharedItems.LoginUniqueID)
+            Assert.Equal(fixtureSeat, Seats().Single()("UniqueID").ToString)
+        Finally
+            SharedItems.LoginUniqueID = fixtureSeat
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ExpiredTrialRefusesLogin()
         Try

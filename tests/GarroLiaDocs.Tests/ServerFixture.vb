@@ -25,7 +25,12 @@ Public Class ServerFixture
         Dim users As New busUsers
         users.CreateUser("admin", "secret", False)
         users.ValidateLogin("admin", "secret")
+        ' Renews the seat every 20 seconds, as the client's keep-alive does, so it does not lapse during the run.
+        Dim seat As String = SharedItems.LoginUniqueID
+        KeepAlive = New Threading.Timer(Sub() users.KeepLicUpToDate(seat), Nothing, 20000, 20000)
     End Sub
+
+    Private Shared KeepAlive As Threading.Timer
 
     Private Shared Function FreePort() As Integer
         Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)

@@ -120,13 +120,25 @@ Public Class WizardTests
     <Fact>
     Public Sub FinishBuildsUsersContainerAndChosenCabinetsThatOpen()
         Dim before As Integer = Cabinets().Rows.Count, mains As Integer = MainsAtRoot()
-        Using f As frmSetDefaults = Wizard()
-            ToCabinetPage(f, "w4clerk")
-            f.chkCPA.Checked = True
-            f.chkHumanResources.Checked = True
-            f.btnNext_Cabinet.PerformClick()
-            Assert.Empty(RunWithDialogs(Sub() f.btnFinish.PerformClick()))
-        End Using
+        ' Started as the program starts it; a wizard still open 5 seconds after Finish is closed and fails the test.
+        Dim stillOpen As Boolean = False
+        Dim guard As New Timer With {.Interval = 5000}
+        Assert.Empty(RunWithDialogs(AddressOf frmSetDefaults.Main, handler:=Sub(w)
+                                                                               Dim f As frmSetDefaults = CType(w, frmSetDefaults)
+                                                                               ToCabinetPage(f, "w4clerk")
+                                                                               f.chkCPA.Checked = True
+                                                                               f.chkHumanResources.Checked = True
+                                                                               f.btnNext_Cabinet.PerformClick()
+                                                                               f.btnFinish.PerformClick()
+                                                                               AddHandler guard.Tick, Sub()
+                                                                                                          guard.Stop()
+                                                                                                          stillOpen = True
+                                                                                                          f.Close()
+                                                                                                      End Sub
+                                                                               guard.Start()
+                                                                           End Sub))
+        guard.Dispose()
+        Assert.False(stillOpen)
         Assert.Equal(mains + 1, MainsAtRoot())
         Dim cabs As New busCabinets
         Dim built As DataRow() = Cabinets().Select("CabinetID > 0", "CabinetID DESC").Take(2).ToArray()

@@ -53,9 +53,12 @@ Namespace Vintasoft.Imaging
             Replace(res)
         End Sub
 
+        ' A copy is flipped: libgdiplus ignores an in-place flip of a 32-bit page that has been drawn.
         Public Sub Flip(type As ImageProcessing.FlipType)
-            Bitmap.RotateFlip(If(type = ImageProcessing.FlipType.Vertical, RotateFlipType.RotateNoneFlipY, RotateFlipType.RotateNoneFlipX))
-            Changed()
+            Dim res = Bitmap.Clone(New Rectangle(0, 0, Bitmap.Width, Bitmap.Height), Bitmap.PixelFormat)
+            res.RotateFlip(If(type = ImageProcessing.FlipType.Vertical, RotateFlipType.RotateNoneFlipY, RotateFlipType.RotateNoneFlipX))
+            ImageOps.CopyResolution(res, Bitmap)
+            Replace(res)
         End Sub
 
         ' The rectangle is in image pixels and is clipped to the image.
