@@ -15,13 +15,17 @@ Public Class SeatTests
         Return Transfer().GetActiveUsrs().Rows.Cast(Of DataRow).ToArray()
     End Function
 
-    <Fact>
-    Public Sub LoginTakesASeatKeptAliveAndFreedUpToTheTrialLimit()
-        ' Start from the fixture's one seat (a test's extra admin login may still hold another).
+    ''' <summary>Logs out every seat but the fixture's (a test's extra admin login may still hold one) and returns the fixture's.</summary>
+    Private Shared Function OnlyFixtureSeat() As String
         For Each extra As DataRow In Seats().Skip(1)
             Transfer().Logout(extra("UniqueID").ToString)
         Next
-        Dim fixtureSeat As String = Seats().Single()("UniqueID").ToString
+        Return Seats().Single()("UniqueID").ToString
+    End Function
+
+    <Fact>
+    Public Sub LoginTakesASeatKeptAliveAndFreedUpToTheTrialLimit()
+        Dim fixtureSeat As String = OnlyFixtureSeat()
         Dim users As New busUsers
         users.ValidateLogin("admin", "secret")
         Dim mine As String = SharedItems.LoginUniqueID
@@ -47,10 +51,7 @@ Public Class SeatTests
 
     <Fact>
     Public Sub LapsedSeatIsGivenBackBeforeLoginCountsAndActiveUsersLists()
-        For Each extra As DataRow In Seats().Skip(1)
-            Transfer().Logout(extra("UniqueID").ToString)
-        Next
-        Dim fixtureSeat As String = Seats().Single()("UniqueID").ToString
+        Dim fixtureSeat As String = OnlyFixtureSeat()
         Dim users As New busUsers
         Try
             users.ValidateLogin("admin", "secret")
