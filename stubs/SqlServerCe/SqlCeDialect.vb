@@ -110,7 +110,7 @@ Namespace System.Data.SqlServerCe
                 kind = p.SqlDbType.ToString().ToLowerInvariant()
             Else
                 If cols Is Nothing Then cols = ColumnTypes(cn)
-                cols.TryGetValue(p.ParameterName.TrimStart("@"c).ToLowerInvariant(), kind)
+                If Not cols.TryGetValue(p.ParameterName.TrimStart("@"c).ToLowerInvariant(), kind) Then kind = ""
             End If
             If isBool AndAlso kind.StartsWith("bit") Then Return If(s.Equals("true", StringComparison.OrdinalIgnoreCase), 1, 0)
             If isDate AndAlso kind.Contains("date") Then Return d
