@@ -20,7 +20,7 @@ Public Class datCabinets
     ''' </summary>
     ''' <param name="Name">Name of the container</param>
     ''' <param name="DirectoryPath">Directory Path</param>
-    ''' <returns>Error || Status Code 0 = Success</returns>
+    ''' <returns>What the exec call leaves in intErr (the rows added), or 0 where none runs</returns>
     Public Function AddContainer(ByVal Name As String, ByVal DirectoryPath As String) As Integer
 
         ' intErr is never assigned in this method; only the exec call it is passed to can change
@@ -56,6 +56,7 @@ Public Class datCabinets
                 Return intErr
         End Select
 
+        Return intErr
     End Function
 
     ''' <summary>
@@ -93,6 +94,7 @@ Public Class datCabinets
                 ' The Access case returns before any query text is built.
                 Return intErr
         End Select
+        Return intErr
     End Function
 
     ''' <summary>
@@ -639,14 +641,15 @@ Public Class datCabinets
         Dim sb As New StringBuilder
         Select Case DataConnType
             Case DataConnectionType.SQLCE
-                datAccess.ExecSQLCE("DROP INDEX [IX_FoldersIdx" & IndexID.ToString & "] ON [Folders" & CabinetID.ToString & "]", intErr, Nothing, Nothing, execType.NonQuery, 90)
+                datAccess.ExecSQLCE("DROP INDEX [Folders" & CabinetID.ToString & "].[IX_FoldersIdx" & IndexID.ToString & "]", intErr, Nothing, Nothing, execType.NonQuery, 90)
                 datAccess.ExecSQLCE("ALTER TABLE Folders" & CabinetID.ToString & " DROP COLUMN IndexID" & IndexID.ToString, intErr, Nothing, Nothing, execType.NonQuery, 90)
 
             Case DataConnectionType.SQLSERVER
                 ' SQL Server refuses to drop a column that an index or a default constraint still
                 ' depends on, so the index and the DF_ constraint are dropped first and the column
                 ' last. Each drop is guarded by IF EXISTS, because only DATE columns made by
-                ' CreateFolderTable carry a DF_ constraint.
+                ' CreateFolderTable and the columns AddFolderColumn adds with a default carry a
+                ' DF_ constraint.
                 sb.Append("IF EXISTS (SELECT * FROM sys.indexes WHERE object_id = OBJECT_ID(N'[dbo].[Folders" & CabinetID.ToString & "]') AND name = N'IX_FoldersIdx" & IndexID.ToString & "')")
                 sb.Append("DROP INDEX [IX_FoldersIdx" & IndexID.ToString & "] ON [dbo].[Folders" & CabinetID.ToString & "];")
                 ' sys.objects is searched by the constraint name alone, which includes both the
@@ -819,15 +822,15 @@ Public Class datCabinets
             Case DataConnectionType.SQLCE
                 Select Case Type
                     Case DataTypeFields.TEXT
-                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [varchar](250) NOT NULL DEFAULT '';")
+                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [nvarchar](250) NOT NULL DEFAULT '';")
                     Case DataTypeFields.NUMERIC
                         sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [numeric](18, 2) NOT NULL DEFAULT 0;")
                     Case DataTypeFields.INTEGER
-                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [int] NOT NULL;")
+                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [int] NOT NULL DEFAULT 0;")
                     Case DataTypeFields.DATE
                         sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [datetime];")
                     Case Else
-                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [varchar](250) NOT NULL DEFAULT '';")
+                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [nvarchar](250) NOT NULL DEFAULT '';")
                 End Select
 
                 Dim sqlceparams(0) As SqlCeParameter
@@ -844,18 +847,20 @@ Public Class datCabinets
                 Select Case Type
                     Case DataTypeFields.TEXT
                         ' SQL Server adds a NOT NULL column to a table that already has rows only
-                        ' if there is a default, so TEXT columns get '' and NUMERIC columns get 0
-                        ' for the existing rows. DATE columns are added here as nullable, with no
-                        ' named default constraint.
-                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [varchar](250) NOT NULL DEFAULT '';")
+                        ' if there is a default, so TEXT columns get '' and NUMERIC and INTEGER
+                        ' columns get 0 for the existing rows, each in a default constraint named
+                        ' DF_Folders plus the CabinetID, _IndexID and the IndexID, the name
+                        ' DeleteIndexFromFolders drops. DATE columns are added here as nullable,
+                        ' with no default constraint.
+                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [varchar](250) NOT NULL CONSTRAINT [DF_Folders" & CabinetID.ToString & "_IndexID" & IndexID.ToString & "] DEFAULT '';")
                     Case DataTypeFields.NUMERIC
-                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [numeric](18, 2) NOT NULL DEFAULT 0;")
+                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [numeric](18, 2) NOT NULL CONSTRAINT [DF_Folders" & CabinetID.ToString & "_IndexID" & IndexID.ToString & "] DEFAULT 0;")
                     Case DataTypeFields.INTEGER
-                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [int] NOT NULL;")
+                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [int] NOT NULL CONSTRAINT [DF_Folders" & CabinetID.ToString & "_IndexID" & IndexID.ToString & "] DEFAULT 0;")
                     Case DataTypeFields.DATE
                         sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [datetime];")
                     Case Else
-                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [varchar](250) NOT NULL DEFAULT '';")
+                        sb.Append("ALTER TABLE Folders" & CabinetID.ToString & " ADD IndexID" & IndexID.ToString & " [varchar](250) NOT NULL CONSTRAINT [DF_Folders" & CabinetID.ToString & "_IndexID" & IndexID.ToString & "] DEFAULT '';")
                 End Select
                 ' Appended to the same batch as the ALTER. For IndexID 5 on cabinet 7, it creates
                 ' IX_FoldersIdx5 on [dbo].[Folders7]([IndexID5]).

@@ -44,11 +44,12 @@ Public Class FoundationTests
     <Fact>
     Public Sub ContainersAreAddedAndEdited()
         Dim cabinets As New busCabinets
-        cabinets.AddContainer("Archive", "/tmp/archive")
+        Assert.Equal(1, cabinets.AddContainer("Archive", "/tmp/archive"))
         Dim dt As New DataTable
         cabinets.GetContainerList(dt)
         Dim row As DataRow = dt.Select("Name = 'Archive'").Single()
-        cabinets.EditContainer(CInt(row("ContainerID")), "Archive 2", ServerFixture.ContainerRoot)
+        Assert.Equal(1, cabinets.EditContainer(CInt(row("ContainerID")), "Archive 2", ServerFixture.ContainerRoot))
+        Assert.Equal(0, cabinets.EditContainer(-1, "Nowhere", ServerFixture.ContainerRoot))
         cabinets.GetContainerList(dt)
         Assert.Equal(ServerFixture.ContainerRoot, dt.Select("Name = 'Archive 2'").Single()("DirectoryPath"))
     End Sub
