@@ -14,15 +14,14 @@ Public Class datAccess
         Return CType(Activator.GetObject(GetType(dtAccessRemote), SharedItems.GetRemotingPath_AccessRemote), dtAccessRemote)
     End Function
 
-    ''' <summary>Values go over as text: booleans as 1/0 and dates in a form both databases read.</summary>
+    ''' <summary>Values go over with their own type, booleans as 1/0 and a missing value as a database null.</summary>
     Private Shared Function ToHashtable(ByVal Parameters As IEnumerable) As Hashtable
         If Parameters Is Nothing Then Return Nothing
         Dim ht As New Hashtable
         For Each p As Object In Parameters
             Dim v As Object = p.Value
             If TypeOf v Is Boolean Then v = If(CBool(v), 1, 0)
-            If TypeOf v Is Date Then v = CDate(v).ToString("yyyy-MM-dd HH:mm:ss")
-            If v Is Nothing OrElse v Is DBNull.Value Then v = String.Empty
+            If v Is Nothing Then v = DBNull.Value
             ht(p.ParameterName) = v
         Next
         Return ht

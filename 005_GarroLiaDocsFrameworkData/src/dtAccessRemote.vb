@@ -16,7 +16,7 @@ Public Class dtAccessRemote
             Dim d As DictionaryEntry
             Dim x As Integer = 0
             For Each d In ht
-                Dim parm As New SqlCeParameter(d.Key.ToString, d.Value.ToString)
+                Dim parm As New SqlCeParameter(d.Key.ToString, If(d.Value, DBNull.Value))
                 parmArray(x) = parm
                 x += 1
             Next
@@ -181,14 +181,15 @@ ByVal TimeoutSeconds As Integer) As Integer
 
     Public Function ExecSQLCEReturnDatatable(ByVal strSQLCmd As String, ByVal ParmArrayHashTable As Hashtable, ByVal TimeoutSeconds As Integer) As DataTable
         'Executs a sql command and returns a datatable
+        Dim sqlConn As SqlCeConnection = Nothing
         Try
             'build the parameter array from the hashtable
             Dim parmArray() As SqlCeParameter = BuildSqlCEParamArray(ParmArrayHashTable)
-            Dim sqlConn As New SqlCeConnection
+            sqlConn = New SqlCeConnection
 
             'ensure our conn ptr is set
             If String.IsNullOrEmpty(SharedItems.SQLConnectionString) Then
-                SharedItems.SQLConnectionString = "Data Source=Localhost\SQLExpress;Initial Catalog=GarroLia-Docs;Integrated Security=True"
+                SharedItems.SQLConnectionString = "Data Source=|DataDirectory|\GarroLiaDocsDatabase.sdf;Max Database Size = 4091"
             End If
             sqlConn.ConnectionString = SharedItems.SQLConnectionString
             sqlConn.Open()
@@ -216,6 +217,12 @@ ByVal TimeoutSeconds As Integer) As Integer
             Return dt
         Catch ex As Exception
             Throw New Exception(ex.Message)
+        Finally
+            If sqlConn IsNot Nothing Then
+                If sqlConn.State <> ConnectionState.Closed Then
+                    sqlConn.Close()
+                End If
+            End If
         End Try
     End Function
 
@@ -251,7 +258,7 @@ ByVal TimeoutSeconds As Integer) As Integer
             Dim d As DictionaryEntry
             Dim x As Integer = 0
             For Each d In ht
-                Dim parm As New SqlParameter(d.Key.ToString, d.Value.ToString)
+                Dim parm As New SqlParameter(d.Key.ToString, If(d.Value, DBNull.Value))
                 parmArray(x) = parm
                 x += 1
             Next

@@ -54,6 +54,22 @@ Public Class FoundationTests
         Assert.Equal(ServerFixture.ContainerRoot, dt.Select("Name = 'Archive 2'").Single()("DirectoryPath"))
     End Sub
 
+    ''' <summary>A null travels as a database null and a number as a number, whatever the server's culture.</summary>
+    <Fact>
+    Public Sub ParameterValuesReachTheDatabaseAsNullsAndWithTheirType()
+        Dim result As Integer
+        GarroLia.Docs.Framework.Data.datAccess.ExecSQLCE("SELECT CASE WHEN @v IS NULL THEN 1 ELSE 0 END", result, {New Data.SqlServerCe.SqlCeParameter("@v", DBNull.Value)})
+        Assert.Equal(1, result)
+        Dim culture As Globalization.CultureInfo = Globalization.CultureInfo.DefaultThreadCurrentCulture
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            GarroLia.Docs.Framework.Data.datAccess.ExecSQLCE("SELECT CAST(@v * 100 AS INT)", result, {New Data.SqlServerCe.SqlCeParameter("@v", 0.25)})
+        Finally
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = culture
+        End Try
+        Assert.Equal(25, result)
+    End Sub
+
     <Fact>
     Public Sub CabinetIsCreatedRenamedAndDeleted()
         Dim cabinets As New busCabinets
