@@ -94,7 +94,7 @@ Public Class datFolders
                         .Append(",[IndexID" & IndexInfo(i).IndexID.ToString & "]")
                     Next
                     .Append(") VALUES (")
-                    .Append(UserID.ToString & ",'" & CDate(Now()) & "',0,'" & CDate(Now()) & "',0")
+                    .Append(UserID.ToString & ",getdate(),0,getdate(),0")
                     For i = 0 To IndexInfo.Count - 1
                         If IndexInfo(i).IndexType = 2 Then
                             .Append("," & Convert.ToString(GetMaxIndexID(CabinetID, IndexInfo(i).IndexID) + 1) & "")
@@ -115,7 +115,7 @@ Public Class datFolders
                         .Append(",[IndexID" & IndexInfo(i).IndexID.ToString & "]")
                     Next
                     .Append(") VALUES (")
-                    .Append(UserID.ToString & ",'" & CDate(Now()) & "',0,'" & CDate(Now()) & "',0")
+                    .Append(UserID.ToString & ",getdate(),0,getdate(),0")
                     For i = 0 To IndexInfo.Count - 1
                         If IndexInfo(i).IndexType = 2 Then
                             .Append("," & Convert.ToString(GetMaxIndexID(CabinetID, IndexInfo(i).IndexID) + 1) & "")
@@ -257,7 +257,7 @@ Public Class datFolders
             Case SharedItems.DataConnectionType.SQLCE
                 With sql
                     .Append("UPDATE Folders" & CabinetID.ToString & " SET ")
-                    .Append("UpdatedBy=" & UserID.ToString & ",")
+                    .Append("UpdatedBy=" & UserID.ToString & ",UpdatedOn=getdate(),")
                     For i = 0 To IndexInfo.Count - 1
                         .Append("IndexID" & IndexInfo(i).IndexID.ToString & "='" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
                         If i <> IndexInfo.Count - 1 Then
@@ -274,7 +274,7 @@ Public Class datFolders
             Case SharedItems.DataConnectionType.SQLSERVER
                 With sql
                     .Append("UPDATE [Folders" & CabinetID.ToString & "] SET ")
-                    .Append("[UpdatedBy]=" & UserID.ToString & ",")
+                    .Append("[UpdatedBy]=" & UserID.ToString & ",[UpdatedOn]=getdate(),")
                     For i = 0 To IndexInfo.Count - 1
                         .Append("[IndexID" & IndexInfo(i).IndexID.ToString & "]='" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
                         If i <> IndexInfo.Count - 1 Then
