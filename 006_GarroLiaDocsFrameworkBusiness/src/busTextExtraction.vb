@@ -154,14 +154,18 @@ Public Class busTextExtraction
         If Not File.Exists(fileName) Then Throw New ArgumentException("File '" & fileName & "' is not found")
 
         Dim resultText As String = ""
+        Dim pdfDocument As PDDocument = Nothing
 
         Try
-            Dim pdfDocument As PDDocument = PDDocument.load(fileName)
+            pdfDocument = PDDocument.load(fileName)
             ' PDFTextStripper walks the loaded PDDocument and returns its text as one string.
             resultText = New PDFTextStripper().getText(pdfDocument)
 
         Catch ex As Exception
             Throw New Exception("Error during text extraction from  Pdf-file: " & fileName & Environment.NewLine & ex.Message)
+
+        Finally
+            If pdfDocument IsNot Nothing Then pdfDocument.close()
 
         End Try
 
@@ -275,30 +279,32 @@ Public Class busTextExtraction
     ' You must have a tiff image with one page and this page must contain only text!
     Private Function OCRTIFFImage(ByVal PathToImage As String) As List(Of String)
         ' Create tesseract-component
-        Dim tiffFile As New TiffFile(PathToImage)
+        Using tiffFile As New TiffFile(PathToImage)
 
-        ' One Tesseract engine is reused for every page; Init is called again on each pass of the
-        ' loop.
-        Dim ocr As New Tesseract()
-        Dim results As New List(Of String)()
+            ' One Tesseract engine is reused for every page; Init is called again on each pass of the
+            ' loop.
+            Using ocr As New Tesseract()
+                Dim results As New List(Of String)()
 
-        ' Every page of the TIFF is read, not just the first. Words from page 0 come before words
-        ' from page 1 in the returned list.
-        For pageIndex As Integer = 0 To tiffFile.Pages.Count - 1
-            ' The engine is set up for "ENG" each time before DoOCR.
-            ocr.Init("ENG", False)
-            Dim list As List(Of Word) = ocr.DoOCR(tiffFile.Pages(pageIndex).GetImage, System.Drawing.Rectangle.Empty)
-            ' Get OCR results
-            For Each ocrWord As Word In list
-                ' Only the text of each recognised Word is kept; the rest of the Word object is
-                ' discarded.
-                results.Add(ocrWord.Text)
-            Next
+                ' Every page of the TIFF is read, not just the first. Words from page 0 come before words
+                ' from page 1 in the returned list.
+                For pageIndex As Integer = 0 To tiffFile.Pages.Count - 1
+                    ' The engine is set up for "ENG" each time before DoOCR.
+                    ocr.Init("ENG", False)
+                    Dim list As List(Of Word) = ocr.DoOCR(tiffFile.Pages(pageIndex).GetImage, System.Drawing.Rectangle.Empty)
+                    ' Get OCR results
+                    For Each ocrWord As Word In list
+                        ' Only the text of each recognised Word is kept; the rest of the Word object is
+                        ' discarded.
+                        results.Add(ocrWord.Text)
+                    Next
 
-        Next
+                Next
 
 
-        Return results
+                Return results
+            End Using
+        End Using
 
     End Function
 
@@ -306,22 +312,24 @@ Public Class busTextExtraction
     ' You must have a Bitmap image with one page and this page must contain only text!
     Private Function OCROther(ByVal PathToImage As String) As List(Of String)
         ' Create tesseract-component
-        Dim img As New System.Drawing.Bitmap(PathToImage)
-        ' A new engine is created and set up for "ENG" on every call.
-        Dim ocr As New Tesseract()
-        ocr.Init("ENG", False)
+        Using img As New System.Drawing.Bitmap(PathToImage)
+            ' A new engine is created and set up for "ENG" on every call.
+            Using ocr As New Tesseract()
+                ocr.Init("ENG", False)
 
-        ' The whole bitmap is passed in one call, so multi-frame images give the words of the
-        ' frame Bitmap exposes by default.
-        Dim list As List(Of Word) = ocr.DoOCR(img, System.Drawing.Rectangle.Empty)
+                ' The whole bitmap is passed in one call, so multi-frame images give the words of the
+                ' frame Bitmap exposes by default.
+                Dim list As List(Of Word) = ocr.DoOCR(img, System.Drawing.Rectangle.Empty)
 
-        ' Get OCR results
-        Dim results As New List(Of String)()
-        For Each ocrWord As Word In list
-            results.Add(ocrWord.Text)
-        Next
+                ' Get OCR results
+                Dim results As New List(Of String)()
+                For Each ocrWord As Word In list
+                    results.Add(ocrWord.Text)
+                Next
 
-        Return results
+                Return results
+            End Using
+        End Using
 
     End Function
 
@@ -370,49 +378,51 @@ Public Class busTextExtraction
         ' The archive is opened by path; entries are compared by name, so no ZIP folder structure
         ' is assumed.
         Dim zip As ICSharpCode.SharpZipLib.Zip.ZipFile = New ICSharpCode.SharpZipLib.Zip.ZipFile(docxFile)
-        ' Iterates through each item in the archive
-        For Each zipItem As ZipEntry In zip
-            ' If its Content Types, load the XmlDocument
-            ' Content Types always locates at root of the archive
-            If String.Compare(zipItem.Name, "[Content_Types].xml", True) = 0 Then
+        Try
+            ' Iterates through each item in the archive
+            For Each zipItem As ZipEntry In zip
+                ' If its Content Types, load the XmlDocument
+                ' Content Types always locates at root of the archive
+                If String.Compare(zipItem.Name, "[Content_Types].xml", True) = 0 Then
 
-                Dim zipStream As Stream = zip.GetInputStream(zipItem)
+                    Dim zipStream As Stream = zip.GetInputStream(zipItem)
 
-                ' Load XmlDocument
-                Dim xdocument As XmlDocument = New XmlDocument()
-                ' With no resolver, loading never fetches DTDs or external entities referenced by
-                ' the XML.
-                xdocument.XmlResolver = Nothing
-                ' Whitespace is kept as written. It matters more in ReadDocumentXml, where text
-                ' runs are read.
-                xdocument.PreserveWhitespace = True
-                xdocument.Load(zipStream)
-                zipStream.Close()
+                    ' Load XmlDocument
+                    Dim xdocument As XmlDocument = New XmlDocument()
+                    ' With no resolver, loading never fetches DTDs or external entities referenced by
+                    ' the XML.
+                    xdocument.XmlResolver = Nothing
+                    ' Whitespace is kept as written. It matters more in ReadDocumentXml, where text
+                    ' runs are read.
+                    xdocument.PreserveWhitespace = True
+                    xdocument.Load(zipStream)
+                    zipStream.Close()
 
-                ' Namespace manager is necessary to do XPath queries on the document
-                Dim xnm As XmlNamespaceManager = New XmlNamespaceManager(xdocument.NameTable)
-                ' Add the namespace used in [Content_Types].xml to the XmlNamespaceManager
-                xnm.AddNamespace("t", ContentTypeNamespace)
+                    ' Namespace manager is necessary to do XPath queries on the document
+                    Dim xnm As XmlNamespaceManager = New XmlNamespaceManager(xdocument.NameTable)
+                    ' Add the namespace used in [Content_Types].xml to the XmlNamespaceManager
+                    xnm.AddNamespace("t", ContentTypeNamespace)
 
-                ' Search for document.xml node
-                Dim documentNode As XmlNode = xdocument.DocumentElement.SelectSingleNode(DocumentXmlXPath, xnm)
-                ' Node is null if it is not found
-                If documentNode Is Nothing Then
-                    ' A content-types file without the main-document Override ends the search, and
-                    ' the method returns Nothing.
-                    Exit For
+                    ' Search for document.xml node
+                    Dim documentNode As XmlNode = xdocument.DocumentElement.SelectSingleNode(DocumentXmlXPath, xnm)
+                    ' Node is null if it is not found
+                    If documentNode Is Nothing Then
+                        ' A content-types file without the main-document Override ends the search, and
+                        ' the method returns Nothing.
+                        Exit For
+                    End If
+
+                    Dim docLocation As String = DirectCast(documentNode, XmlElement).GetAttribute("PartName")
+
+                    ' PartName is absolute inside the package, such as "/word/document.xml"; ZIP entry
+                    ' names have no leading slash, so trimming gives "word/document.xml" for the match
+                    ' in ReadDocumentXml.
+                    Return docLocation.TrimStart("/"c)
                 End If
-
-                Dim docLocation As String = DirectCast(documentNode, XmlElement).GetAttribute("PartName")
-
-                ' PartName is absolute inside the package, such as "/word/document.xml"; ZIP entry
-                ' names have no leading slash, so trimming gives "word/document.xml" for the match
-                ' in ReadDocumentXml.
-                Return docLocation.TrimStart("/"c)
-            End If
-        Next
-
-        zip.Close()
+            Next
+        Finally
+            zip.Close()
+        End Try
         Return Nothing
     End Function
 
@@ -427,45 +437,47 @@ Public Class busTextExtraction
 
         Dim zip As ICSharpCode.SharpZipLib.Zip.ZipFile = New ICSharpCode.SharpZipLib.Zip.ZipFile(docxFile)
 
-        ' Iterates through each item in the archive
-        For Each zipItem As ZipEntry In zip
-            ' The case-insensitive match against the name from FindDocumentXmlLocation picks the
-            ' main document part.
-            If String.Compare(zipItem.Name, docxFileLocation, True) = 0 Then
+        Try
+            ' Iterates through each item in the archive
+            For Each zipItem As ZipEntry In zip
+                ' The case-insensitive match against the name from FindDocumentXmlLocation picks the
+                ' main document part.
+                If String.Compare(zipItem.Name, docxFileLocation, True) = 0 Then
 
-                Dim zipStream As Stream = zip.GetInputStream(zipItem)
+                    Dim zipStream As Stream = zip.GetInputStream(zipItem)
 
-                ' Load XmlDocument
-                Dim xdocument As XmlDocument = New XmlDocument
-                xdocument.XmlResolver = Nothing
-                ' Whitespace inside w:t elements must survive loading; ReadNode then decides which
-                ' trailing spaces to keep.
-                xdocument.PreserveWhitespace = True
-                xdocument.Load(zipStream)
-                zipStream.Close()
+                    ' Load XmlDocument
+                    Dim xdocument As XmlDocument = New XmlDocument
+                    xdocument.XmlResolver = Nothing
+                    ' Whitespace inside w:t elements must survive loading; ReadNode then decides which
+                    ' trailing spaces to keep.
+                    xdocument.PreserveWhitespace = True
+                    xdocument.Load(zipStream)
+                    zipStream.Close()
 
-                ' Namespace manager is necessary to do XPath querries on the document
-                Dim xnm As XmlNamespaceManager = New XmlNamespaceManager(xdocument.NameTable)
-                ' Add the namespace used in document.xml to the XmlNamespaceManager
-                xnm.AddNamespace("w", WordprocessingMlNamespace)
+                    ' Namespace manager is necessary to do XPath querries on the document
+                    Dim xnm As XmlNamespaceManager = New XmlNamespaceManager(xdocument.NameTable)
+                    ' Add the namespace used in document.xml to the XmlNamespaceManager
+                    xnm.AddNamespace("w", WordprocessingMlNamespace)
 
-                ' Get the document's body
-                Dim documentNode As XmlNode = xdocument.DocumentElement.SelectSingleNode(BodyXPath, xnm)
+                    ' Get the document's body
+                    Dim documentNode As XmlNode = xdocument.DocumentElement.SelectSingleNode(BodyXPath, xnm)
 
-                ' A document.xml with no w:body yields String.Empty, not an error.
-                If documentNode Is Nothing Then
-                    Return String.Empty
+                    ' A document.xml with no w:body yields String.Empty, not an error.
+                    If documentNode Is Nothing Then
+                        Return String.Empty
+                    End If
+
+                    ' Read each node in body and find matching text
+                    strOut.Append(ReadNode(documentNode))
+                    ' Only the first matching entry is read.
+                    Exit For
+
                 End If
-
-                ' Read each node in body and find matching text
-                strOut.Append(ReadNode(documentNode))
-                ' Only the first matching entry is read.
-                Exit For
-
-            End If
-        Next
-
-        zip.Close()
+            Next
+        Finally
+            zip.Close()
+        End Try
 
         Return strOut.ToString()
 

@@ -17,6 +17,10 @@ Namespace Global.org.pdfbox.pdmodel
             Return New PDDocument(PdfDocument.Open(File.ReadAllBytes(fileName)))
         End Function
 
+        Public Sub close()
+            Document.Dispose()
+        End Sub
+
     End Class
 
 End Namespace

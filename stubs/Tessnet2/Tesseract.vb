@@ -10,6 +10,7 @@ Imports System.Text
 Namespace Global.tessnet2
 
     Public Class Tesseract
+        Implements IDisposable
 
         Private language As String = "eng"
         Private numericMode As Boolean
@@ -56,6 +57,10 @@ Namespace Global.tessnet2
                 If IO.File.Exists(file) Then IO.File.Delete(file)
             End Try
         End Function
+
+        ' The engine runs as a program per call, so there is nothing held to release.
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
 
     End Class
 

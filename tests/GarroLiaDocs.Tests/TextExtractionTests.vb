@@ -75,6 +75,8 @@ Public Class TextExtractionTests
         Dim transfer As busDocumentTransfer = CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
         Dim found As String = String.Join(" ", transfer.GetTextFromFile(name).Split(New Char() {" "c, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries))
         Assert.Equal(Words, found)
+        ' Extraction leaves the file free: it opens for writing with no sharing.
+        File.Open(name, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
     End Sub
 
 End Class
