@@ -241,6 +241,7 @@ Public Class busDocuments
         fs.Write(FileByteArray, 0, BytesRead)
         fs.Flush()
         fs.Close()
+        Return True
     End Function
 
     Public Event FileTransport(ByVal text As String)
@@ -576,23 +577,27 @@ Public Class busDocuments
             ' save file in chunks 
             Dim strGuid As String = System.Guid.NewGuid().ToString().Trim()
             Dim sourceFI As New IO.FileStream(PathToDocument.FullName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
-            Dim arrFileByteArray(SharedItems.ChunkSize) As Byte
-            Dim NumberOfBytesRead As Integer = sourceFI.Read(arrFileByteArray, 0, SharedItems.ChunkSize)
+            Try
+                Dim arrFileByteArray(SharedItems.ChunkSize) As Byte
+                Dim NumberOfBytesRead As Integer = sourceFI.Read(arrFileByteArray, 0, SharedItems.ChunkSize)
 
-            Dim x2TotalBytesSaved As Double = NumberOfBytesRead
+                Dim x2TotalBytesSaved As Double = NumberOfBytesRead
 
-            While NumberOfBytesRead > 0
-                cs1.SaveEotFile(strGuid, arrFileByteArray, NumberOfBytesRead)
-                NumberOfBytesRead = sourceFI.Read(arrFileByteArray, 0, SharedItems.ChunkSize)
+                While NumberOfBytesRead > 0
+                    cs1.SaveEotFile(strGuid, arrFileByteArray, NumberOfBytesRead)
+                    NumberOfBytesRead = sourceFI.Read(arrFileByteArray, 0, SharedItems.ChunkSize)
 
-                x2TotalBytesSaved = x2TotalBytesSaved + NumberOfBytesRead
-            End While
+                    x2TotalBytesSaved = x2TotalBytesSaved + NumberOfBytesRead
+                End While
 
-            sourceFI.Flush()
-            sourceFI.Close()
-            sourceFI = Nothing
+            Finally
+                sourceFI.Flush()
+                sourceFI.Close()
+                sourceFI = Nothing
+            End Try
 
             Dim MoveCompleat As Boolean = cs1.MoveFinishedChunkedEotFile(strGuid, FullFileNameForContainter, strMD5Hash)
+            If Not MoveCompleat Then Throw New Exception("The document could not be saved in the cabinet's container.")
 
             If DeleteSourceDocument Then
                 My.Computer.FileSystem.DeleteFile(PathToDocument.FullName)
@@ -605,6 +610,7 @@ Public Class busDocuments
 
             'push file to cabinet's container
             Dim NumberOfBytesSaved As Integer = cs1.SaveEotFile(FullFileNameForContainter, strMD5Hash, arrFileByteArray)
+            If NumberOfBytesSaved = 0 Then Throw New Exception("The document could not be saved in the cabinet's container.")
 
             If DeleteSourceDocument Then
                 My.Computer.FileSystem.DeleteFile(PathToDocument.FullName)
@@ -612,6 +618,7 @@ Public Class busDocuments
 
         End If
 
+        Return True
     End Function
 
 #Region " Copy and Move "
@@ -738,6 +745,9 @@ Public Class busDocuments
             Try
                 cs1.CopyDocument(strFullFileNameInContainter, strFullFileNameInContainter2)
             Catch ex As Exception
+                'no file behind the copy's record, so the record goes too
+                Call New datDocuments().DeleteDocument(DestDocID)
+                Throw
             End Try
         End If
 

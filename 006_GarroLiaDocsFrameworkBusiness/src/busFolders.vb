@@ -35,6 +35,7 @@ Public Class busFolders
             Dim ba As New busAudit
             ba.AuditItem(CabinetID, folderid, 0, Core.CommomStructures.AuditItem.Folder, Core.CommomStructures.AuditAction.Create)
         Catch ex As Exception
+            Throw
         End Try
         Return folderid
     End Function

@@ -136,6 +136,17 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
+    Public Sub CopyIntoAFolderWhoseFolderOnDiskIsGoneFailsAndLeavesNoRecord()
+        Dim cab As Integer = TestData.NewCabinet("CopyFails")
+        Dim source As Integer = FolderTests.NewFolder(cab, "From")
+        Dim target As Integer = FolderTests.NewFolder(cab, "To")
+        Dim id As Integer = Import(cab, source, 30)
+        Directory.Delete(FolderTests.FolderOnDisk(cab, target))
+        Assert.ThrowsAny(Of Exception)(Function() New busDocuments().CopyDocument(Doc(id), cab, target, 0))
+        Assert.Empty(Records(cab, target, 0))
+    End Sub
+
+    <Fact>
     Public Sub DocumentIsMovedToAnotherFolder()
         Dim cab As Integer = TestData.NewCabinet("Move")
         Dim source As Integer = FolderTests.NewFolder(cab, "From")

@@ -51,6 +51,16 @@ Public Class FolderTests
     End Sub
 
     <Fact>
+    Public Sub FolderWhoseFolderOnDiskCannotBeMadeIsReportedAsFailed()
+        Dim cab As Integer = TestData.NewCabinet("Blocked")
+        ' A file stands where the cabinet's folders go on disk, as when its storage is not there.
+        Dim cabinetDir As String = Path.GetDirectoryName(FolderOnDisk(cab, 1))
+        Directory.CreateDirectory(Path.GetDirectoryName(cabinetDir))
+        File.WriteAllText(cabinetDir, "")
+        Assert.ThrowsAny(Of Exception)(Function() NewFolder(cab, "Nowhere"))
+    End Sub
+
+    <Fact>
     Public Sub FolderWithABlankDateIsListed()
         Dim cab As Integer = TestData.NewCabinet("Undated")
         NewFolder(cab, "Nobody", "")
