@@ -46,7 +46,7 @@ Public Class busOther
             Return (Math.Round(FileSize / 1024, 2)).ToString & " KB"
         End If
         If FileSize >= 1048576 Then
-            Return (Math.Round(FileSize / 1024000, 2)).ToString & " MB"
+            Return (Math.Round(FileSize / 1048576, 2)).ToString & " MB"
         End If
         Return ""
     End Function
@@ -67,7 +67,7 @@ Public Class busOther
             Dim _hash() As Byte = _csp.Hash
             Dim _sb As New Text.StringBuilder
             For Each _byte As Byte In _hash
-                _sb.Append(String.Format("{0:X1}", _byte))
+                _sb.Append(String.Format("{0:X2}", _byte))
             Next
             Return _sb.ToString()
         Catch ex As Exception
@@ -92,6 +92,7 @@ Public Class busOther
         oFileStream.Write(FileByteArray, 0, FileLenght)
         oFileStream.Flush()
         oFileStream.Close()
+        result = True
         Return result
     End Function
 
@@ -228,25 +229,25 @@ Public Class busOther
         'Add BrowserFlags to the registry of  MS office 2003, 2007 and 2010
         'Set value to 80000000 to disable opening the file in a new window
         'Set value to 80000024 to enable opening the file in a new window in specific cases
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Word.Document.8", "BrowserFlags", "80000024")
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Word.RTF.8", "BrowserFlags", "80000024")
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Word.Document.12", "BrowserFlags", "80000024")
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Word.DocumentMacroEnabled.12", "BrowserFlags", "80000024")
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Word.Document.8", "BrowserFlags", &H80000024, RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Word.RTF.8", "BrowserFlags", &H80000024, RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Word.Document.12", "BrowserFlags", &H80000024, RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Word.DocumentMacroEnabled.12", "BrowserFlags", &H80000024, RegistryValueKind.DWord)
 
         ' Set to 0x80000A00
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Excel.Sheet.8", "BrowserFlags", "80000A00")
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Excel.Sheet.12", "BrowserFlags", "80000A00")
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Excel.SheetMacroEnabled.12", "BrowserFlags", "80000A00")
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Excel.SheetBinaryMacroEnabled.12", "BrowserFlags", "80000A00")
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Excel.Sheet.8", "BrowserFlags", &H80000A00, RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Excel.Sheet.12", "BrowserFlags", &H80000A00, RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Excel.SheetMacroEnabled.12", "BrowserFlags", &H80000A00, RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\Excel.SheetBinaryMacroEnabled.12", "BrowserFlags", &H80000A00, RegistryValueKind.DWord)
 
         'Set to 0x800000A0
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.Show.8", "BrowserFlags", "800000A0")
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.Show.12", "BrowserFlags", "800000A0")
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.ShowMacroEnabled.12", "BrowserFlags", "800000A0")
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.Show.8", "BrowserFlags", &H800000A0, RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.Show.12", "BrowserFlags", &H800000A0, RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.ShowMacroEnabled.12", "BrowserFlags", &H800000A0, RegistryValueKind.DWord)
         'Not sure if slideshow is different from show
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.SlideShow.8", "BrowserFlags", "800000A0")
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.SlideShow.12", "BrowserFlags", "800000A0")
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.SlideShowMacroEnabled.12", "BrowserFlags", "800000A0")
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.SlideShow.8", "BrowserFlags", &H800000A0, RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.SlideShow.12", "BrowserFlags", &H800000A0, RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\PowerPoint.SlideShowMacroEnabled.12", "BrowserFlags", &H800000A0, RegistryValueKind.DWord)
     End Sub
 
     Public Sub SaveEncrptedFile(ByVal Name As String, ByVal MaxAllowedUsers As Integer, ByVal DateExpires As Date)

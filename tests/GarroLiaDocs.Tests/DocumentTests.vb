@@ -159,4 +159,25 @@ Public Class DocumentTests
         Assert.Equal(Bytes(50), File.ReadAllBytes(Stored(cab, target, moved)))
     End Sub
 
+    <Fact>
+    Public Sub UploadHelpersWriteAFileAndHashItWithTwoDigitsAByte()
+        Dim name As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".txt")
+        Dim other As New busOther
+        Assert.True(other.ConvertByteArrayToFile(name, System.Text.Encoding.ASCII.GetBytes("abc")))
+        ' The MD5 of "abc" holds the byte 01, which gives "01" like any other byte.
+        Assert.Equal("900150983CD24FB0D6963F7D28E17F72", other.GetMD5Hash(name))
+        File.Delete(name)
+    End Sub
+
+    <Fact>
+    Public Sub OfficeBrowserFlagsAreWrittenAsNumbers()
+        ' Mono keeps the machine's registry in a folder; this run keeps it beside its data.
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(ServerFixture.DataFolder, "registry"))
+        Call New busOther().MakeOfficeOpenInsideBrowser()
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Classes\Excel.Sheet.8")
+            Assert.Equal(Microsoft.Win32.RegistryValueKind.DWord, key.GetValueKind("BrowserFlags"))
+            Assert.Equal(&H80000A00, key.GetValue("BrowserFlags"))
+        End Using
+    End Sub
+
 End Class
