@@ -132,11 +132,9 @@ Partial Public Class Form1
                 'sowe gotta" save as" filepath.trim
                 'if the filename is passed in with media chars and all
                 'use this to save
-                If ImageViewer1.Images.Count = 1 Then
-                    ' With a single page the application ends right after Save returns. With more
-                    ' pages, ending is left to ImageSaved1 when progress reaches 100.
-                    Application.Exit()
-                End If
+                ' The application ends only once Save has returned, that is after every page is
+                ' written.
+                Application.Exit()
             Else
                 'no open file
                 SaveImageAlreadyWorking = True
@@ -151,18 +149,11 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Progress handler for saves started by NewExit and SaveImage. Each report updates the status
-    ''' bar, e.g. "Saving images: 40%". At 100 the viewer is emptied and disposed. Then the temp
-    ''' file in tmpf overwrites FilePath, the temp file is deleted and the application ends.
+    ''' bar, e.g. "Saving images: 40%". The report at 100 comes while Save is still running, so
+    ''' the file is copied and the application ended by the callers, after Save returns.
     ''' </summary>
     Private Sub ImageSaved1(ByVal sender As Object, ByVal e As Vintasoft.Imaging.ImageSavedEventArgs)
         lblStatus.Caption = String.Format("Saving images: {0}%", e.Progress.ToString())
-        If e.Progress = 100 Then
-            ImageViewer1.Images.Clear()
-            ImageViewer1.Dispose()
-            My.Computer.FileSystem.CopyFile(tmpf, FilePath, True)
-            My.Computer.FileSystem.DeleteFile(tmpf)
-            Application.Exit()
-        End If
     End Sub
 
 
@@ -760,9 +751,9 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Does nothing to the file when no page changed and simply ends the application. Otherwise all
-    ''' pages are saved to a new temp file, which then replaces FilePath. A single page is copied
-    ''' here; for more pages ImageSaved1 does the copy at 100%. On any error the message is shown
-    ''' and the application still ends.
+    ''' pages are saved to a new temp file with FilePath's extension, so the encoder is the one for
+    ''' FilePath, and once Save returns the temp file replaces FilePath. On any error the message is
+    ''' shown and the application still ends.
     ''' </summary>
     Private Sub NewExit()
         Try
@@ -775,19 +766,16 @@ Partial Public Class Form1
 
             SaveImageAlreadyWorking = True
 
-            ' The progress handler is attached before Save, so ImageSaved1 can finish the copy and
-            ' exit.
+            ' The progress handler is attached before Save, so ImageSaved1 shows the progress.
             AddHandler ImageViewer1.Images.ImageSaved, AddressOf ImageSaved1
-            tmpf = My.Computer.FileSystem.GetTempFileName
+            tmpf = Path.Combine(Path.GetTempPath, Path.GetRandomFileName & Path.GetExtension(FilePath))
             ImageViewer1.Images.Save(tmpf)
 
-            If ImageViewer1.Images.Count = 1 Then
-                ImageViewer1.Images.Clear()
-                ImageViewer1.Dispose()
-                My.Computer.FileSystem.CopyFile(tmpf, FilePath, True)
-                My.Computer.FileSystem.DeleteFile(tmpf)
-                Application.Exit()
-            End If
+            ImageViewer1.Images.Clear()
+            ImageViewer1.Dispose()
+            My.Computer.FileSystem.CopyFile(tmpf, FilePath, True)
+            My.Computer.FileSystem.DeleteFile(tmpf)
+            Application.Exit()
 
 
         Catch ex As Exception
@@ -798,7 +786,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The temp file path shared by NewExit and ImageSaved1.
+    ''' The temp file NewExit saves the pages to before it replaces FilePath.
     ''' </summary>
     Private tmpf As String
     ''' <summary>
@@ -903,14 +891,14 @@ Partial Public Class Form1
 
                 ' The file must keep at least one page. Example: with three pages all selected,
                 ' two are removed, then this throws and the message is shown. Pages removed before
-                ' the throw stay removed.
+                ' the throw stay removed and count as a change, so exit saves them.
                 If ThumbnailViewer1.Images.Count = 1 Then
                     Throw New Exception("At least one page must remain in the image tif.")
                 End If
 
                 ThumbnailViewer1.Images.RemoveAt(ThumbnailViewer1.SelectedIndices.Item(i))
+                AreImagesDirty = True
             Next
-            AreImagesDirty = True
         Catch ex As Exception
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, GarroLia.Docs.Framework.Core.SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
