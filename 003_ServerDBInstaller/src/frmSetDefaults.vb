@@ -41,6 +41,13 @@ Public Class frmSetDefaults
         Dim Password As String
     End Structure
 
+    ''' <summary>
+    ''' Set by Finish once the users and the container are created, so Finish pressed again after a
+    ''' later step failed does not create them a second time.
+    ''' </summary>
+    Private UsersCreated As Boolean
+    Private ContainerCreated As Boolean
+
 #Region " SetWinodwPos Function Overide "
 
     'Place window....above all non-topmost windows (i.e. on top of all 
@@ -188,8 +195,9 @@ Public Class frmSetDefaults
             Application.DoEvents()
             ' Sleep(0) only gives up the rest of the thread's time slice; it adds no real delay.
             Threading.Thread.Sleep(0)
-            ' A failed start, such as the service already running or not installed, is swallowed,
-            ' and the wizard goes on to the next steps regardless.
+            ' A failed start, such as the service already running or not installed, or a start
+            ' that does not reach Running in time, is swallowed, and the wizard goes on to the
+            ' next steps regardless.
             WinServiceAction(EnumAction.StartService, "GarroLia-Server")
         Catch ex As Exception
 
@@ -229,9 +237,11 @@ Public Class frmSetDefaults
 
         'Save config backup
         Dim configbackup As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "GarroLia.Docs.Server.exe.config.BackupOriginal")
-        ' Overwrite is True, so a second run replaces the earlier backup with the file as it
-        ' stands then. That may already be the edited version.
-        My.Computer.FileSystem.CopyFile(ConnectLocation, configbackup, True)
+        ' Only the first run takes the backup; a later run would copy the already edited file
+        ' over the original.
+        If Not My.Computer.FileSystem.FileExists(configbackup) Then
+            My.Computer.FileSystem.CopyFile(ConnectLocation, configbackup, True)
+        End If
         ' False means the file is overwritten, not appended to.
         My.Computer.FileSystem.WriteAllText(ConnectLocation, ParserText, False)
     End Sub
@@ -246,32 +256,35 @@ Public Class frmSetDefaults
         ' 55-second limit for each WaitForStatus call. If the status is not reached in time,
         ' WaitForStatus throws System.ServiceProcess.TimeoutException.
         Dim SvcTimeSpan As New System.TimeSpan(0, 0, 55)
-        Dim sc As New ServiceController
-        ' Always targets a service on this computer, looked up by its machine name.
-        sc.MachineName = My.Computer.Name
-        sc.ServiceName = ServiceName
-        Select Case Action
-            Case EnumAction.StartService
-                ' Start returns once the request is sent, without waiting for Running. It throws
-                ' InvalidOperationException if the service cannot be found or is already running.
-                sc.Start()
-            Case EnumAction.StopService
-                ' Stop is only requested when the service is not already stopped, but the wait
-                ' runs in both cases, so an already-stopped service returns at once.
-                If sc.Status <> ServiceControllerStatus.Stopped Then
-                    sc.Stop()
-                End If
-                sc.WaitForStatus(ServiceControllerStatus.Stopped, SvcTimeSpan)
-            Case EnumAction.RestartService
-                ' Restart stops only a Running service. A service in any other state, for example
-                ' Paused, goes straight to Start.
-                If sc.Status = ServiceControllerStatus.Running Then
-                    sc.Stop()
+        Using sc As New ServiceController
+            ' Always targets a service on this computer, looked up by its machine name.
+            sc.MachineName = My.Computer.Name
+            sc.ServiceName = ServiceName
+            Select Case Action
+                Case EnumAction.StartService
+                    ' Start returns once the request is sent; the later steps need the server, so
+                    ' the wait for Running follows. Start throws InvalidOperationException if the
+                    ' service cannot be found or is already running.
+                    sc.Start()
+                    sc.WaitForStatus(ServiceControllerStatus.Running, SvcTimeSpan)
+                Case EnumAction.StopService
+                    ' Stop is only requested when the service is not already stopped, but the wait
+                    ' runs in both cases, so an already-stopped service returns at once.
+                    If sc.Status <> ServiceControllerStatus.Stopped Then
+                        sc.Stop()
+                    End If
                     sc.WaitForStatus(ServiceControllerStatus.Stopped, SvcTimeSpan)
-                End If
-                ' As with StartService, nothing waits for the Running state after this.
-                sc.Start()
-        End Select
+                Case EnumAction.RestartService
+                    ' Restart stops only a Running service. A service in any other state, for example
+                    ' Paused, goes straight to Start.
+                    If sc.Status = ServiceControllerStatus.Running Then
+                        sc.Stop()
+                        sc.WaitForStatus(ServiceControllerStatus.Stopped, SvcTimeSpan)
+                    End If
+                    ' Unlike StartService, nothing waits for the Running state after this.
+                    sc.Start()
+            End Select
+        End Using
     End Sub
 
     ''' <summary>
@@ -306,17 +319,21 @@ Public Class frmSetDefaults
             Application.DoEvents()
             Threading.Thread.Sleep(100)
             ''Create all of the users.
-            CreateDefaultUsers()
+            If UsersCreated = False Then CreateDefaultUsers()
+            UsersCreated = True
             ''Create the default container.
-            CreateDefaultContainer()
+            If ContainerCreated = False Then CreateDefaultContainer()
+            ContainerCreated = True
 
             ' Each checked cabinet is built on its own, in this fixed order. If one throws, the
-            ' ones after it are skipped, but cabinets already built stay.
+            ' ones after it are skipped, but cabinets already built stay. Each built cabinet's box
+            ' is unchecked, so Finish pressed again builds only the rest.
             If chkHealthCare.Checked = True Then
                 lblStatus.Text = "Status: Building ""Health Care"" Cabinet."
                 Application.DoEvents()
                 Threading.Thread.Sleep(100)
                 CreateHealthCareCabinet()
+                chkHealthCare.Checked = False
             End If
 
             If chkHomeHealth.Checked = True Then
@@ -324,6 +341,7 @@ Public Class frmSetDefaults
                 Application.DoEvents()
                 Threading.Thread.Sleep(100)
                 CreateHomeHealthCabinet()
+                chkHomeHealth.Checked = False
             End If
 
             If chkCPA.Checked = True Then
@@ -331,6 +349,7 @@ Public Class frmSetDefaults
                 Application.DoEvents()
                 Threading.Thread.Sleep(100)
                 CreateCPACabinet()
+                chkCPA.Checked = False
             End If
 
             If chkFinancialAdvisor.Checked = True Then
@@ -338,6 +357,7 @@ Public Class frmSetDefaults
                 Application.DoEvents()
                 Threading.Thread.Sleep(100)
                 CreateFinancialAdvisorCabinet()
+                chkFinancialAdvisor.Checked = False
             End If
 
             If chkContractor.Checked = True Then
@@ -345,6 +365,7 @@ Public Class frmSetDefaults
                 Application.DoEvents()
                 Threading.Thread.Sleep(100)
                 CreateContractorCabinet()
+                chkContractor.Checked = False
             End If
 
             If chkInsurance.Checked = True Then
@@ -352,6 +373,7 @@ Public Class frmSetDefaults
                 Application.DoEvents()
                 Threading.Thread.Sleep(100)
                 CreateInsuranceCabinet()
+                chkInsurance.Checked = False
             End If
 
             If chkHumanResources.Checked = True Then
@@ -359,6 +381,7 @@ Public Class frmSetDefaults
                 Application.DoEvents()
                 Threading.Thread.Sleep(100)
                 CreateHumanResourcesCabinet()
+                chkHumanResources.Checked = False
             End If
 
             ' Reached only when every step succeeded. Setting DialogResult on a form shown as a
@@ -384,8 +407,8 @@ Public Class frmSetDefaults
             MessageBox.Show("Exception" & vbNewLine & ex.Message)
         Finally
             ' Runs on success as well as failure, so the buttons come back on. Pressing Finish
-            ' again reruns every step from the start, including users, container and cabinets
-            ' already created.
+            ' again reruns the service start and the steps not yet done; users, container and
+            ' cabinets already created are not created again.
             Cursor = Cursors.Default
             btnFinish.Enabled = True
             btnBackFinish.Enabled = True

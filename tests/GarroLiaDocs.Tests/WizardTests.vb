@@ -170,6 +170,36 @@ Public Class WizardTests
     End Sub
 
     <Fact>
+    Public Sub FinishAgainAfterAFailedCabinetBuildsOnlyWhatIsLeft()
+        ' The wizard's cabinets take the next IDs and go to the first listed container; a file where
+        ' the second one's folder goes makes its step fail once.
+        Dim nextID As Integer = TestData.NewCabinet("Before wizard") + 1
+        Dim containers As New DataTable
+        Call New busCabinets().GetContainerList(containers)
+        Dim blocker As String = Path.Combine(containers.Rows(0)("DirectoryPath").ToString, "DocContainer", "C" & (nextID + 1))
+        Directory.CreateDirectory(Path.GetDirectoryName(blocker))
+        File.WriteAllText(blocker, "")
+        Dim mains As Integer = MainsAtRoot()
+        Try
+            Using f As frmSetDefaults = Wizard()
+                ToCabinetPage(f, "w4again")
+                f.chkCPA.Checked = True
+                f.chkHumanResources.Checked = True
+                f.btnNext_Cabinet.PerformClick()
+                Assert.Single(RunWithDialogs(Sub() f.btnFinish.PerformClick()))
+                File.Delete(blocker)
+                Assert.Empty(RunWithDialogs(Sub() f.btnFinish.PerformClick()))
+            End Using
+        Finally
+            If File.Exists(blocker) Then File.Delete(blocker)
+        End Try
+        Assert.True(UserExists("w4again"))
+        Assert.Equal(mains + 1, MainsAtRoot())
+        Assert.Single(Cabinets().Select("CabinetID >= " & nextID & " AND Name = 'CPA'"))
+        Assert.True(Directory.Exists(Path.Combine(Path.GetDirectoryName(blocker), "C" & (nextID + 2))))
+    End Sub
+
+    <Fact>
     Public Sub CancelAsksAndClosesOnlyOnYes()
         Using f As frmSetDefaults = Wizard()
             Assert.Equal({"Are you sure you want to cancel the default cabinet setup?"}, RunWithDialogs(Sub() f.btnCancel.PerformClick(), DialogResult.No))
