@@ -109,7 +109,7 @@ Public Class frmCabinetContainer
 
             Dim thePanel As New Panel
             ' A blank panel docked to fill the form is shown while the cabinet is built. The
-            ' Finally block hides it whether building succeeds or fails.
+            ' Finally block hides, removes and disposes of it whether building succeeds or fails.
             Try
              
                 Me.Controls.Add(thePanel)
@@ -163,8 +163,9 @@ Public Class frmCabinetContainer
             Catch exp As Exception
 
             Finally
-                ' The panel is only hidden here; it stays in the form's Controls collection.
                 thePanel.Visible = False
+                Me.Controls.Remove(thePanel)
+                thePanel.Dispose()
             End Try
 
         End If
@@ -172,9 +173,9 @@ Public Class frmCabinetContainer
     End Sub
     ''' <summary>
     ''' Stores the layout of the first cabinet tab found into the shared settings: whether folder
-    ''' indexes are visible and the three splitter positions. It then releases that cabinet's
-    ''' preview viewers and stops. Exceptions are swallowed, so callers never see an error from this
-    ''' method.
+    ''' indexes are visible and the three splitter positions. It then releases the preview viewers
+    ''' of that cabinet and of every later cabinet tab, and stops. Exceptions are swallowed, so
+    ''' callers never see an error from this method.
     ''' </summary>
     Public Sub CloseCabinetsGracefully()
         Try
@@ -193,9 +194,12 @@ Public Class frmCabinetContainer
                     FolderSplitWidth = CType((tabctrlCabinets.TabPages(intLoop).Tag), frmCabinetHouser).spltFoldersMain.SplitterPosition
                     DocumentSplitWidth = CType((tabctrlCabinets.TabPages(intLoop).Tag), frmCabinetHouser).IDocuments.SCCMain.SplitterPosition
                     CType((tabctrlCabinets.TabPages(intLoop).Tag), frmCabinetHouser).IDocuments.IPreview.DisposeOfViewers()
+                    For intRest As Integer = intLoop + 1 To tabctrlCabinets.TabPages.Count - 1
+                        If (TypeOf (tabctrlCabinets.TabPages(intRest).Tag) Is frmCabinetHouser) Then CType((tabctrlCabinets.TabPages(intRest).Tag), frmCabinetHouser).IDocuments.IPreview.DisposeOfViewers()
+                    Next
 
                     ' Only one set of widths can be stored, so the first cabinet tab in tab order
-                    ' decides it and later tabs are not visited.
+                    ' decides it; later tabs are visited only to release their viewers.
                     Exit Sub
                 End If
             Next

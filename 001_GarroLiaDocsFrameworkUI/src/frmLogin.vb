@@ -87,6 +87,7 @@ Public Class frmLogin
             frm = New frmClientRegister
             frm.TopMost = True
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, Core.SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try

@@ -59,6 +59,7 @@ Public Class frmMgtCabinets
       Dim frmCabinet As New frmCreateCabinetWizard
       ' The list is reloaded after the wizard closes, whatever its result.
       frmCabinet.ShowDialog()
+      frmCabinet.Dispose()
       tlstCabinets.ClearNodes()
       LoadCabinets()
     Catch ex As Exception
@@ -86,6 +87,7 @@ Public Class frmMgtCabinets
         tlstCabinets.ClearNodes()
         LoadCabinets()
       End If
+      editCabinet.Dispose()
     Catch ex As Exception
       XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Try
