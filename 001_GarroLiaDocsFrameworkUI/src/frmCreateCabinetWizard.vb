@@ -141,8 +141,9 @@ Public Class frmCreateCabinetWizard
         Next
     End Sub
     ''' <summary>
-    ''' Runs on the move to the completion page. e.Cancel is never set here, so the wizard still
-    ''' moves on when a step throws, and any rows created before the throw are kept.
+    ''' Runs on the move to the completion page. When a step throws, the error is shown and the
+    ''' move is cancelled, so the wizard stays on the summary page; any rows created before the
+    ''' throw are kept.
     ''' </summary>
     Private Sub WizardPageChanging_ToCompletionWizardPage1(ByRef sender As System.Object, ByRef e As DevExpress.XtraWizard.WizardPageChangingEventArgs)
         Try
@@ -216,6 +217,7 @@ Public Class frmCreateCabinetWizard
 
         Catch ex As Exception
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            e.Cancel = True
         End Try
     End Sub
 

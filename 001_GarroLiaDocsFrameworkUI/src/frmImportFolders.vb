@@ -95,7 +95,7 @@ Public Class frmImportFolders
             lupCabients.Properties.Columns.Add(New DevExpress.XtraEditors.Controls.LookUpColumnInfo("Name", "Name"))
             lupCabients.Properties.ForceInitialize()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
@@ -118,7 +118,7 @@ Public Class frmImportFolders
             replupIndexes.Columns.Add(New DevExpress.XtraEditors.Controls.LookUpColumnInfo("Name", "Name"))
             replupIndexes.ForceInitialize()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 

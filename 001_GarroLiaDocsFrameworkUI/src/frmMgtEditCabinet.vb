@@ -263,7 +263,8 @@ Public Class frmMgtEditCabinet
     End Sub
     ''' <summary>
     ''' Rereads the saved sub folders, then deletes, renames and adds in that order by comparing
-    ''' those rows with the tree; errors are shown here and not passed on to btnSave_Click.
+    ''' those rows with the tree; errors are passed on to btnSave_Click, which shows them and
+    ''' leaves the dialog open.
     ''' </summary>
     Private Sub SaveTabChanges()
         Try
@@ -277,7 +278,7 @@ Public Class frmMgtEditCabinet
             'Start creating new Tabs
             AddTabs(dtTabs, busT)
         Catch ex As Exception
-            XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Throw
         End Try
     End Sub
     ''' <summary>

@@ -32,6 +32,10 @@ Public Class frmRepCabList
             Dim dtReturn As DataTable
             Dim dr As DataRow
 
+            ' Bracketing the appends with BeginUnboundLoad and EndUnboundLoad lets the tree list
+            ' defer its updates until every node is added; the Catch ends the load on an error.
+            tlstItems.BeginUnboundLoad()
+
             'Get a list of all the folders and cabinets in the folder that the user has access to
             dtReturn = New DataTable
             busCabinets.GetContainerList(dtReturn)
@@ -39,10 +43,6 @@ Public Class frmRepCabList
             ' Never assigned, so it stays Nothing and AppendNode places every container at the
             ' root, level 0.
             Dim newRowCon As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
-
-            ' Bracketing the appends with BeginUnboundLoad and EndUnboundLoad lets the tree list
-            ' defer its updates until every node is added.
-            tlstItems.BeginUnboundLoad()
 
             For Each drCon As DataRow In dtReturn.Rows
                 'Insert the Cabinet into the treelist
@@ -72,6 +72,7 @@ Public Class frmRepCabList
             tlstItems.ExpandAll()
 
         Catch ex As Exception
+            tlstItems.EndUnboundLoad()
             XtraMessageBox.Show(ex.Message)
         End Try
     End Sub

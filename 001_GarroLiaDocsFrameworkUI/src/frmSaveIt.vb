@@ -400,16 +400,19 @@ Partial Public Class frmSaveIt
             End If
 
         Catch ioexp As IOException
-            ' A locked file is recognised only by the exception's message text. The hint is shown
-            ' only for names ending in ".doc" or ".docx"; for any other file the lock produces no
-            ' message.
+            ' A locked file is recognised only by the exception's message text and gets the hint
+            ' to close it, whatever its name; any other IO error shows its own message.
             If ioexp.Message.StartsWith("The process cannot access the file") Then
                 Dim msg As String = "Cannot access the file to save.  If you currently have the file open with Microsoft Word or some other application, please close it before saving to FenleNix."
                 If cmbFiles2File.Text.Trim.ToLower.EndsWith(".doc") Then
                     XtraMessageBox.Show(msg, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ElseIf cmbFiles2File.Text.Trim.ToLower.EndsWith(".docx") Then
                     XtraMessageBox.Show(msg, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Else
+                    XtraMessageBox.Show(msg, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
+            Else
+                XtraMessageBox.Show(ioexp.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
             XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -106,7 +106,9 @@ Public Class ucFolderIndexes
                 Next
             End If
         Catch ex As Exception
-
+            ' The values shown are blanked, so none of them is taken for this folder's.
+            ClearItems()
+            XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
 
@@ -134,6 +136,7 @@ Public Class ucFolderIndexes
                 DisplayIndexValues()
                 RaiseEvent RefreshFolderIndexes(Me.FolderID)
             End If
+            fold.Dispose()
         Catch ex As Exception
             XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
