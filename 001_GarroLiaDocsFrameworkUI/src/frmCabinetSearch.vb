@@ -167,8 +167,8 @@ Public Class frmCabinetSearch
 
 
     ''' <summary>
-    ''' Fills the cabinet picker with one top-level row per cabinet. Any error is swallowed, so
-    ''' the list stays as far as it got and no message is shown.
+    ''' Fills the cabinet picker with one top-level row per cabinet. On an error the message is
+    ''' shown and the list stays as far as it got.
     ''' </summary>
     Private Sub GetCabinets()
         Try
@@ -176,8 +176,8 @@ Public Class frmCabinetSearch
             Dim oCurrentRootFolderNode As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
             Dim dtblData As New DataTable
             Dim oCabinets As New busCabinets
-            oCabinets.GetCabinetList(dtblData)
             tlstSearchCabinets.BeginUnboundLoad()
+            oCabinets.GetCabinetList(dtblData)
             For Each drRows As DataRow In dtblData.Rows
                 oCurrentSubFolderNode = tlstSearchCabinets.AppendNode(Nothing, oCurrentRootFolderNode)
                 oCurrentSubFolderNode.SetValue("tcolCabinetNameOnList", drRows.Item("Name").ToString.Trim)
@@ -190,7 +190,8 @@ Public Class frmCabinetSearch
             ' cabinets.
             tlstSearchCabinets.Selection.Clear()
         Catch ex As Exception
-
+            tlstSearchCabinets.EndUnboundLoad()
+            XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
 
@@ -237,7 +238,7 @@ Public Class frmCabinetSearch
 
                 'if the document is checked out by the current user, then open the
                 'file from their local applicationdata folder
-                If oDocument.CheckedOut Then
+                If oDocument.CheckedOut AndAlso oDocument.CheckedOutByUserID = SharedItems.UserID Then
                     'BUG FIX 41.6 - Changed the file name to include the "C" and the "D" in the file name
                     strCorrectNameAndExt = "C" & oDocument.CabinetID.ToString & "D" & oDocument.DocumentID.ToString & "." & oDocument.Extension.Trim
                     ' A checked-out document is looked for in the user's application data
@@ -253,7 +254,7 @@ Public Class frmCabinetSearch
                         strFilePathAndName = oDocs.GetDocument(oDocument, busDocuments.GetDocumentType.Preview)
                     End If
                 Else
-                    'if the document is NOT checked out, get it from the data layer
+                    'if the document is NOT checked out to the current user, get it from the data layer
                     strFilePathAndName = oDocs.GetDocument(oDocument, busDocuments.GetDocumentType.View)
                 End If
 

@@ -166,9 +166,9 @@ Public Class frmDocuments
                     If (Command = "Check In" OrElse Command = "Undo Check Out") AndAlso Not (doc.CheckedOut AndAlso doc.CheckedOutByUserID = SharedItems.UserID) Then Throw New Exception("The document is not checked out to you.")
                     Select Case Command
                         Case "Open"
-                            ' The checked-out working copy, which Check In sends back.
+                            ' The working copy of a document checked out to this user, which Check In sends back.
                             Dim localCopy As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "GarroLiaDocs", "C" & doc.CabinetID & "D" & doc.DocumentID & "." & doc.Extension)
-                            Process.Start(If(doc.CheckedOut AndAlso IO.File.Exists(localCopy), localCopy, busDocs.GetDocument(doc, busDocuments.GetDocumentType.View)))
+                            Process.Start(If(doc.CheckedOut AndAlso doc.CheckedOutByUserID = SharedItems.UserID AndAlso IO.File.Exists(localCopy), localCopy, busDocs.GetDocument(doc, busDocuments.GetDocumentType.View)))
                         Case "Rename"
                             Dim frm As New frmEditRecord
                             frm.DocumentInformation = doc
