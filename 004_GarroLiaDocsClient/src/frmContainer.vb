@@ -89,10 +89,10 @@ Public Class frmContainer
             Application.DoEvents()
 
             ' RunWorkerAsync throws if the worker is already running; a second LoginOk would end
-            ' up in the empty Catch.
+            ' up in the Catch.
             Me.BGWorkerKeepLoginValid.RunWorkerAsync()
         Catch ex As Exception
-
+            XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
 
@@ -180,14 +180,15 @@ Public Class frmContainer
 
     ''' <summary>
     ''' Mirrors HandleStartupSettings. A maximized window stores only the flag and keeps the last
-    ''' normal size, and the Finally saves whatever was set before any exception.
+    ''' normal size, a minimized one keeps both as they were stored, and the Finally saves
+    ''' whatever was set before any exception.
     ''' </summary>
     Private Sub HandleCloseSettings()
         Try
             If Me.WindowState = FormWindowState.Maximized Then
                 My.Settings.StartUpMax = True
 
-            Else
+            ElseIf Me.WindowState = FormWindowState.Normal Then
                 My.Settings.StartUpMax = False
                 Dim intStartUpWidth As Integer = Me.Width
                 Dim intStartUpHeight As Integer = Me.Height
