@@ -93,7 +93,7 @@ Partial Class frmActiveUsers
         '
         Me.tcolTimeStamp.Caption = "Time Stamp"
         Me.tcolTimeStamp.FieldName = "tcolTimeStamp"
-        Me.tcolTimeStamp.Format.FormatString = "yyyy-MM-dd hh:mm:ss"
+        Me.tcolTimeStamp.Format.FormatString = "yyyy-MM-dd HH:mm:ss"
         Me.tcolTimeStamp.Format.FormatType = DevExpress.Utils.FormatType.DateTime
         Me.tcolTimeStamp.Name = "tcolTimeStamp"
         Me.tcolTimeStamp.OptionsColumn.AllowEdit = False

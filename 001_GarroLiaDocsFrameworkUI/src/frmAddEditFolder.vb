@@ -197,7 +197,7 @@ Public Class frmAddEditFolder
     ''' <summary>
     ''' Reads the folder and copies row 0 into each editor from the column named "IndexID" plus the
     ''' tagged ID, so index 7 reads column "IndexID7"; if no row comes back the editors keep their
-    ''' build-time text, and any error is swallowed.
+    ''' build-time text, and any error is shown in a message.
     ''' </summary>
     Public Sub PopulateIndexValues()
         Try
@@ -220,6 +220,7 @@ Public Class frmAddEditFolder
             End If
 
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
 

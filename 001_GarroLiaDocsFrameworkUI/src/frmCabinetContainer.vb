@@ -122,8 +122,8 @@ Public Class frmCabinetContainer
                 Dim busCab As New busCabinets
                 Dim dtb As New DataTable
                 ' GetCabinet fills dtb, and the tab caption comes from Name in the first row. An
-                ' ID with no row throws at Rows(0) before any tab is added. The empty Catch
-                ' absorbs that, so no tab opens and no message is shown.
+                ' ID with no row throws at Rows(0) before any tab is added. The Catch shows
+                ' that message, and no tab opens.
                 busCab.GetCabinet(CabinetID, dtb)
                 Dim CabinetPage As New DevExpress.XtraTab.XtraTabPage
                 ' Example: a Name of "  Invoices  " gives the caption "Cabinet: Invoices".
@@ -161,7 +161,8 @@ Public Class frmCabinetContainer
                 CabForm.spltFoldersMain.SplitterPosition = FolderSplitWidth
                 CabForm.IDocuments.SCCMain.SplitterPosition = DocumentSplitWidth
             Catch exp As Exception
-
+                XtraMessageBox.Show(exp.Message, MsgCaption, _
+                               MessageBoxButtons.OK, MessageBoxIcon.Information)
             Finally
                 ' The panel is only hidden here; it stays in the form's Controls collection.
                 thePanel.Visible = False
@@ -356,10 +357,10 @@ Public Class frmCabinetContainer
 
                 If CabinetForm.SplitContainerControl2.Horizontal = True Then
                     CabinetForm.SplitContainerControl2.Horizontal = False
-                    ShowDocsOnBottom = False
+                    ShowDocsOnBottom = True
                 Else
                     CabinetForm.SplitContainerControl2.Horizontal = True
-                    ShowDocsOnBottom = True
+                    ShowDocsOnBottom = False
                 End If
             End If
         Catch exp As Exception

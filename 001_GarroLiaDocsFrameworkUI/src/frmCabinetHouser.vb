@@ -88,9 +88,9 @@ Public Class frmCabinetHouser
 
 
         If SharedItems.ShowDocsOnBottom Then
-            Me.SplitContainerControl2.Horizontal = True
-        Else
             Me.SplitContainerControl2.Horizontal = False
+        Else
+            Me.SplitContainerControl2.Horizontal = True
         End If
 
         IFolderIndexes.GetFolderData()

@@ -23,9 +23,9 @@ Public Class frmImportFolders
             ' name as a table, so the connection string names only the directory.
             Dim strConn As String
             If chkFirstRowIsHeader.Checked Then
-                strConn = "Provider=Microsoft.jet.oledb.4.0;Data Source=" & fi.Directory.ToString.Trim & ";Extended Properties='text;HDR=No'"
-            Else
                 strConn = "Provider=Microsoft.jet.oledb.4.0;Data Source=" & fi.Directory.ToString.Trim & ";Extended Properties='text;HDR=Yes'"
+            Else
+                strConn = "Provider=Microsoft.jet.oledb.4.0;Data Source=" & fi.Directory.ToString.Trim & ";Extended Properties='text;HDR=No'"
             End If
 
             ' A "]" in the file name would end the bracketed table name early in the query below,

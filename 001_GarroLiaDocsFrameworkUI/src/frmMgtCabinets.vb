@@ -25,8 +25,8 @@ Public Class frmMgtCabinets
 
   ''' <summary>
   ''' Appends one node per cabinet without clearing existing nodes, so callers must call ClearNodes
-  ''' first to avoid duplicates. Any exception ends the load silently, keeping the nodes added so
-  ''' far.
+  ''' first to avoid duplicates. Any exception ends the load with a message, keeping the nodes added
+  ''' so far.
   ''' </summary>
   Private Sub LoadCabinets()
     Try
@@ -46,6 +46,7 @@ Public Class frmMgtCabinets
         childNode.Tag = CType(row("CabinetID"), Integer)
       Next
     Catch ex As Exception
+      XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Try
   End Sub
 

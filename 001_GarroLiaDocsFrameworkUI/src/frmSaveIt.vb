@@ -312,12 +312,13 @@ Partial Public Class frmSaveIt
     End Sub
     ''' <summary>
     ''' Steps back one stage: from Attach To to the folder list, with the checkbox shown again, and
-    ''' from File to the document list. The captions are trimmed because the File caption is padded.
-    ''' At Select Folder or Next, nothing happens.
+    ''' from File to the document list, or to the folder list when not filing as an attachment. The
+    ''' captions are trimmed because the File caption is padded. At Select Folder or Next, nothing
+    ''' happens.
     ''' </summary>
     Private Sub barbtnBack_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnBack.ItemClick
         Try
-            If Me.barbtnSelect.Caption.Trim = "Attach To" Then
+            If Me.barbtnSelect.Caption.Trim = "Attach To" OrElse (Me.barbtnSelect.Caption.Trim = "File" AndAlso Not chkFileAsAttachment.Checked) Then
                 Me.barbtnSelect.Caption = "Select Folder"
                 IFolders.Show()
                 IFolders.BringToFront()

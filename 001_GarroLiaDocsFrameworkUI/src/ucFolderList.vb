@@ -259,8 +259,9 @@ Public Class ucFolderList
                         barlblPageStatus.Caption = "Page 0 of 0"
                         barbtnNext.Enabled = False : barbtnPrevious.Enabled = False
                         ' Exit Sub inside Try still runs Finally, so the cursor is restored. In
-                        ' this case ChangedFolder is not raised and the saved PageInfo Tag is not
-                        ' replaced.
+                        ' this case ChangedFolder(-1) tells the parent no folder is selected, and
+                        ' the saved PageInfo Tag is not replaced.
+                        RaiseEvent ChangedFolder(-1)
                         BarEditItemSeekPage.Enabled = False : Exit Sub
                     End If
                     BarEditItemSeekPage.Enabled = True
@@ -497,8 +498,8 @@ Public Class ucFolderList
 
 #Region " Edit "
     ''' <summary>
-    ''' F2 and Delete act on the focused folder. Every other key, navigation keys included, becomes
-    ''' a new search for page 1.
+    ''' F2 and Delete act on the focused folder. Arrow, page, Home and End keys are left to the tree
+    ''' list for moving between folders. Every other key becomes a new search for page 1.
     ''' </summary>
     Private Sub tlstFolders_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tlstFolders.KeyDown
         '--------------------------------------------------------------------------------
@@ -508,6 +509,7 @@ Public Class ucFolderList
             Select Case True
                 Case e.KeyCode = Keys.F2 : Call EditSelectedFolder()
                 Case e.KeyCode = Keys.Delete : Call DeleteFolder()
+                Case e.KeyCode >= Keys.PageUp AndAlso e.KeyCode <= Keys.Down
                 Case Else
                     ' The key's enum name in lower case becomes the search text, so A gives "a"
                     ' and the 5 key above the letters gives "d5".

@@ -155,6 +155,11 @@ Public Class ClientTests
         Assert.True(Directory.Exists(FolderTests.FolderOnDisk(cab, folder)))
         list.SearchValueProperty = "Sm" : list.DoFolderSearch(1)
         Assert.Equal(2, list.tlstFolders.Nodes.Count)
+        For Each k In {Keys.Down, Keys.PageUp}
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list.tlstFolders, {New KeyEventArgs(k)})
+        Next
+        Assert.Equal("Sm", list.SearchValueProperty)
+        Assert.Equal(2, list.tlstFolders.Nodes.Count)
         list.barbtnUDMaxReturnCount.EditValue = 1 : list.DoFolderSearch(1)
         Assert.Equal(1, list.tlstFolders.Nodes.Count)
         list.barbtnUDMaxReturnCount.EditValue = 500
@@ -179,10 +184,66 @@ Public Class ClientTests
         Finally
             SharedItems.ShowFolderIndexes = before
         End Try
+        Dim bottom = SharedItems.ShowDocsOnBottom
+        Try
+            For Each i In {1, 2}
+                ClickBar(box, "Show Documents On Bottom")
+                ' Horizontal True stands the panels side by side; False stacks the documents below.
+                Assert.Equal(Not house.SplitContainerControl2.Horizontal, SharedItems.ShowDocsOnBottom)
+            Next
+            Dim other As New frmCabinetHouser(cab)
+            other.LoadItems()
+            Assert.Equal(house.SplitContainerControl2.Horizontal, other.SplitContainerControl2.Horizontal)
+            other.Dispose()
+        Finally
+            SharedItems.ShowDocsOnBottom = bottom
+        End Try
         box.tabctrlCabinets.SelectedTabPage = box.tabctrlCabinets.TabPages(1)
         GetType(frmCabinetContainer).GetMethod("tabctrlCabinets_CloseButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {box.tabctrlCabinets, EventArgs.Empty})
         Assert.Equal(1, box.tabctrlCabinets.TabPages.Count)
         box.Close()
+    End Sub
+
+    ''' <summary>An empty paged search empties the panels; a missing cabinet and an unreadable folder are reported.</summary>
+    <Fact>
+    Public Sub EmptyPagedSearchClearsTheFolderAndLoadFailuresAreShown()
+        Dim cab As Integer = TestData.NewCabinet("ClientFailures")
+        Dim folder As Integer = FolderTests.NewFolder(cab, "Smith")
+        Dim box As New frmCabinetContainer
+        box.Show()
+        box.OpenCabinet(cab)
+        Dim house = CType(box.tabctrlCabinets.SelectedTabPage.Tag, frmCabinetHouser)
+        Assert.Equal(2, house.IDocuments.tlstDocuments.Nodes.Count)
+        ' The delimited-file store's page comes back empty here.
+        SharedItems.DataConnType = SharedItems.DataConnectionType.FirstFiler
+        Try
+            house.IFolderList.DoFolderSearch(1)
+        Finally
+            SharedItems.DataConnType = SharedItems.DataConnectionType.SQLCE
+        End Try
+        Assert.Equal(0, house.IDocuments.tlstDocuments.Nodes.Count)
+        Assert.Single(RunWithDialogs(Sub() box.OpenCabinet(cab + 1000)))
+        Assert.Equal(2, box.tabctrlCabinets.TabPages.Count)
+        ' An index listed for the cabinet without its column in the folder table.
+        Dim extra As Integer = New busCabinets().AddCabinetIndex(cab, "Extra", 3, 0)
+        Dim edit As New frmAddEditFolder(cab, True) With {.FolderIDProperty = folder}
+        Assert.Contains("IndexID" & extra, String.Join("|", RunWithDialogs(Sub() edit.Show())))
+        edit.Close()
+        box.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SearchStyleAPickerTellsTheHostTheNewDisplayIndex()
+        Dim cab As Integer = TestData.NewCabinet("StyleA")
+        Dim indexes As New DataTable
+        Call New busCabinets().GetCabinetIndexNames(cab, indexes)
+        Dim search As New ucFolderListSearchStyleA
+        search.lupIndexDataTableProperty(CInt(indexes.Rows(1)("IndexID"))) = indexes
+        Dim captions As New List(Of String)
+        AddHandler search.UpdateFolderDisplayOnIndexSortChange, Sub(c) captions.Add(c)
+        search.lupIndexListProperty = CInt(indexes.Rows(2)("IndexID"))
+        Assert.Equal({"Advanced"}, captions)
+        search.Dispose()
     End Sub
 
     <Fact>

@@ -182,6 +182,24 @@ Public Class DocumentsFormTests
     End Sub
 
     <Fact>
+    Public Sub SaveItBackFromTheFileStepOfANewDocumentReturnsToTheFolders()
+        Dim dropped = NewFile(".txt", "dropped")
+        Dim saveIt As New frmSaveIt(dropped)
+        saveIt.Show()
+        saveIt.SetInfo(Cab, Fol)
+        saveIt.chkFileAsAttachment.Checked = False
+        ' The folder list's pager has a "Next" of its own, so Save It's button is clicked directly.
+        GetType(DevExpress.XtraBars.BarItem).GetMethod("RaiseItemClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(saveIt.barbtnSelect, Nothing)
+        Assert.Equal("    File    ", saveIt.barbtnSelect.Caption)
+        Assert.Empty(RunWithDialogs(Sub() ClientTests.ClickBar(saveIt, "       Back       ")))
+        Assert.Equal("Select Folder", saveIt.barbtnSelect.Caption)
+        Assert.True(saveIt.chkFileAsAttachment.Visible)
+        ClientTests.ClickBar(saveIt, "Select Folder")
+        RunWithDialogs(Sub() ClientTests.ClickBar(saveIt, "    File    "))
+        Assert.False(File.Exists(dropped))
+    End Sub
+
+    <Fact>
     Public Sub CsvRowsBecomeFoldersWithTheMappedIndexes()
         Dim csv = NewFile(".csv", "Name,Born" & vbLf & "Brown,1990-01-02" & vbLf & "Green,1985-05-06" & vbLf)
         Dim form As New frmImportFolders

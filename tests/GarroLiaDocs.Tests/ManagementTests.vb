@@ -155,15 +155,36 @@ Public Class ManagementTests
     End Sub
 
     <Fact>
+    Public Sub CabinetListReportsThatTheServerCannotBeReached()
+        Dim port As Integer = SharedItems.RemotingPortAccessRemote
+        Using mgt As New frmManagement
+            mgt.Show()
+            Dim closed As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            closed.Start()
+            SharedItems.RemotingPortAccessRemote = CType(closed.LocalEndpoint, Net.IPEndPoint).Port
+            closed.Stop()
+            Try
+                Assert.Single(UiHelper.RunWithDialogs(Sub() Page(Of frmMgtCabinets)(mgt, mgt.btnCabinets)))
+            Finally
+                SharedItems.RemotingPortAccessRemote = port
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ActiveUsersShowTheSeatsTakenOnRefresh()
         Dim transfer = CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
         Using mgt As New frmManagement
             Dim active As frmActiveUsers = Page(Of frmActiveUsers)(mgt, mgt.btnActiveUsers)
             Assert.NotNull(Node(active.TreeList1, "tcolUniqueID", SharedItems.LoginUniqueID))
             Dim seat As String = transfer.Login("visitor", "10.0.0.9", "desk2")
+            ' Its lease runs to tomorrow afternoon, 15:00.
+            Dim i As Integer = SharedItems.ActiveUsers.FindIndex(Function(u) u.UniqueID = seat)
+            Dim lease = SharedItems.ActiveUsers(i) : lease.TimeStamp = Date.Today.AddDays(1).AddHours(15) : SharedItems.ActiveUsers(i) = lease
             Try
                 active.SimpleButton1.PerformClick()
                 Assert.Equal("desk2", Node(active.TreeList1, "tcolUniqueID", seat).GetDisplayText("tcolComputerName"))
+                Assert.Equal(Date.Today.AddDays(1).ToString("yyyy-MM-dd") & " 15:00:00", Node(active.TreeList1, "tcolUniqueID", seat).GetDisplayText("tcolTimeStamp"))
             Finally
                 transfer.Logout(seat)
             End Try
