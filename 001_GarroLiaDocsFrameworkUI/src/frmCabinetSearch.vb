@@ -76,6 +76,7 @@ Public Class frmCabinetSearch
     ''' document, keeping a Document object in each row's Tag for OpenDocument.
     ''' </summary>
     Private Sub Search()
+        tlstDocuments.BeginUnboundLoad()
         Try
             'start the cursor
             Me.Cursor = Cursors.WaitCursor
@@ -103,7 +104,6 @@ Public Class frmCabinetSearch
             Dim oCurrentSubFolderNode As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
             Dim oCurrentRootFolderNode As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
 
-            tlstDocuments.BeginUnboundLoad()
             For Each drRows As DataRow In dtblData.Rows
                 ' oCurrentRootFolderNode is never assigned, so every document is added at top
                 ' level and the tree acts as a flat list.
@@ -143,12 +143,12 @@ Public Class frmCabinetSearch
                     oCurrentSubFolderNode.StateImageIndex = CInt(oDocs.GetImageIndex(oDocument.Extension))
                 End If
             Next
-            tlstDocuments.EndUnboundLoad()
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Finally
+            tlstDocuments.EndUnboundLoad()
             ' Selecting nothing or selecting every cabinet both count as searching all
             ' cabinets, because in both cases no row is excluded.
             If tlstSearchCabinets.Selection.Count = 0 Or tlstSearchCabinets.Selection.Count = tlstSearchCabinets.AllNodesCount Then

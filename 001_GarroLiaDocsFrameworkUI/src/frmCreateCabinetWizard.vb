@@ -238,12 +238,12 @@ Public Class frmCreateCabinetWizard
     Private Sub btnDeleteIndex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteIndex.Click
         Try
             If Me.tlstIndexes.Selection.Count > 0 Then
-                ' Only the row seeded as UniqueID by InitForm has this tag, so that row is the
-                ' only one protected here. The other rows have no tag and skip both checks.
+                ' Only the row seeded as UniqueID by InitForm has this tag. The primary index is
+                ' matched by the name that Set As Primary stored.
                 If Me.tlstIndexes.Selection(0).Tag IsNot Nothing AndAlso Me.tlstIndexes.Selection(0).Tag.ToString = "UniqueID" Then
                     DevExpress.XtraEditors.XtraMessageBox.Show("You cannot delete the unique index.", SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
-                    If Me.tlstIndexes.Selection(0).Tag IsNot Nothing AndAlso Me.lblPrimaryIdx.Tag IsNot Nothing AndAlso Me.tlstIndexes.Selection(0).Tag.ToString.Trim = Me.lblPrimaryIdx.Tag.ToString.Trim Then
+                    If Me.lblPrimaryIdx.Tag IsNot Nothing AndAlso Me.tlstIndexes.Selection(0).GetDisplayText("tcolIndexName").Trim = Me.lblPrimaryIdx.Tag.ToString.Trim Then
                         DevExpress.XtraEditors.XtraMessageBox.Show("You cannot delete the primary index.  Please change the primary index before clicking delete.", SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
                         Me.tlstIndexes.Nodes.Remove(Me.tlstIndexes.Selection(0))

@@ -164,6 +164,7 @@ Public Class frmDocumentImport
                     DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, Core.SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End Try
             End If
+            ofdBrowse.Dispose()
         Catch ex As Exception
 
         End Try

@@ -89,6 +89,7 @@ Public Class frmGenericAddEdit
                 ' Assigning through the property trims the path again and writes it to txtPick.
                 UserInput2Property = folderDlg.SelectedPath.Trim
             End If
+            folderDlg.Dispose()
         Catch ex As Exception
 
         End Try

@@ -76,6 +76,7 @@ Public Class frmLogin
             ' above it.
             frm.TopMost = True
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, Core.SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try

@@ -81,8 +81,8 @@ Public Class frmMgtContainers
 
 
     Private Sub GetContainers()
-        ' An error on any row stops loading silently and leaves the nodes appended up to that
-        ' point.
+        ' An error on any row stops loading with a message and leaves the nodes appended up to
+        ' that point.
         Try
             Dim _dtCatagories As New DataTable
             Dim objCabinets As New Business.busCabinets
@@ -100,7 +100,7 @@ Public Class frmMgtContainers
                 childnode.Tag = CType(_Row("ContainerID"), Integer)
             Next
         Catch ex As Exception
-
+            DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
 

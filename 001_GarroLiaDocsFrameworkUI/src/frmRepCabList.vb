@@ -97,7 +97,7 @@ Public Class frmRepCabList
         If Me.Modal Then
             Me.DialogResult = DialogResult.OK
         Else
-            If tlstItems.FocusedNode.Level = 1 Then
+            If tlstItems.FocusedNode IsNot Nothing AndAlso tlstItems.FocusedNode.Level = 1 Then
                 RaiseEvent OpenCabinet(CInt(tlstItems.FocusedNode.Tag))
             End If
         End If

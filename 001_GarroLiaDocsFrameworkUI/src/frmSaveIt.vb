@@ -292,7 +292,7 @@ Partial Public Class frmSaveIt
         If Path.GetExtension(FilePath.Trim).ToLower.Contains("~") Then
             InvalidfileSoClose = True
             ShowInTaskbar = False
-            WindowState = FormWindowState.Maximized
+            WindowState = FormWindowState.Minimized
         Else
             If Path.GetFileName(FilePath.Trim).Trim.ToLower.StartsWith("~") Then
                 InvalidfileSoClose = True

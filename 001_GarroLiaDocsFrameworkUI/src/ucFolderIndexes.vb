@@ -144,7 +144,7 @@ Public Class ucFolderIndexes
 
     Private Sub tlstIndexes_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tlstIndexes.KeyDown
         If e.KeyCode = Windows.Forms.Keys.F2 Then
-            EditFolderIndexes()
+            barbtnEditIndexes_ItemClick(sender, Nothing)
         End If
     End Sub
 

@@ -71,9 +71,10 @@ Public Class ucFolderListSearchStyleB
     Public Event UpdateFolderDisplayOnIndexSortChange(ByVal tcolIndex1_Caption As String)
     Private Sub lupIndexList_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lupIndexList.EditValueChanged
         Try
-            ' Passes the displayed name, not the IndexID. Exceptions from host handlers stop here.
+            ' Passes the displayed name, not the IndexID. Exceptions from host handlers are shown here.
             RaiseEvent UpdateFolderDisplayOnIndexSortChange(lupIndexList.Text.Trim)
         Catch ex As Exception
+            DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, GarroLia.Docs.Framework.Core.SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
 
