@@ -142,7 +142,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
         Public Property ShowDocsOnBottom() As Boolean
             Get
                 Return CType(Me("ShowDocsOnBottom"),Boolean)
