@@ -23,11 +23,9 @@ Partial Public Class Form1
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         Try
-            Dim x As IntPtr
-            x = msg.WParam
             ' The key code is read from the raw message's WParam instead of from keyData. A
             ' modifier held with Escape therefore does not stop the match.
-            If x.ToInt32 = CInt(Keys.Escape) Then
+            If msg.WParam.ToInt32 = Keys.Escape Then
                 NewExit()
             End If
             Return MyBase.ProcessCmdKey(msg, keyData)
