@@ -110,9 +110,9 @@ Partial Public Class Form1
             SaveImageAlreadyWorking = True
             'if we have an open file
             If Not String.IsNullOrEmpty(FilePath.Trim) And ImageViewer1.Images.Count > 0 Then
-                ' The progress handler is attached before Save, so ImageSaved1 receives the
+                ' The progress handler is attached before Save, so Images_ImageSaved receives the
                 ' progress reports for this save.
-                AddHandler ImageViewer1.Images.ImageSaved, AddressOf ImageSaved1
+                AddHandler ImageViewer1.Images.ImageSaved, AddressOf Images_ImageSaved
                 ' FindEncoder chooses an encoder from the path. The CType on the next line only
                 ' succeeds for a TIFF encoder, so FilePath must name a TIFF file.
                 Dim enc As Encoders.EncoderBase = AvailableEncoders.FindEncoder(FilePath)
@@ -150,7 +150,7 @@ Partial Public Class Form1
     ''' bar, e.g. "Saving images: 40%". The report at 100 comes while Save is still running, so
     ''' the file is copied and the application ended by the callers, after Save returns.
     ''' </summary>
-    Private Sub ImageSaved1(ByVal sender As Object, ByVal e As Vintasoft.Imaging.ImageSavedEventArgs)
+    Private Sub Images_ImageSaved(ByVal sender As Object, ByVal e As Vintasoft.Imaging.ImageSavedEventArgs)
         lblStatus.Caption = String.Format("Saving images: {0}%", e.Progress.ToString())
     End Sub
 
@@ -764,8 +764,8 @@ Partial Public Class Form1
 
             SaveImageAlreadyWorking = True
 
-            ' The progress handler is attached before Save, so ImageSaved1 shows the progress.
-            AddHandler ImageViewer1.Images.ImageSaved, AddressOf ImageSaved1
+            ' The progress handler is attached before Save, so Images_ImageSaved shows the progress.
+            AddHandler ImageViewer1.Images.ImageSaved, AddressOf Images_ImageSaved
             tmpf = Path.Combine(Path.GetTempPath, Path.GetRandomFileName & Path.GetExtension(FilePath))
             ImageViewer1.Images.Save(tmpf)
 
