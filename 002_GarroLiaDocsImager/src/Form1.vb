@@ -115,9 +115,7 @@ Partial Public Class Form1
                 AddHandler ImageViewer1.Images.ImageSaved, AddressOf Images_ImageSaved
                 ' FindEncoder chooses an encoder from the path. The CType on the next line only
                 ' succeeds for a TIFF encoder, so FilePath must name a TIFF file.
-                Dim enc As Encoders.EncoderBase = AvailableEncoders.FindEncoder(FilePath)
-
-                Dim encoder As Encoders.TiffEncoder = CType(enc, Encoders.TiffEncoder)
+                Dim encoder As Encoders.TiffEncoder = CType(AvailableEncoders.FindEncoder(FilePath), Encoders.TiffEncoder)
                 ' CreateNewFile rewrites the file from the viewer's pages instead of adding them
                 ' to the pages already in it. LZW keeps the pages compressed without loss.
                 encoder.CreateNewFile = True
