@@ -456,11 +456,10 @@ Partial Public Class Form1
             Me.barchkUseSelection.Checked = My.Settings.SelectionVisible
             ImageViewer1.SelectionVisible = My.Settings.SelectionVisible
 
-            Dim strSizeMode As String = My.Settings.LastUsedImageSizeMode
             ' Maps a saved menu caption to a viewer size mode. This table and the one in
             ' barbtnView_ItemClick must match the designer captions exactly. An unknown or empty
             ' string leaves the viewer's current mode.
-            Select Case CStr(strSizeMode)
+            Select Case My.Settings.LastUsedImageSizeMode
                 Case "Normal" : ImageViewer1.SizeMode = ImageSizeMode.Zoom
                 Case "Best Fit" : ImageViewer1.SizeMode = ImageSizeMode.FitBestSize
                 Case "Fit To Width" : ImageViewer1.SizeMode = ImageSizeMode.FitToWidth
@@ -581,8 +580,7 @@ Partial Public Class Form1
         Try
 
             My.Settings.LastUsedImageSizeMode = e.Item.Caption
-            Dim strSizeMode As String = e.Item.Caption
-            Select Case CStr(strSizeMode)
+            Select Case e.Item.Caption
                 Case "Normal" : ImageViewer1.SizeMode = ImageSizeMode.Zoom
                 Case "Best Fit" : ImageViewer1.SizeMode = ImageSizeMode.FitBestSize
                 Case "Fit To Width" : ImageViewer1.SizeMode = ImageSizeMode.FitToWidth
