@@ -603,7 +603,7 @@ Partial Public Class Form1
     ''' Opens the source picker for the "Select Default Twain Source" item. The choice is written to
     ''' settings when the form closes.
     ''' </summary>
-    Private Sub BarButtonItem2_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnSelectScanner.ItemClick
+    Private Sub barbtnSelectScanner_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnSelectScanner.ItemClick
         Try
             VSTwain1.StartDevice()
             VSTwain1.SelectSource()
@@ -738,7 +738,7 @@ Partial Public Class Form1
         Return True
     End Function
 
-    Private Sub BarButtonItem2_ItemClick_1(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem2.ItemClick
+    Private Sub BarButtonItem2_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem2.ItemClick
         ' The "Save And Exit" menu item takes the same path as Escape and the close box.
         NewExit()
     End Sub
