@@ -762,13 +762,13 @@ Partial Public Class Form1
 
             ' The progress handler is attached before Save, so Images_ImageSaved shows the progress.
             AddHandler ImageViewer1.Images.ImageSaved, AddressOf Images_ImageSaved
-            tmpf = Path.Combine(Path.GetTempPath, Path.GetRandomFileName & Path.GetExtension(FilePath))
-            ImageViewer1.Images.Save(tmpf)
+            TempFilePath = Path.Combine(Path.GetTempPath, Path.GetRandomFileName & Path.GetExtension(FilePath))
+            ImageViewer1.Images.Save(TempFilePath)
 
             ImageViewer1.Images.Clear()
             ImageViewer1.Dispose()
-            My.Computer.FileSystem.CopyFile(tmpf, FilePath, True)
-            My.Computer.FileSystem.DeleteFile(tmpf)
+            My.Computer.FileSystem.CopyFile(TempFilePath, FilePath, True)
+            My.Computer.FileSystem.DeleteFile(TempFilePath)
             Application.Exit()
 
 
@@ -782,7 +782,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The temp file NewExit saves the pages to before it replaces FilePath.
     ''' </summary>
-    Private tmpf As String
+    Private TempFilePath As String
     ''' <summary>
     ''' Converts every page after confirmation and shows progress such as "Converting page 3 of 10".
     ''' DoEvents lets the status bar repaint between pages. The Finally clears the status text on
