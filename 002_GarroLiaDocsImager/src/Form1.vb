@@ -204,7 +204,7 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Paths that DeleteTempFiles removes. Nothing in the code shown adds to it.
+    ''' Paths that DeleteTempFiles removes. Nothing adds to it.
     ''' </summary>
     Private ListOfFileToDelete As New List(Of String)
 
