@@ -23,11 +23,9 @@ Partial Public Class Form1
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         Try
-            Dim x As IntPtr
-            x = msg.WParam
             ' The key code is read from the raw message's WParam instead of from keyData. A
             ' modifier held with Escape therefore does not stop the match.
-            If x.ToInt32 = CInt(Keys.Escape) Then
+            If msg.WParam.ToInt32 = Keys.Escape Then
                 NewExit()
             End If
             Return MyBase.ProcessCmdKey(msg, keyData)
@@ -112,14 +110,12 @@ Partial Public Class Form1
             SaveImageAlreadyWorking = True
             'if we have an open file
             If Not String.IsNullOrEmpty(FilePath.Trim) And ImageViewer1.Images.Count > 0 Then
-                ' The progress handler is attached before Save, so ImageSaved1 receives the
+                ' The progress handler is attached before Save, so Images_ImageSaved receives the
                 ' progress reports for this save.
-                AddHandler ImageViewer1.Images.ImageSaved, AddressOf ImageSaved1
+                AddHandler ImageViewer1.Images.ImageSaved, AddressOf Images_ImageSaved
                 ' FindEncoder chooses an encoder from the path. The CType on the next line only
                 ' succeeds for a TIFF encoder, so FilePath must name a TIFF file.
-                Dim enc As Encoders.EncoderBase = AvailableEncoders.FindEncoder(FilePath)
-
-                Dim encoder As Encoders.TiffEncoder = CType(enc, Encoders.TiffEncoder)
+                Dim encoder As Encoders.TiffEncoder = CType(AvailableEncoders.FindEncoder(FilePath), Encoders.TiffEncoder)
                 ' CreateNewFile rewrites the file from the viewer's pages instead of adding them
                 ' to the pages already in it. LZW keeps the pages compressed without loss.
                 encoder.CreateNewFile = True
@@ -152,7 +148,7 @@ Partial Public Class Form1
     ''' bar, e.g. "Saving images: 40%". The report at 100 comes while Save is still running, so
     ''' the file is copied and the application ended by the callers, after Save returns.
     ''' </summary>
-    Private Sub ImageSaved1(ByVal sender As Object, ByVal e As Vintasoft.Imaging.ImageSavedEventArgs)
+    Private Sub Images_ImageSaved(ByVal sender As Object, ByVal e As Vintasoft.Imaging.ImageSavedEventArgs)
         lblStatus.Caption = String.Format("Saving images: {0}%", e.Progress.ToString())
     End Sub
 
@@ -208,7 +204,7 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Paths that DeleteTempFiles removes. Nothing in the code shown adds to it.
+    ''' Paths that DeleteTempFiles removes. Nothing adds to it.
     ''' </summary>
     Private ListOfFileToDelete As New List(Of String)
 
@@ -460,11 +456,10 @@ Partial Public Class Form1
             Me.barchkUseSelection.Checked = My.Settings.SelectionVisible
             ImageViewer1.SelectionVisible = My.Settings.SelectionVisible
 
-            Dim strSizeMode As String = My.Settings.LastUsedImageSizeMode
             ' Maps a saved menu caption to a viewer size mode. This table and the one in
             ' barbtnView_ItemClick must match the designer captions exactly. An unknown or empty
             ' string leaves the viewer's current mode.
-            Select Case CStr(strSizeMode)
+            Select Case My.Settings.LastUsedImageSizeMode
                 Case "Normal" : ImageViewer1.SizeMode = ImageSizeMode.Zoom
                 Case "Best Fit" : ImageViewer1.SizeMode = ImageSizeMode.FitBestSize
                 Case "Fit To Width" : ImageViewer1.SizeMode = ImageSizeMode.FitToWidth
@@ -585,8 +580,7 @@ Partial Public Class Form1
         Try
 
             My.Settings.LastUsedImageSizeMode = e.Item.Caption
-            Dim strSizeMode As String = e.Item.Caption
-            Select Case CStr(strSizeMode)
+            Select Case e.Item.Caption
                 Case "Normal" : ImageViewer1.SizeMode = ImageSizeMode.Zoom
                 Case "Best Fit" : ImageViewer1.SizeMode = ImageSizeMode.FitBestSize
                 Case "Fit To Width" : ImageViewer1.SizeMode = ImageSizeMode.FitToWidth
@@ -609,7 +603,7 @@ Partial Public Class Form1
     ''' Opens the source picker for the "Select Default Twain Source" item. The choice is written to
     ''' settings when the form closes.
     ''' </summary>
-    Private Sub BarButtonItem2_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnSelectScanner.ItemClick
+    Private Sub barbtnSelectScanner_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnSelectScanner.ItemClick
         Try
             VSTwain1.StartDevice()
             VSTwain1.SelectSource()
@@ -744,7 +738,7 @@ Partial Public Class Form1
         Return True
     End Function
 
-    Private Sub BarButtonItem2_ItemClick_1(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem2.ItemClick
+    Private Sub BarButtonItem2_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem2.ItemClick
         ' The "Save And Exit" menu item takes the same path as Escape and the close box.
         NewExit()
     End Sub
@@ -766,15 +760,15 @@ Partial Public Class Form1
 
             SaveImageAlreadyWorking = True
 
-            ' The progress handler is attached before Save, so ImageSaved1 shows the progress.
-            AddHandler ImageViewer1.Images.ImageSaved, AddressOf ImageSaved1
-            tmpf = Path.Combine(Path.GetTempPath, Path.GetRandomFileName & Path.GetExtension(FilePath))
-            ImageViewer1.Images.Save(tmpf)
+            ' The progress handler is attached before Save, so Images_ImageSaved shows the progress.
+            AddHandler ImageViewer1.Images.ImageSaved, AddressOf Images_ImageSaved
+            TempFilePath = Path.Combine(Path.GetTempPath, Path.GetRandomFileName & Path.GetExtension(FilePath))
+            ImageViewer1.Images.Save(TempFilePath)
 
             ImageViewer1.Images.Clear()
             ImageViewer1.Dispose()
-            My.Computer.FileSystem.CopyFile(tmpf, FilePath, True)
-            My.Computer.FileSystem.DeleteFile(tmpf)
+            My.Computer.FileSystem.CopyFile(TempFilePath, FilePath, True)
+            My.Computer.FileSystem.DeleteFile(TempFilePath)
             Application.Exit()
 
 
@@ -788,7 +782,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The temp file NewExit saves the pages to before it replaces FilePath.
     ''' </summary>
-    Private tmpf As String
+    Private TempFilePath As String
     ''' <summary>
     ''' Converts every page after confirmation and shows progress such as "Converting page 3 of 10".
     ''' DoEvents lets the status bar repaint between pages. The Finally clears the status text on
