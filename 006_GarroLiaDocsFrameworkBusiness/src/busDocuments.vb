@@ -249,11 +249,10 @@ Public Class busDocuments
     'takes a file from the container and transfers it to the client
     Private Sub GetFileTransport(ByVal PathToFileInContainer As String, ByVal DestinationFileName As String)
 
-        Dim t As System.Type = GetType(busDocumentTransfer)
-        Dim cs1 As busDocumentTransfer = CType(System.Activator.GetObject(t, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+        Dim DocTransfer As busDocumentTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
         'get file size
-        Dim intFileSize As Integer = cs1.GetFileSize(PathToFileInContainer)
+        Dim intFileSize As Integer = DocTransfer.GetFileSize(PathToFileInContainer)
 
         If intFileSize > SharedItems.ChunkSize Then
 
@@ -263,7 +262,7 @@ Public Class busDocuments
             Dim arrFileByteArray() As Byte
 
             'get first chunk of EoT file
-            arrFileByteArray = cs1.GetPartOfEOTFile(PathToFileInContainer, 0, SharedItems.ChunkSize, iBytesRead)
+            arrFileByteArray = DocTransfer.GetPartOfEOTFile(PathToFileInContainer, 0, SharedItems.ChunkSize, iBytesRead)
 
             'wite chunk to file on clients pc
             ConvertPieceOfByteArrayToFile(DestinationFileName, arrFileByteArray, iBytesRead)
@@ -273,7 +272,7 @@ Public Class busDocuments
             'if the first chunck read was 100% the size of the file then while loop will not be visited
             While iBytesRead > 0
 
-                arrFileByteArray = cs1.GetPartOfEOTFile(PathToFileInContainer, x3TotalBytesRead, SharedItems.ChunkSize, iBytesRead)
+                arrFileByteArray = DocTransfer.GetPartOfEOTFile(PathToFileInContainer, x3TotalBytesRead, SharedItems.ChunkSize, iBytesRead)
 
                 ConvertPieceOfByteArrayToFile(DestinationFileName, arrFileByteArray, iBytesRead)
 
@@ -288,7 +287,7 @@ Public Class busDocuments
             End While
 
         Else
-            Dim arrFileByteArray() As Byte = cs1.GetFileInContainer(PathToFileInContainer)
+            Dim arrFileByteArray() As Byte = DocTransfer.GetFileInContainer(PathToFileInContainer)
             If arrFileByteArray IsNot Nothing AndAlso arrFileByteArray.Length > 0 Then
                 Dim busOthers As New busOther
                 busOthers.ConvertByteArrayToFile(DestinationFileName, arrFileByteArray)
@@ -338,11 +337,10 @@ Public Class busDocuments
             strContAdd_CFD = IO.Path.Combine(strContAdd_CFD, "C" & DocInfo.CabinetID.ToString() & "D" & DocInfo.DocumentID.ToString() & "." & DocInfo.Extension.Trim())
 
             'create  copy of web member to remote server docs
-            Dim t As System.Type = GetType(busDocumentTransfer)
-            Dim cs1 As busDocumentTransfer = CType(System.Activator.GetObject(t, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+            Dim DocTransfer As busDocumentTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
             'delete file from container
-            cs1.DeleteDocument(strContAdd_CFD)
+            DocTransfer.DeleteDocument(strContAdd_CFD)
 
             Return True
         End If
@@ -569,8 +567,7 @@ Public Class busDocuments
         Dim strMD5Hash As String = busOthers.GetMD5Hash(PathToDocument.FullName)
 
         'create  copy of web member to remote server docs
-        Dim t As System.Type = GetType(busDocumentTransfer)
-        Dim cs1 As busDocumentTransfer = CType(System.Activator.GetObject(t, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+        Dim DocTransfer As busDocumentTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
         If PathToDocument.Length > SharedItems.ChunkSize Then
 
@@ -584,7 +581,7 @@ Public Class busDocuments
                 Dim x2TotalBytesSaved As Double = NumberOfBytesRead
 
                 While NumberOfBytesRead > 0
-                    cs1.SaveEotFile(strGuid, arrFileByteArray, NumberOfBytesRead)
+                    DocTransfer.SaveEotFile(strGuid, arrFileByteArray, NumberOfBytesRead)
                     NumberOfBytesRead = sourceFI.Read(arrFileByteArray, 0, SharedItems.ChunkSize)
 
                     x2TotalBytesSaved = x2TotalBytesSaved + NumberOfBytesRead
@@ -596,7 +593,7 @@ Public Class busDocuments
                 sourceFI = Nothing
             End Try
 
-            Dim MoveCompleat As Boolean = cs1.MoveFinishedChunkedEotFile(strGuid, FullFileNameForContainter, strMD5Hash)
+            Dim MoveCompleat As Boolean = DocTransfer.MoveFinishedChunkedEotFile(strGuid, FullFileNameForContainter, strMD5Hash)
             If Not MoveCompleat Then Throw New Exception("The document could not be saved in the cabinet's container.")
 
             If DeleteSourceDocument Then
@@ -609,7 +606,7 @@ Public Class busDocuments
             Dim arrFileByteArray() As Byte = busOthers.ConvertFileIntoByteArray(PathToDocument.FullName)
 
             'push file to cabinet's container
-            Dim NumberOfBytesSaved As Integer = cs1.SaveEotFile(FullFileNameForContainter, strMD5Hash, arrFileByteArray)
+            Dim NumberOfBytesSaved As Integer = DocTransfer.SaveEotFile(FullFileNameForContainter, strMD5Hash, arrFileByteArray)
             If NumberOfBytesSaved = 0 Then Throw New Exception("The document could not be saved in the cabinet's container.")
 
             If DeleteSourceDocument Then
@@ -626,8 +623,7 @@ Public Class busDocuments
     ''Moves a document from one location to another
     Public Sub MoveDocument(ByVal SourceDocInfo As Document, ByVal DestCabinetID As Integer, ByVal DestFolderID As Integer, ByVal AttachedToID As Integer)
         'create  copy of web member to remote server docs
-        Dim t As System.Type = GetType(busDocumentTransfer)
-        Dim cs1 As busDocumentTransfer = CType(System.Activator.GetObject(t, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+        Dim DocTransfer As busDocumentTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
         Dim SourceFileSize As Integer
         Dim DestFileSize As Integer
@@ -643,7 +639,7 @@ Public Class busDocuments
 
         'get sourcfile size 
         If SourceDocInfo.Type = Document.enumDocumentType.eDocument Then
-            SourceFileSize = cs1.GetFileSize(strFullFileNameInContainterS)
+            SourceFileSize = DocTransfer.GetFileSize(strFullFileNameInContainterS)
         End If
 
         Dim DestDocID As Integer = CopyDocument(SourceDocInfo, DestCabinetID, DestFolderID, AttachedToID)
@@ -659,7 +655,7 @@ Public Class busDocuments
 
         If SourceDocInfo.Type = Document.enumDocumentType.eDocument Then
             'get sourcfile size 
-            DestFileSize = cs1.GetFileSize(strFullFileNameInContainter2)
+            DestFileSize = DocTransfer.GetFileSize(strFullFileNameInContainter2)
 
             If SourceFileSize = DestFileSize Then   'if the above funciton sucsessfully passed one file to the other
                 DeleteDocument(SourceDocInfo)
@@ -703,8 +699,7 @@ Public Class busDocuments
     Public Function CopyDocument(ByVal SourceDocInfo As Document, ByVal DestCabinetID As Integer, ByVal DestFolderID As Integer, ByVal AttachedToID As Integer) As Integer
 
         'create  copy of web member to remote server docs
-        Dim t As System.Type = GetType(busDocumentTransfer)
-        Dim cs1 As busDocumentTransfer = CType(System.Activator.GetObject(t, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+        Dim DocTransfer As busDocumentTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
 
         'get cabinet's container path
@@ -722,7 +717,7 @@ Public Class busDocuments
         Dim intSourceFileSize As Integer
         If SourceDocInfo.Type = Document.enumDocumentType.eDocument Then
             'get sourcfile size 
-            intSourceFileSize = cs1.GetFileSize(strFullFileNameInContainter)
+            intSourceFileSize = DocTransfer.GetFileSize(strFullFileNameInContainter)
         End If
 
         'create a record in the DB for the copy
@@ -743,7 +738,7 @@ Public Class busDocuments
         If SourceDocInfo.Type = Document.enumDocumentType.eDocument Then
             'create copy
             Try
-                cs1.CopyDocument(strFullFileNameInContainter, strFullFileNameInContainter2)
+                DocTransfer.CopyDocument(strFullFileNameInContainter, strFullFileNameInContainter2)
             Catch ex As Exception
                 'no file behind the copy's record, so the record goes too
                 Call New datDocuments().DeleteDocument(DestDocID)
