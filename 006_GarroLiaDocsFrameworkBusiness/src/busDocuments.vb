@@ -161,7 +161,7 @@ Public Class busDocuments
     ''' Gets document from container and returns location that is is now 
     ''' located at.
     ''' </summary>
-    Public Function GetDocument(ByVal DocInfo As Document, ByVal CreateGuid As GetDocumentType) As String
+    Public Function GetDocument(ByVal DocInfo As Document, ByVal TransportType As GetDocumentType) As String
         'get cabinet's container path
         Dim busCab As New busCabinets
         Dim strContainerPath As String = busCab.GetCabinetContainerPath(DocInfo.CabinetID)
@@ -183,7 +183,7 @@ Public Class busDocuments
             IO.Directory.CreateDirectory(strWebDirname.Trim())
         End If
 
-        Select Case CreateGuid
+        Select Case TransportType
             Case GetDocumentType.View
                 strWebDirname = IO.Path.Combine(strWebDirname, "FXPS-View-" & strCFD)
 
@@ -217,9 +217,9 @@ Public Class busDocuments
     Public Sub CleanUpWindowsFolder()
 
         Try
-            Dim sPermanentPath2 As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "GarroLiaDocs")
+            Dim sPermanentPath As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "GarroLiaDocs")
 
-            For Each sFileName As String In My.Computer.FileSystem.GetFiles(sPermanentPath2, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly)
+            For Each sFileName As String In My.Computer.FileSystem.GetFiles(sPermanentPath, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly)
                 Try
                     If IO.Path.GetFileName(sFileName).Trim().StartsWith("FXPS-View-") Or IO.Path.GetFileName(sFileName).Trim().StartsWith("FXPS-PreView-") Then
                         My.Computer.FileSystem.DeleteFile(sFileName)
@@ -258,7 +258,7 @@ Public Class busDocuments
 
             Dim fi As New IO.FileInfo(PathToFileInContainer)
             Dim iBytesRead As Integer = 0
-            Dim x3TotalBytesRead As Integer = 0 'keapes a running total of bytes that have been redeived
+            Dim TotalBytesRead As Integer = 0 'keapes a running total of bytes that have been redeived
             Dim arrFileByteArray() As Byte
 
             'get first chunk of EoT file
@@ -267,20 +267,20 @@ Public Class busDocuments
             'wite chunk to file on clients pc
             ConvertPieceOfByteArrayToFile(DestinationFileName, arrFileByteArray, iBytesRead)
 
-            x3TotalBytesRead += iBytesRead
+            TotalBytesRead += iBytesRead
 
             'if the first chunck read was 100% the size of the file then while loop will not be visited
             While iBytesRead > 0
 
-                arrFileByteArray = DocTransfer.GetPartOfEOTFile(PathToFileInContainer, x3TotalBytesRead, SharedItems.ChunkSize, iBytesRead)
+                arrFileByteArray = DocTransfer.GetPartOfEOTFile(PathToFileInContainer, TotalBytesRead, SharedItems.ChunkSize, iBytesRead)
 
                 ConvertPieceOfByteArrayToFile(DestinationFileName, arrFileByteArray, iBytesRead)
 
                 'update progress bar
-                x3TotalBytesRead += iBytesRead
+                TotalBytesRead += iBytesRead
 
                 Try
-                    RaiseEvent FileTransport(String.Format("Please Wait.  Downloading: {0}%", (Math.Round(x3TotalBytesRead / intFileSize, 2) * 100).ToString.Trim))
+                    RaiseEvent FileTransport(String.Format("Please Wait.  Downloading: {0}%", (Math.Round(TotalBytesRead / intFileSize, 2) * 100).ToString.Trim))
                 Catch ex As Exception
                     RaiseEvent FileTransport("Please Wait.  Downloading file.")
                 End Try
@@ -411,9 +411,9 @@ Public Class busDocuments
     End Function
 
     Public Function ScanDocument(ByVal CabinetID As Integer, ByVal FolderID As Integer, ByVal AttachedToID As Integer, ByVal Name As String, ByVal CreatedBy As Integer) As CommonClasses.Document
-        Dim sStartUpPath As String = My.Computer.FileSystem.GetTempFileName
-        Dim sTargetFileName As String = IO.Path.ChangeExtension(sStartUpPath, "tif")
-        My.Computer.FileSystem.RenameFile(sStartUpPath, IO.Path.GetFileName(sTargetFileName))
+        Dim sTempFileName As String = My.Computer.FileSystem.GetTempFileName
+        Dim sTargetFileName As String = IO.Path.ChangeExtension(sTempFileName, "tif")
+        My.Computer.FileSystem.RenameFile(sTempFileName, IO.Path.GetFileName(sTargetFileName))
         Dim scan As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "GarroLia.Docs.Imager.exe")
         Dim param As String = String.Empty
         param = "/scan " & Chr(34) & sTargetFileName & Chr(34)
@@ -453,34 +453,33 @@ Public Class busDocuments
 
     'Gets the given file's associated Windows application.
     Public Function GetWinFileAssoc(ByVal strFullPathToExistingDocument As String) As String
-        Dim strA As String = String.Empty
+        Dim strDocPath As String = String.Empty
         Dim strReturn As String
-        Dim strFNToDelete As Boolean = False
+        Dim DeleteTempFile As Boolean = False
         Dim strFileName As String
         Try
-            strA = strFullPathToExistingDocument
+            strDocPath = strFullPathToExistingDocument
 
             If Not System.IO.File.Exists(strFullPathToExistingDocument) Then
                 'extract extension from original file
-                strA = My.Computer.FileSystem.GetTempFileName
+                strDocPath = My.Computer.FileSystem.GetTempFileName
 
                 Dim ftmp_Parts As String() = strFullPathToExistingDocument.Trim().Split("."c)
-                Dim strExtension As String = ftmp_Parts(ftmp_Parts.Length - 1).ToString().Trim
+                Dim strExtension As String = ftmp_Parts(ftmp_Parts.Length - 1).Trim
 
-                Dim TmpFI As New System.IO.FileInfo(strA.Trim())
+                Dim TmpFI As New System.IO.FileInfo(strDocPath.Trim())
 
                 strFileName = System.Guid.NewGuid.ToString & "." & strExtension.Trim()
 
-                My.Computer.FileSystem.RenameFile(strA.Trim(), strFileName)
-                strA = IO.Path.Combine(TmpFI.DirectoryName, strFileName)
-                strFNToDelete = True
+                My.Computer.FileSystem.RenameFile(strDocPath.Trim(), strFileName)
+                strDocPath = IO.Path.Combine(TmpFI.DirectoryName, strFileName)
+                DeleteTempFile = True
             End If
 
             Dim strResult As StringBuilder = New StringBuilder(2500)
-            Dim MyReturn As String = String.Empty
-            Dim fi As New IO.FileInfo(strA)
-            Dim func As Integer = FindExecutable(fi.Name, fi.DirectoryName, strResult)
-            Select Case func
+            Dim fi As New IO.FileInfo(strDocPath)
+            Dim intReturnCode As Integer = FindExecutable(fi.Name, fi.DirectoryName, strResult)
+            Select Case intReturnCode
                 Case 31 : Throw New System.Exception("no association")
                 Case 2 : Throw New System.Exception("file not found")
                 Case 3 : Throw New System.Exception("path not found")
@@ -493,9 +492,9 @@ Public Class busDocuments
         Finally
 
             'delete temp file if one was created
-            If strFNToDelete = True Then
+            If DeleteTempFile = True Then
                 Try
-                    My.Computer.FileSystem.DeleteFile(strA)
+                    My.Computer.FileSystem.DeleteFile(strDocPath)
                 Catch ex As Exception
                 End Try
             End If
@@ -578,13 +577,13 @@ Public Class busDocuments
                 Dim arrFileByteArray(SharedItems.ChunkSize) As Byte
                 Dim NumberOfBytesRead As Integer = sourceFI.Read(arrFileByteArray, 0, SharedItems.ChunkSize)
 
-                Dim x2TotalBytesSaved As Double = NumberOfBytesRead
+                Dim TotalBytesSaved As Double = NumberOfBytesRead
 
                 While NumberOfBytesRead > 0
                     DocTransfer.SaveEotFile(strGuid, arrFileByteArray, NumberOfBytesRead)
                     NumberOfBytesRead = sourceFI.Read(arrFileByteArray, 0, SharedItems.ChunkSize)
 
-                    x2TotalBytesSaved = x2TotalBytesSaved + NumberOfBytesRead
+                    TotalBytesSaved = TotalBytesSaved + NumberOfBytesRead
                 End While
 
             Finally
