@@ -524,7 +524,7 @@ Public Class busDocuments
             Dim strCFD As String = "C" & CabinetID.ToString() & "D" & DocumentID.ToString & PathToDocument.Extension.Trim()
             Dim FullFileNameForContainter As String = IO.Path.Combine(FullContainerPath, strCFD)
 
-            Dim CompleatedCopy As Boolean = SaveFileToContinerLocation(PathToDocument, FullFileNameForContainter, DeleteSourceDocument)
+            SaveFileToContinerLocation(PathToDocument, FullFileNameForContainter, DeleteSourceDocument)
         Catch ex As Exception
             If ex.Message.StartsWith("Server encountered an internal error.") Then
                 Throw New Exception("Unable to communicate with the Server or the cabinet's container is currently unavailable.")
@@ -548,7 +548,7 @@ Public Class busDocuments
             Dim strCFD As String = "C" & CabinetID.ToString() & "D" & DocumentID.ToString & PathToDocument.Extension.Trim()
             Dim FullFileNameForContainter As String = IO.Path.Combine(FullContainerPath, strCFD)
 
-            Dim CompleatedCopy As Boolean = SaveFileToContinerLocation(PathToDocument, FullFileNameForContainter, DeleteSourceDocument)
+            SaveFileToContinerLocation(PathToDocument, FullFileNameForContainter, DeleteSourceDocument)
         Catch ex As Exception
             If ex.Message.StartsWith("Server encountered an internal error.") Then
                 Throw New Exception("Unable to communicate with the Server or the cabinet's container is currently unavailable.")
@@ -605,8 +605,8 @@ Public Class busDocuments
             Dim arrFileByteArray() As Byte = busOthers.ConvertFileIntoByteArray(PathToDocument.FullName)
 
             'push file to cabinet's container
-            Dim NumberOfBytesSaved As Integer = DocTransfer.SaveEotFile(FullFileNameForContainter, strMD5Hash, arrFileByteArray)
-            If NumberOfBytesSaved = 0 Then Throw New Exception("The document could not be saved in the cabinet's container.")
+            Dim SaveCompleted As Boolean = DocTransfer.SaveEotFile(FullFileNameForContainter, strMD5Hash, arrFileByteArray)
+            If Not SaveCompleted Then Throw New Exception("The document could not be saved in the cabinet's container.")
 
             If DeleteSourceDocument Then
                 My.Computer.FileSystem.DeleteFile(PathToDocument.FullName)
