@@ -43,8 +43,7 @@ Public Class busDocumentTransfer
     End Sub
 
     Public Function GetPartOfEOTFile(ByVal UNCPathTOFile As String, ByVal offset As Integer, ByVal ChunckSize As Integer, ByRef BytesRead As Integer) As Byte()
-        Dim DataFile As FileStream = Nothing
-        DataFile = File.Open(UNCPathTOFile, FileMode.Open, FileAccess.Read, FileShare.Read)
+        Dim DataFile As FileStream = File.Open(UNCPathTOFile, FileMode.Open, FileAccess.Read, FileShare.Read)
 
         Dim FileDataArray(0 To ChunckSize) As Byte
         DataFile.Seek(offset, SeekOrigin.Begin)
@@ -160,8 +159,8 @@ Public Class busDocumentTransfer
     Public Function GetFileInContainer(ByVal UNCPathTOFile As String) As Byte()
         Try
             If File.Exists(UNCPathTOFile) Then
-                Dim busVLib As New busOther
-                Return busVLib.ConvertFileIntoByteArray(UNCPathTOFile)
+                Dim oOther As New busOther
+                Return oOther.ConvertFileIntoByteArray(UNCPathTOFile)
             Else
                 Return Nothing
             End If
@@ -171,8 +170,8 @@ Public Class busDocumentTransfer
     End Function
 
     Public Function GetTextFromFile(ByVal PathToFile As String) As String
-        Dim busTextExtraction1 As New busTextExtraction
-        Return busTextExtraction1.GetText(PathToFile)
+        Dim oTextExtraction As New busTextExtraction
+        Return oTextExtraction.GetText(PathToFile)
     End Function
 
     Public Function GetActiveUsrs() As DataTable
