@@ -60,7 +60,7 @@ Public Class busOther
 
     Public Function GetMD5Hash(ByVal strFilePath As String) As String
         Try
-            If Not File.Exists(strFilePath) Then Throw New Exception("Hash Failed. Cannot find file " & strFilePath.ToString)
+            If Not File.Exists(strFilePath) Then Throw New Exception("Hash Failed. Cannot find file " & strFilePath)
             Dim _fileStream As New FileStream(strFilePath, FileMode.Open, FileAccess.Read, FileShare.Read, 8192)
             Dim _csp As New MD5CryptoServiceProvider
             _csp.ComputeHash(_fileStream) : _fileStream.Close()
@@ -75,8 +75,7 @@ Public Class busOther
         End Try
     End Function
     Public Function ConvertFileIntoByteArray(ByVal FilePath As String) As Byte()
-        Dim fs As FileStream = Nothing
-        fs = File.Open(FilePath, FileMode.Open, FileAccess.Read, FileShare.Read)
+        Dim fs As FileStream = File.Open(FilePath, FileMode.Open, FileAccess.Read, FileShare.Read)
         Dim len As Long = fs.Length
         Dim bytefiledata(CInt(len - 1)) As Byte
         fs.Read(bytefiledata, 0, CInt(len))
@@ -85,15 +84,11 @@ Public Class busOther
     End Function
 
     Public Function ConvertByteArrayToFile(ByVal strPathToCreateFile As String, ByVal FileByteArray As Byte()) As Boolean
-        Dim result As Boolean
-        Dim oFileStream As System.IO.FileStream
-        oFileStream = New System.IO.FileStream(strPathToCreateFile, System.IO.FileMode.Create, System.IO.FileAccess.Write)
-        Dim FileLenght As Integer = FileByteArray.Length
-        oFileStream.Write(FileByteArray, 0, FileLenght)
+        Dim oFileStream As New System.IO.FileStream(strPathToCreateFile, System.IO.FileMode.Create, System.IO.FileAccess.Write)
+        oFileStream.Write(FileByteArray, 0, FileByteArray.Length)
         oFileStream.Flush()
         oFileStream.Close()
-        result = True
-        Return result
+        Return True
     End Function
 
     Public Shared Function GetUniqueFileName(ByVal DirPath As String, ByVal LogFileName As String) As Integer
