@@ -28,8 +28,7 @@ Public Class busFolders
                 bd.AddDocRecord(CabinetID, folderid, dr("Name").ToString.Trim, Core.SharedItems.UserID, "dir", 0, Document.enumDocumentType.Folder, 0)
             Next
 
-            Dim objType As Type = GetType(busDocumentTransfer)
-            Dim remoteinstance As busDocumentTransfer = Activator.GetObject(objType, Core.SharedItems.GetRemotingPath_DocumentTransfer())
+            Dim remoteinstance As busDocumentTransfer = Activator.GetObject(GetType(busDocumentTransfer), Core.SharedItems.GetRemotingPath_DocumentTransfer())
             remoteinstance.CreateFolder(FolderAbsPath)
 
             Dim ba As New busAudit
@@ -101,8 +100,7 @@ Public Class busFolders
             strFolderPath = IO.Path.Combine(cabinetdir, "DocContainer\C" & CabinetID.ToString)
             strFolderPath = IO.Path.Combine(strFolderPath, "F" & FolderID.ToString)
 
-            Dim objType As Type = GetType(busDocumentTransfer)
-            Dim remoteinstance As busDocumentTransfer = Activator.GetObject(objType, Core.SharedItems.GetRemotingPath_DocumentTransfer())
+            Dim remoteinstance As busDocumentTransfer = Activator.GetObject(GetType(busDocumentTransfer), Core.SharedItems.GetRemotingPath_DocumentTransfer())
             remoteinstance.DeleteFolder(strFolderPath)
 
 
