@@ -134,8 +134,7 @@ Public Class busTextExtraction
             ' The file is decoded with the code page passed to GetEncoding rather than by BOM
             ' detection. That affects any non-ASCII bytes outside RTF escape sequences.
             Using r As TextReader = New StreamReader(fileName, Encoding.GetEncoding(1251))
-                Dim data As String = r.ReadToEnd()
-                rtf.Rtf = data
+                rtf.Rtf = r.ReadToEnd()
                 ' Returning inside the Using block still disposes the reader before the method
                 ' exits.
                 Return rtf.Text
