@@ -161,7 +161,7 @@ Public Class busDocuments
     ''' Gets document from container and returns location that is is now 
     ''' located at.
     ''' </summary>
-    Public Function GetDocument(ByVal DocInfo As Document, ByVal CreateGuid As GetDocumentType) As String
+    Public Function GetDocument(ByVal DocInfo As Document, ByVal TransportType As GetDocumentType) As String
         'get cabinet's container path
         Dim busCab As New busCabinets
         Dim strContainerPath As String = busCab.GetCabinetContainerPath(DocInfo.CabinetID)
@@ -183,7 +183,7 @@ Public Class busDocuments
             IO.Directory.CreateDirectory(strWebDirname.Trim())
         End If
 
-        Select Case CreateGuid
+        Select Case TransportType
             Case GetDocumentType.View
                 strWebDirname = IO.Path.Combine(strWebDirname, "FXPS-View-" & strCFD)
 
@@ -217,9 +217,9 @@ Public Class busDocuments
     Public Sub CleanUpWindowsFolder()
 
         Try
-            Dim sPermanentPath2 As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "GarroLiaDocs")
+            Dim sPermanentPath As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "GarroLiaDocs")
 
-            For Each sFileName As String In My.Computer.FileSystem.GetFiles(sPermanentPath2, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly)
+            For Each sFileName As String In My.Computer.FileSystem.GetFiles(sPermanentPath, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly)
                 Try
                     If IO.Path.GetFileName(sFileName).Trim().StartsWith("FXPS-View-") Or IO.Path.GetFileName(sFileName).Trim().StartsWith("FXPS-PreView-") Then
                         My.Computer.FileSystem.DeleteFile(sFileName)
@@ -249,46 +249,45 @@ Public Class busDocuments
     'takes a file from the container and transfers it to the client
     Private Sub GetFileTransport(ByVal PathToFileInContainer As String, ByVal DestinationFileName As String)
 
-        Dim t As System.Type = GetType(busDocumentTransfer)
-        Dim cs1 As busDocumentTransfer = CType(System.Activator.GetObject(t, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+        Dim DocTransfer As busDocumentTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
         'get file size
-        Dim intFileSize As Integer = cs1.GetFileSize(PathToFileInContainer)
+        Dim intFileSize As Integer = DocTransfer.GetFileSize(PathToFileInContainer)
 
         If intFileSize > SharedItems.ChunkSize Then
 
             Dim fi As New IO.FileInfo(PathToFileInContainer)
             Dim iBytesRead As Integer = 0
-            Dim x3TotalBytesRead As Integer = 0 'keapes a running total of bytes that have been redeived
+            Dim TotalBytesRead As Integer = 0 'keapes a running total of bytes that have been redeived
             Dim arrFileByteArray() As Byte
 
             'get first chunk of EoT file
-            arrFileByteArray = cs1.GetPartOfEOTFile(PathToFileInContainer, 0, SharedItems.ChunkSize, iBytesRead)
+            arrFileByteArray = DocTransfer.GetPartOfEOTFile(PathToFileInContainer, 0, SharedItems.ChunkSize, iBytesRead)
 
             'wite chunk to file on clients pc
             ConvertPieceOfByteArrayToFile(DestinationFileName, arrFileByteArray, iBytesRead)
 
-            x3TotalBytesRead += iBytesRead
+            TotalBytesRead += iBytesRead
 
             'if the first chunck read was 100% the size of the file then while loop will not be visited
             While iBytesRead > 0
 
-                arrFileByteArray = cs1.GetPartOfEOTFile(PathToFileInContainer, x3TotalBytesRead, SharedItems.ChunkSize, iBytesRead)
+                arrFileByteArray = DocTransfer.GetPartOfEOTFile(PathToFileInContainer, TotalBytesRead, SharedItems.ChunkSize, iBytesRead)
 
                 ConvertPieceOfByteArrayToFile(DestinationFileName, arrFileByteArray, iBytesRead)
 
                 'update progress bar
-                x3TotalBytesRead += iBytesRead
+                TotalBytesRead += iBytesRead
 
                 Try
-                    RaiseEvent FileTransport(String.Format("Please Wait.  Downloading: {0}%", (Math.Round(x3TotalBytesRead / intFileSize, 2) * 100).ToString.Trim))
+                    RaiseEvent FileTransport(String.Format("Please Wait.  Downloading: {0}%", (Math.Round(TotalBytesRead / intFileSize, 2) * 100).ToString.Trim))
                 Catch ex As Exception
                     RaiseEvent FileTransport("Please Wait.  Downloading file.")
                 End Try
             End While
 
         Else
-            Dim arrFileByteArray() As Byte = cs1.GetFileInContainer(PathToFileInContainer)
+            Dim arrFileByteArray() As Byte = DocTransfer.GetFileInContainer(PathToFileInContainer)
             If arrFileByteArray IsNot Nothing AndAlso arrFileByteArray.Length > 0 Then
                 Dim busOthers As New busOther
                 busOthers.ConvertByteArrayToFile(DestinationFileName, arrFileByteArray)
@@ -338,11 +337,10 @@ Public Class busDocuments
             strContAdd_CFD = IO.Path.Combine(strContAdd_CFD, "C" & DocInfo.CabinetID.ToString() & "D" & DocInfo.DocumentID.ToString() & "." & DocInfo.Extension.Trim())
 
             'create  copy of web member to remote server docs
-            Dim t As System.Type = GetType(busDocumentTransfer)
-            Dim cs1 As busDocumentTransfer = CType(System.Activator.GetObject(t, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+            Dim DocTransfer As busDocumentTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
             'delete file from container
-            cs1.DeleteDocument(strContAdd_CFD)
+            DocTransfer.DeleteDocument(strContAdd_CFD)
 
             Return True
         End If
@@ -413,9 +411,9 @@ Public Class busDocuments
     End Function
 
     Public Function ScanDocument(ByVal CabinetID As Integer, ByVal FolderID As Integer, ByVal AttachedToID As Integer, ByVal Name As String, ByVal CreatedBy As Integer) As CommonClasses.Document
-        Dim sStartUpPath As String = My.Computer.FileSystem.GetTempFileName
-        Dim sTargetFileName As String = IO.Path.ChangeExtension(sStartUpPath, "tif")
-        My.Computer.FileSystem.RenameFile(sStartUpPath, IO.Path.GetFileName(sTargetFileName))
+        Dim sTempFileName As String = My.Computer.FileSystem.GetTempFileName
+        Dim sTargetFileName As String = IO.Path.ChangeExtension(sTempFileName, "tif")
+        My.Computer.FileSystem.RenameFile(sTempFileName, IO.Path.GetFileName(sTargetFileName))
         Dim scan As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "GarroLia.Docs.Imager.exe")
         Dim param As String = String.Empty
         param = "/scan " & Chr(34) & sTargetFileName & Chr(34)
@@ -455,34 +453,33 @@ Public Class busDocuments
 
     'Gets the given file's associated Windows application.
     Public Function GetWinFileAssoc(ByVal strFullPathToExistingDocument As String) As String
-        Dim strA As String = String.Empty
+        Dim strDocPath As String = String.Empty
         Dim strReturn As String
-        Dim strFNToDelete As Boolean = False
+        Dim DeleteTempFile As Boolean = False
         Dim strFileName As String
         Try
-            strA = strFullPathToExistingDocument
+            strDocPath = strFullPathToExistingDocument
 
             If Not System.IO.File.Exists(strFullPathToExistingDocument) Then
                 'extract extension from original file
-                strA = My.Computer.FileSystem.GetTempFileName
+                strDocPath = My.Computer.FileSystem.GetTempFileName
 
                 Dim ftmp_Parts As String() = strFullPathToExistingDocument.Trim().Split("."c)
-                Dim strExtension As String = ftmp_Parts(ftmp_Parts.Length - 1).ToString().Trim
+                Dim strExtension As String = ftmp_Parts(ftmp_Parts.Length - 1).Trim
 
-                Dim TmpFI As New System.IO.FileInfo(strA.Trim())
+                Dim TmpFI As New System.IO.FileInfo(strDocPath.Trim())
 
                 strFileName = System.Guid.NewGuid.ToString & "." & strExtension.Trim()
 
-                My.Computer.FileSystem.RenameFile(strA.Trim(), strFileName)
-                strA = IO.Path.Combine(TmpFI.DirectoryName, strFileName)
-                strFNToDelete = True
+                My.Computer.FileSystem.RenameFile(strDocPath.Trim(), strFileName)
+                strDocPath = IO.Path.Combine(TmpFI.DirectoryName, strFileName)
+                DeleteTempFile = True
             End If
 
             Dim strResult As StringBuilder = New StringBuilder(2500)
-            Dim MyReturn As String = String.Empty
-            Dim fi As New IO.FileInfo(strA)
-            Dim func As Integer = FindExecutable(fi.Name, fi.DirectoryName, strResult)
-            Select Case func
+            Dim fi As New IO.FileInfo(strDocPath)
+            Dim intReturnCode As Integer = FindExecutable(fi.Name, fi.DirectoryName, strResult)
+            Select Case intReturnCode
                 Case 31 : Throw New System.Exception("no association")
                 Case 2 : Throw New System.Exception("file not found")
                 Case 3 : Throw New System.Exception("path not found")
@@ -495,9 +492,9 @@ Public Class busDocuments
         Finally
 
             'delete temp file if one was created
-            If strFNToDelete = True Then
+            If DeleteTempFile = True Then
                 Try
-                    My.Computer.FileSystem.DeleteFile(strA)
+                    My.Computer.FileSystem.DeleteFile(strDocPath)
                 Catch ex As Exception
                 End Try
             End If
@@ -527,7 +524,7 @@ Public Class busDocuments
             Dim strCFD As String = "C" & CabinetID.ToString() & "D" & DocumentID.ToString & PathToDocument.Extension.Trim()
             Dim FullFileNameForContainter As String = IO.Path.Combine(FullContainerPath, strCFD)
 
-            Dim CompleatedCopy As Boolean = SaveFileToContinerLocation(PathToDocument, FullFileNameForContainter, DeleteSourceDocument)
+            SaveFileToContinerLocation(PathToDocument, FullFileNameForContainter, DeleteSourceDocument)
         Catch ex As Exception
             If ex.Message.StartsWith("Server encountered an internal error.") Then
                 Throw New Exception("Unable to communicate with the Server or the cabinet's container is currently unavailable.")
@@ -551,7 +548,7 @@ Public Class busDocuments
             Dim strCFD As String = "C" & CabinetID.ToString() & "D" & DocumentID.ToString & PathToDocument.Extension.Trim()
             Dim FullFileNameForContainter As String = IO.Path.Combine(FullContainerPath, strCFD)
 
-            Dim CompleatedCopy As Boolean = SaveFileToContinerLocation(PathToDocument, FullFileNameForContainter, DeleteSourceDocument)
+            SaveFileToContinerLocation(PathToDocument, FullFileNameForContainter, DeleteSourceDocument)
         Catch ex As Exception
             If ex.Message.StartsWith("Server encountered an internal error.") Then
                 Throw New Exception("Unable to communicate with the Server or the cabinet's container is currently unavailable.")
@@ -569,8 +566,7 @@ Public Class busDocuments
         Dim strMD5Hash As String = busOthers.GetMD5Hash(PathToDocument.FullName)
 
         'create  copy of web member to remote server docs
-        Dim t As System.Type = GetType(busDocumentTransfer)
-        Dim cs1 As busDocumentTransfer = CType(System.Activator.GetObject(t, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+        Dim DocTransfer As busDocumentTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
         If PathToDocument.Length > SharedItems.ChunkSize Then
 
@@ -581,13 +577,13 @@ Public Class busDocuments
                 Dim arrFileByteArray(SharedItems.ChunkSize) As Byte
                 Dim NumberOfBytesRead As Integer = sourceFI.Read(arrFileByteArray, 0, SharedItems.ChunkSize)
 
-                Dim x2TotalBytesSaved As Double = NumberOfBytesRead
+                Dim TotalBytesSaved As Double = NumberOfBytesRead
 
                 While NumberOfBytesRead > 0
-                    cs1.SaveEotFile(strGuid, arrFileByteArray, NumberOfBytesRead)
+                    DocTransfer.SaveEotFile(strGuid, arrFileByteArray, NumberOfBytesRead)
                     NumberOfBytesRead = sourceFI.Read(arrFileByteArray, 0, SharedItems.ChunkSize)
 
-                    x2TotalBytesSaved = x2TotalBytesSaved + NumberOfBytesRead
+                    TotalBytesSaved = TotalBytesSaved + NumberOfBytesRead
                 End While
 
             Finally
@@ -596,7 +592,7 @@ Public Class busDocuments
                 sourceFI = Nothing
             End Try
 
-            Dim MoveCompleat As Boolean = cs1.MoveFinishedChunkedEotFile(strGuid, FullFileNameForContainter, strMD5Hash)
+            Dim MoveCompleat As Boolean = DocTransfer.MoveFinishedChunkedEotFile(strGuid, FullFileNameForContainter, strMD5Hash)
             If Not MoveCompleat Then Throw New Exception("The document could not be saved in the cabinet's container.")
 
             If DeleteSourceDocument Then
@@ -609,8 +605,8 @@ Public Class busDocuments
             Dim arrFileByteArray() As Byte = busOthers.ConvertFileIntoByteArray(PathToDocument.FullName)
 
             'push file to cabinet's container
-            Dim NumberOfBytesSaved As Integer = cs1.SaveEotFile(FullFileNameForContainter, strMD5Hash, arrFileByteArray)
-            If NumberOfBytesSaved = 0 Then Throw New Exception("The document could not be saved in the cabinet's container.")
+            Dim SaveCompleted As Boolean = DocTransfer.SaveEotFile(FullFileNameForContainter, strMD5Hash, arrFileByteArray)
+            If Not SaveCompleted Then Throw New Exception("The document could not be saved in the cabinet's container.")
 
             If DeleteSourceDocument Then
                 My.Computer.FileSystem.DeleteFile(PathToDocument.FullName)
@@ -626,8 +622,7 @@ Public Class busDocuments
     ''Moves a document from one location to another
     Public Sub MoveDocument(ByVal SourceDocInfo As Document, ByVal DestCabinetID As Integer, ByVal DestFolderID As Integer, ByVal AttachedToID As Integer)
         'create  copy of web member to remote server docs
-        Dim t As System.Type = GetType(busDocumentTransfer)
-        Dim cs1 As busDocumentTransfer = CType(System.Activator.GetObject(t, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+        Dim DocTransfer As busDocumentTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
         Dim SourceFileSize As Integer
         Dim DestFileSize As Integer
@@ -643,7 +638,7 @@ Public Class busDocuments
 
         'get sourcfile size 
         If SourceDocInfo.Type = Document.enumDocumentType.eDocument Then
-            SourceFileSize = cs1.GetFileSize(strFullFileNameInContainterS)
+            SourceFileSize = DocTransfer.GetFileSize(strFullFileNameInContainterS)
         End If
 
         Dim DestDocID As Integer = CopyDocument(SourceDocInfo, DestCabinetID, DestFolderID, AttachedToID)
@@ -659,7 +654,7 @@ Public Class busDocuments
 
         If SourceDocInfo.Type = Document.enumDocumentType.eDocument Then
             'get sourcfile size 
-            DestFileSize = cs1.GetFileSize(strFullFileNameInContainter2)
+            DestFileSize = DocTransfer.GetFileSize(strFullFileNameInContainter2)
 
             If SourceFileSize = DestFileSize Then   'if the above funciton sucsessfully passed one file to the other
                 DeleteDocument(SourceDocInfo)
@@ -703,8 +698,7 @@ Public Class busDocuments
     Public Function CopyDocument(ByVal SourceDocInfo As Document, ByVal DestCabinetID As Integer, ByVal DestFolderID As Integer, ByVal AttachedToID As Integer) As Integer
 
         'create  copy of web member to remote server docs
-        Dim t As System.Type = GetType(busDocumentTransfer)
-        Dim cs1 As busDocumentTransfer = CType(System.Activator.GetObject(t, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+        Dim DocTransfer As busDocumentTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
 
         'get cabinet's container path
@@ -722,7 +716,7 @@ Public Class busDocuments
         Dim intSourceFileSize As Integer
         If SourceDocInfo.Type = Document.enumDocumentType.eDocument Then
             'get sourcfile size 
-            intSourceFileSize = cs1.GetFileSize(strFullFileNameInContainter)
+            intSourceFileSize = DocTransfer.GetFileSize(strFullFileNameInContainter)
         End If
 
         'create a record in the DB for the copy
@@ -743,7 +737,7 @@ Public Class busDocuments
         If SourceDocInfo.Type = Document.enumDocumentType.eDocument Then
             'create copy
             Try
-                cs1.CopyDocument(strFullFileNameInContainter, strFullFileNameInContainter2)
+                DocTransfer.CopyDocument(strFullFileNameInContainter, strFullFileNameInContainter2)
             Catch ex As Exception
                 'no file behind the copy's record, so the record goes too
                 Call New datDocuments().DeleteDocument(DestDocID)
