@@ -176,13 +176,13 @@ Public Class frmMgtEditCabinet
             ' other code is shown as String. The same codes are passed back when CreateNewIndexes
             ' adds an index.
             Select Case CType(dr.Item("Type"), Byte)
-                Case 0
+                Case SharedItems.DataTypeFields.TEXT
                     trN.SetValue("tcolType", "String")
-                Case 1
+                Case SharedItems.DataTypeFields.NUMERIC
                     trN.SetValue("tcolType", "Numeric")
-                Case 2
+                Case SharedItems.DataTypeFields.INTEGER
                     trN.SetValue("tcolType", "AutoID")
-                Case 3
+                Case SharedItems.DataTypeFields.DATE
                     trN.SetValue("tcolType", "DateTime")
                 Case Else
                     trN.SetValue("tcolType", "String")
@@ -425,24 +425,24 @@ Public Class frmMgtEditCabinet
                 Select Case strTag
                     Case "<<<NEWINDEX_STRING>>>"
                         'Create as a string type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, 0)
+                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.TEXT)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), 0)
+                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.TEXT)
                     Case "<<<NEWINDEX_NUMERIC>>>"
                         'Create as a numeric type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, 1)
+                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.NUMERIC)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), 1)
+                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.NUMERIC)
                     Case "<<<NEWINDEX_DATETIME>>>"
                         'Create as a datetime type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, 3)
+                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.DATE)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), 3)
+                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.DATE)
                     Case "<<<NEWINDEX_AUTOID>>>"
                         'Create as a autoid type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, 2)
+                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.INTEGER)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), 2)
+                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.INTEGER)
                 End Select
             End If
         Next
