@@ -33,9 +33,9 @@ Public Class frmMgtCabinets
       ' parentNode stays Nothing, so every cabinet becomes a top-level node.
       Dim parentNode As TreeListNode = Nothing
       Dim cabinetData As New DataTable
-      Dim busResult As New busCabinets
+      Dim objCabinets As New busCabinets
       ' The empty table is filled by GetCabinetList and then read row by row.
-      busResult.GetCabinetList(cabinetData)
+      objCabinets.GetCabinetList(cabinetData)
       Dim childNode As TreeListNode
       For Each row As DataRow In cabinetData.Rows
         childNode = tlstCabinets.AppendNode(Nothing, parentNode)

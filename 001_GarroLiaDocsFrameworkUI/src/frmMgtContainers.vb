@@ -84,15 +84,15 @@ Public Class frmMgtContainers
         ' An error on any row stops loading with a message and leaves the nodes appended up to
         ' that point.
         Try
-            Dim _dtCatagories As New DataTable
+            Dim _dtContainers As New DataTable
             Dim objCabinets As New Business.busCabinets
             ' GetContainerList fills the table passed to it instead of returning one.
-            objCabinets.GetContainerList(_dtCatagories)
+            objCabinets.GetContainerList(_dtContainers)
 
             Dim parent As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
             Dim childnode As DevExpress.XtraTreeList.Nodes.TreeListNode
 
-            For Each _Row As DataRow In _dtCatagories.Rows
+            For Each _Row As DataRow In _dtContainers.Rows
                 ' A Nothing parent makes every row a root node, so the list is flat.
                 childnode = Me.tlstContainers.AppendNode(Nothing, parent)
                 childnode.SetValue("tcolName", _Row("Name").ToString.Trim)

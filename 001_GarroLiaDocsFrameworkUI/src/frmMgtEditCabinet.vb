@@ -138,15 +138,15 @@ Public Class frmMgtEditCabinet
     ''' before another is added.
     ''' </summary>
     Private Sub barbtnAutoID_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnAutoID.ItemClick
-        Dim b As Boolean = False
+        Dim AutoIDExists As Boolean = False
         For Each trN As TreeListNode In tlstIndexes.Nodes
             If trN.GetDisplayText("tcolType").Trim = "AutoID" Then
-                b = True
+                AutoIDExists = True
                 XtraMessageBox.Show("You can only have one AutoID index per cabinet.", SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit For
             End If
         Next
-        If b = False Then
+        If AutoIDExists = False Then
             Dim trNode As TreeListNode = Nothing
             Dim trNode2 As TreeListNode = tlstIndexes.AppendNode(New Object() {"", "AutoID"}, trNode)
             trNode2.Tag = "<<<NEWINDEX_AUTOID>>>"
@@ -162,9 +162,9 @@ Public Class frmMgtEditCabinet
     ''' strings.
     ''' </summary>
     Private Sub GetIndexNames()
-        Dim b As New busCabinets
+        Dim objCabinets As New busCabinets
         Dim dtIndexNames As New DataTable
-        b.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
+        objCabinets.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
 
         Dim trNode As TreeListNode = Nothing
         Dim trN As TreeListNode
@@ -194,9 +194,9 @@ Public Class frmMgtEditCabinet
     ''' DoesTabExistInTree and RenameTabs can match it to its row.
     ''' </summary>
     Private Sub GetTabs()
-        Dim b As New busTabs
+        Dim objTabs As New busTabs
         Dim dtTabs As New DataTable
-        b.GetTabs(CabinetIDProperty, dtTabs)
+        objTabs.GetTabs(CabinetIDProperty, dtTabs)
 
         Dim trNode As TreeListNode = Nothing
         Dim trN As TreeListNode
@@ -235,10 +235,10 @@ Public Class frmMgtEditCabinet
     ''' only in the tree.
     ''' </summary>
     Private Sub btnAddTab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddTab.Click
-        Dim b As TreeListNode = Nothing
-        Dim c As TreeListNode = tlstDocTabs.AppendNode(Nothing, b)
-        c.Tag = "<<<NEWTAB>>>"
-        tlstDocTabs.FocusedNode = c
+        Dim trNode As TreeListNode = Nothing
+        Dim trNode2 As TreeListNode = tlstDocTabs.AppendNode(Nothing, trNode)
+        trNode2.Tag = "<<<NEWTAB>>>"
+        tlstDocTabs.FocusedNode = trNode2
         tlstDocTabs.ShowEditor()
         TabsDirty = True
     End Sub
@@ -362,14 +362,14 @@ Public Class frmMgtEditCabinet
     ''' Deletes every saved index whose IndexID no longer appears as an integer tag in the tree.
     ''' </summary>
     Private Sub DeleteIndexes()
-        Dim b As New busCabinets
+        Dim objCabinets As New busCabinets
         Dim dtIndexNames As New DataTable
-        b.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
+        objCabinets.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
         For Each dr As DataRow In dtIndexNames.Rows
             If DoesIndexExistInTree(CType(dr.Item("IndexID"), Integer)) Then
                 Continue For
             Else
-                b.DeleteIndexes(CabinetIDProperty, CType(dr.Item("IndexID"), Integer))
+                objCabinets.DeleteIndexes(CabinetIDProperty, CType(dr.Item("IndexID"), Integer))
             End If
         Next
     End Sub
@@ -390,9 +390,9 @@ Public Class frmMgtEditCabinet
     ''' marker-tagged new nodes, and Exit For leaves only the inner loop once the match is handled.
     ''' </summary>
     Private Sub RenameIndexes()
-        Dim b As New busCabinets
+        Dim objCabinets As New busCabinets
         Dim dtIndexNames As New DataTable
-        b.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
+        objCabinets.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
 
         For Each dr As DataRow In dtIndexNames.Rows
             For Each trN As TreeListNode In tlstIndexes.Nodes
@@ -405,7 +405,7 @@ Public Class frmMgtEditCabinet
                             Exit For
                         Else
                             'No need to check for AutoID as the renaming for AutoID will not be enabled in the tree
-                            b.RenameIndex(trN.GetDisplayText("tcolIndexName").Trim, CType(trN.Tag, Integer))
+                            objCabinets.RenameIndex(trN.GetDisplayText("tcolIndexName").Trim, CType(trN.Tag, Integer))
                             Exit For
                         End If
                     End If
@@ -414,7 +414,7 @@ Public Class frmMgtEditCabinet
         Next
     End Sub
     Private Sub CreateNewIndexes()
-        Dim b As New busCabinets
+        Dim objCabinets As New busCabinets
         Dim trN As TreeListNode
         For Each trN In tlstIndexes.Nodes
             ' Each marker tag is replaced by the IndexID that AddCabinetIndex returns, so the node
@@ -425,24 +425,24 @@ Public Class frmMgtEditCabinet
                 Select Case strTag
                     Case "<<<NEWINDEX_STRING>>>"
                         'Create as a string type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.TEXT)
+                        trN.Tag = objCabinets.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.TEXT)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.TEXT)
+                        objCabinets.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.TEXT)
                     Case "<<<NEWINDEX_NUMERIC>>>"
                         'Create as a numeric type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.NUMERIC)
+                        trN.Tag = objCabinets.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.NUMERIC)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.NUMERIC)
+                        objCabinets.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.NUMERIC)
                     Case "<<<NEWINDEX_DATETIME>>>"
                         'Create as a datetime type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.DATE)
+                        trN.Tag = objCabinets.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.DATE)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.DATE)
+                        objCabinets.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.DATE)
                     Case "<<<NEWINDEX_AUTOID>>>"
                         'Create as a autoid type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.INTEGER)
+                        trN.Tag = objCabinets.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.INTEGER)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.INTEGER)
+                        objCabinets.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.INTEGER)
                 End Select
             End If
         Next
@@ -453,10 +453,10 @@ Public Class frmMgtEditCabinet
     ''' </summary>
     Private Sub SetIndexOrder()
         Dim c As Integer = 0
-        Dim b As New busCabinets
+        Dim objCabinets As New busCabinets
         Dim trN As TreeListNode
         For Each trN In tlstIndexes.Nodes
-            b.SetIndexOrderID(CType(trN.Tag, Integer), c)
+            objCabinets.SetIndexOrderID(CType(trN.Tag, Integer), c)
             c += 1
         Next
     End Sub
@@ -467,8 +467,8 @@ Public Class frmMgtEditCabinet
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
             If CabinetNameIsDirty Then
-                Dim b As New busCabinets
-                b.RenameCabinet(CabinetID, txtCabinetName.Text.Trim)
+                Dim objCabinets As New busCabinets
+                objCabinets.RenameCabinet(CabinetID, txtCabinetName.Text.Trim)
             End If
             If IndexesDirty Then
                 SaveIndexChanges()

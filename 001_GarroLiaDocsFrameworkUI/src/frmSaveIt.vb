@@ -32,11 +32,11 @@ Partial Public Class frmSaveIt
     ''' can leave only part of the selection applied.
     ''' </summary>
     Public Sub SetInfo(ByVal CabinetID As Integer, ByVal FolderID As Integer)
-        Dim xBus As busCabinets
+        Dim objCabinets As busCabinets
         Dim xCon As Integer
         Try
-            xBus = New busCabinets
-            xCon = xBus.GetCabinetInfo(CabinetID).ContainerID
+            objCabinets = New busCabinets
+            xCon = objCabinets.GetCabinetInfo(CabinetID).ContainerID
             lupContainers.EditValue = xCon
             lupCabinets.EditValue = CabinetID
             IFolders.SetFolderByID = FolderID
@@ -102,8 +102,8 @@ Partial Public Class frmSaveIt
             Me.Update()
             Me.Refresh()
             Dim dt As DataTable = New DataTable
-            Dim xBus As busCabinets = New busCabinets
-            xBus.GetContainerList(dt)
+            Dim objCabinets As busCabinets = New busCabinets
+            objCabinets.GetContainerList(dt)
             With lupContainers
                 .Properties.DataSource = dt
                 .Properties.DisplayMember = "Name"
@@ -240,8 +240,8 @@ Partial Public Class frmSaveIt
     ''' </summary>
     Private Sub lupContainers_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lupContainers.EditValueChanged
         Dim dt As DataTable = New DataTable
-        Dim xBus As busCabinets = New busCabinets
-        xBus.GetCabinetList(CInt(lupContainers.EditValue), dt)
+        Dim objCabinets As busCabinets = New busCabinets
+        objCabinets.GetCabinetList(CInt(lupContainers.EditValue), dt)
         With lupCabinets
             .Properties.DataSource = dt
             .Properties.DisplayMember = "Name"

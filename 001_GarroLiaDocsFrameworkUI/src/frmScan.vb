@@ -62,8 +62,8 @@ Public Class frmScan
             Me.chkAttachTo.Visible = False
         Else
             Dim oBusDocuments As New Business.busDocuments
-            Dim AttachedToName As Document = oBusDocuments.GetDocumentRecord(AttachedToID)
-            Me.chkAttachTo.Text = String.Format("Attach To: {0}", AttachedToName.Name.Trim)
+            Dim AttachedToDocument As Document = oBusDocuments.GetDocumentRecord(AttachedToID)
+            Me.chkAttachTo.Text = String.Format("Attach To: {0}", AttachedToDocument.Name.Trim)
             Me.chkAttachTo.Checked = True
         End If
     End Sub
@@ -75,8 +75,8 @@ Public Class frmScan
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
             Dim args As BGArgs = CType(e.Argument, BGArgs)
-            Dim bls As New Business.busDocuments
-            Dim NewDocument As Document = bls.ScanDocument(args.CabinetID, args.FolderID, args.AttachedToID, args.DocName.Trim, SharedItems.UserID)
+            Dim objDocuments As New Business.busDocuments
+            Dim NewDocument As Document = objDocuments.ScanDocument(args.CabinetID, args.FolderID, args.AttachedToID, args.DocName.Trim, SharedItems.UserID)
             e.Result = NewDocument
         Catch ex As Exception
             e.Result = ex

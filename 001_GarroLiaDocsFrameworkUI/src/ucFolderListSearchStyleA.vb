@@ -116,12 +116,12 @@ Public Class ucFolderListSearchStyleA
         Try
 
 
-            Dim xNode As DevExpress.XtraTreeList.Nodes.TreeListNode
-            xNode = Nothing
+            Dim parentNode As DevExpress.XtraTreeList.Nodes.TreeListNode
+            parentNode = Nothing
 
             ' Passing Nothing as parent appends an empty top-level row, whose And/Or, index and
             ' value cells the user then fills in.
-            TreeList1.AppendNode(Nothing, xNode)
+            TreeList1.AppendNode(Nothing, parentNode)
 
         Catch ex As Exception
 
