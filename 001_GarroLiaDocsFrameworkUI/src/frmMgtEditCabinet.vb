@@ -289,7 +289,7 @@ Public Class frmMgtEditCabinet
         Dim trN As TreeListNode
         For Each trN In tlstDocTabs.Nodes
             If trN.Tag.ToString = "<<<NEWTAB>>>" Then
-                busT.CreateTab(CabinetIDProperty, trN.GetDisplayText("tcolTabName").ToString.Trim)
+                busT.CreateTab(CabinetIDProperty, trN.GetDisplayText("tcolTabName").Trim)
             End If
         Next
     End Sub
@@ -304,10 +304,10 @@ Public Class frmMgtEditCabinet
             If TypeOf trN.Tag Is Integer Then
                 drows = dtTabs.Select("TabID = " & trN.Tag.ToString)
                 If drows.Length > 0 Then
-                    If drows(0)("Name").ToString.Trim = trN.GetDisplayText("tcolTabName").ToString.Trim Then
+                    If drows(0)("Name").ToString.Trim = trN.GetDisplayText("tcolTabName").Trim Then
                         Continue For
                     Else
-                        busT.RenameTab(trN.GetDisplayText("tcolTabName").ToString.Trim, CInt(trN.Tag))
+                        busT.RenameTab(trN.GetDisplayText("tcolTabName").Trim, CInt(trN.Tag))
                     End If
                 End If
             End If

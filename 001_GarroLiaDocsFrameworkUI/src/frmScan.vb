@@ -90,7 +90,7 @@ Public Class frmScan
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         If TypeOf e.Result Is Exception Then
-            XtraMessageBox.Show(CType(e.Result, Exception).Message.ToString, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            XtraMessageBox.Show(CType(e.Result, Exception).Message, SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             RaiseEvent NewDocCreated(CType(e.Result, Document).DocumentID)
         End If

@@ -12,7 +12,7 @@ Public Class frmSetConnectionInfo
     Private Sub GetInfo()
         ' Reads the shared in-memory address rather than the saved file. SaveChanges does not
         ' change it, so the list still shows the old address after a save.
-        Me.ListBoxControl1.Items.Add("GarroLia Server: " & GarroLia.Docs.Framework.Core.SharedItems.ServerAddress.ToString.Trim)
+        Me.ListBoxControl1.Items.Add("GarroLia Server: " & GarroLia.Docs.Framework.Core.SharedItems.ServerAddress.Trim)
 
     End Sub
 

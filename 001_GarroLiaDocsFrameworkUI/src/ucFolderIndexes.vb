@@ -102,7 +102,7 @@ Public Class ucFolderIndexes
                     ' Builds the column name from the node's tag. For example, Tag 3 reads column
                     ' "IndexID3" of the first folder row. If that column is missing, the exception
                     ' skips the remaining nodes.
-                    oNode.SetValue("tcolValue", dt.Rows(0)("IndexID" & CType(oNode.Tag, String).ToString).ToString.Trim)
+                    oNode.SetValue("tcolValue", dt.Rows(0)("IndexID" & CType(oNode.Tag, String)).ToString.Trim)
                 Next
             End If
         Catch ex As Exception

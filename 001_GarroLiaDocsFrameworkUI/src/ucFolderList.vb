@@ -182,13 +182,13 @@ Public Class ucFolderList
         ' only Previous, page 1 of several enables only Next, and any middle page enables both.
         ' The single-page case must come first because page 1 of 1 also matches the last-page
         ' test.
-        If (PageNumber = CInt(1) And intTotalPages = 1) Then
+        If (PageNumber = 1 And intTotalPages = 1) Then
             barbtnPrevious.Enabled = False
             barbtnNext.Enabled = False
         ElseIf PageNumber = intTotalPages Then
             barbtnPrevious.Enabled = True
             barbtnNext.Enabled = False
-        ElseIf (PageNumber = CInt(1) And intTotalPages > CInt(1)) Then
+        ElseIf (PageNumber = 1 And intTotalPages > 1) Then
             barbtnPrevious.Enabled = False
             barbtnNext.Enabled = True
         Else
@@ -382,7 +382,7 @@ Public Class ucFolderList
         Try
             ' When focus moves to no node, as when the list is cleared, the Node or its Tag is
             ' Nothing and the cast throws. The exception is swallowed and no event is raised.
-            RaiseEvent ChangedFolder(CType(CType(CType(e, NodeEventArgs).Node.Tag, DataRow).Item("FolderID"), Integer))
+            RaiseEvent ChangedFolder(CType(CType(e.Node.Tag, DataRow).Item("FolderID"), Integer))
         Catch ex As Exception
 
         End Try
