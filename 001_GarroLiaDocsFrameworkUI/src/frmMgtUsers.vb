@@ -66,8 +66,7 @@ Public Class frmMgtUsers
     Private ReadOnly Property GetSelectedUserName() As String
         Get
             ' Leading and trailing spaces are trimmed, matching the name shown in the list.
-            Dim strUserName As String = DirectCast(tlstUsers.FocusedNode.Tag, DataRow)("UserName").ToString.Trim
-            Return strUserName
+            Return DirectCast(tlstUsers.FocusedNode.Tag, DataRow)("UserName").ToString.Trim
         End Get
     End Property
 

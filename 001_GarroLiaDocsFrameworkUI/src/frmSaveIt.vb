@@ -33,11 +33,9 @@ Partial Public Class frmSaveIt
     ''' </summary>
     Public Sub SetInfo(ByVal CabinetID As Integer, ByVal FolderID As Integer)
         Dim objCabinets As busCabinets
-        Dim xCon As Integer
         Try
             objCabinets = New busCabinets
-            xCon = objCabinets.GetCabinetInfo(CabinetID).ContainerID
-            lupContainers.EditValue = xCon
+            lupContainers.EditValue = objCabinets.GetCabinetInfo(CabinetID).ContainerID
             lupCabinets.EditValue = CabinetID
             IFolders.SetFolderByID = FolderID
         Catch ex As Exception
