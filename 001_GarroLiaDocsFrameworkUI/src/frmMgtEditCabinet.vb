@@ -138,15 +138,15 @@ Public Class frmMgtEditCabinet
     ''' before another is added.
     ''' </summary>
     Private Sub barbtnAutoID_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnAutoID.ItemClick
-        Dim b As Boolean = False
+        Dim AutoIDExists As Boolean = False
         For Each trN As TreeListNode In tlstIndexes.Nodes
             If trN.GetDisplayText("tcolType").Trim = "AutoID" Then
-                b = True
+                AutoIDExists = True
                 XtraMessageBox.Show("You can only have one AutoID index per cabinet.", SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit For
             End If
         Next
-        If b = False Then
+        If AutoIDExists = False Then
             Dim trNode As TreeListNode = Nothing
             Dim trNode2 As TreeListNode = tlstIndexes.AppendNode(New Object() {"", "AutoID"}, trNode)
             trNode2.Tag = "<<<NEWINDEX_AUTOID>>>"
@@ -162,9 +162,9 @@ Public Class frmMgtEditCabinet
     ''' strings.
     ''' </summary>
     Private Sub GetIndexNames()
-        Dim b As New busCabinets
+        Dim objCabinets As New busCabinets
         Dim dtIndexNames As New DataTable
-        b.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
+        objCabinets.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
 
         Dim trNode As TreeListNode = Nothing
         Dim trN As TreeListNode
@@ -176,13 +176,13 @@ Public Class frmMgtEditCabinet
             ' other code is shown as String. The same codes are passed back when CreateNewIndexes
             ' adds an index.
             Select Case CType(dr.Item("Type"), Byte)
-                Case 0
+                Case SharedItems.DataTypeFields.TEXT
                     trN.SetValue("tcolType", "String")
-                Case 1
+                Case SharedItems.DataTypeFields.NUMERIC
                     trN.SetValue("tcolType", "Numeric")
-                Case 2
+                Case SharedItems.DataTypeFields.INTEGER
                     trN.SetValue("tcolType", "AutoID")
-                Case 3
+                Case SharedItems.DataTypeFields.DATE
                     trN.SetValue("tcolType", "DateTime")
                 Case Else
                     trN.SetValue("tcolType", "String")
@@ -194,9 +194,9 @@ Public Class frmMgtEditCabinet
     ''' DoesTabExistInTree and RenameTabs can match it to its row.
     ''' </summary>
     Private Sub GetTabs()
-        Dim b As New busTabs
+        Dim objTabs As New busTabs
         Dim dtTabs As New DataTable
-        b.GetTabs(CabinetIDProperty, dtTabs)
+        objTabs.GetTabs(CabinetIDProperty, dtTabs)
 
         Dim trNode As TreeListNode = Nothing
         Dim trN As TreeListNode
@@ -235,10 +235,10 @@ Public Class frmMgtEditCabinet
     ''' only in the tree.
     ''' </summary>
     Private Sub btnAddTab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddTab.Click
-        Dim b As TreeListNode = Nothing
-        Dim c As TreeListNode = tlstDocTabs.AppendNode(Nothing, b)
-        c.Tag = "<<<NEWTAB>>>"
-        tlstDocTabs.FocusedNode = c
+        Dim trNode As TreeListNode = Nothing
+        Dim trNode2 As TreeListNode = tlstDocTabs.AppendNode(Nothing, trNode)
+        trNode2.Tag = "<<<NEWTAB>>>"
+        tlstDocTabs.FocusedNode = trNode2
         tlstDocTabs.ShowEditor()
         TabsDirty = True
     End Sub
@@ -289,7 +289,7 @@ Public Class frmMgtEditCabinet
         Dim trN As TreeListNode
         For Each trN In tlstDocTabs.Nodes
             If trN.Tag.ToString = "<<<NEWTAB>>>" Then
-                busT.CreateTab(CabinetIDProperty, trN.GetDisplayText("tcolTabName").ToString.Trim)
+                busT.CreateTab(CabinetIDProperty, trN.GetDisplayText("tcolTabName").Trim)
             End If
         Next
     End Sub
@@ -304,10 +304,10 @@ Public Class frmMgtEditCabinet
             If TypeOf trN.Tag Is Integer Then
                 drows = dtTabs.Select("TabID = " & trN.Tag.ToString)
                 If drows.Length > 0 Then
-                    If drows(0)("Name").ToString.Trim = trN.GetDisplayText("tcolTabName").ToString.Trim Then
+                    If drows(0)("Name").ToString.Trim = trN.GetDisplayText("tcolTabName").Trim Then
                         Continue For
                     Else
-                        busT.RenameTab(trN.GetDisplayText("tcolTabName").ToString.Trim, CInt(trN.Tag))
+                        busT.RenameTab(trN.GetDisplayText("tcolTabName").Trim, CInt(trN.Tag))
                     End If
                 End If
             End If
@@ -362,14 +362,14 @@ Public Class frmMgtEditCabinet
     ''' Deletes every saved index whose IndexID no longer appears as an integer tag in the tree.
     ''' </summary>
     Private Sub DeleteIndexes()
-        Dim b As New busCabinets
+        Dim objCabinets As New busCabinets
         Dim dtIndexNames As New DataTable
-        b.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
+        objCabinets.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
         For Each dr As DataRow In dtIndexNames.Rows
             If DoesIndexExistInTree(CType(dr.Item("IndexID"), Integer)) Then
                 Continue For
             Else
-                b.DeleteIndexes(CabinetIDProperty, CType(dr.Item("IndexID"), Integer))
+                objCabinets.DeleteIndexes(CabinetIDProperty, CType(dr.Item("IndexID"), Integer))
             End If
         Next
     End Sub
@@ -390,9 +390,9 @@ Public Class frmMgtEditCabinet
     ''' marker-tagged new nodes, and Exit For leaves only the inner loop once the match is handled.
     ''' </summary>
     Private Sub RenameIndexes()
-        Dim b As New busCabinets
+        Dim objCabinets As New busCabinets
         Dim dtIndexNames As New DataTable
-        b.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
+        objCabinets.GetCabinetIndexNames(CabinetIDProperty, dtIndexNames)
 
         For Each dr As DataRow In dtIndexNames.Rows
             For Each trN As TreeListNode In tlstIndexes.Nodes
@@ -405,7 +405,7 @@ Public Class frmMgtEditCabinet
                             Exit For
                         Else
                             'No need to check for AutoID as the renaming for AutoID will not be enabled in the tree
-                            b.RenameIndex(trN.GetDisplayText("tcolIndexName").Trim, CType(trN.Tag, Integer))
+                            objCabinets.RenameIndex(trN.GetDisplayText("tcolIndexName").Trim, CType(trN.Tag, Integer))
                             Exit For
                         End If
                     End If
@@ -414,7 +414,7 @@ Public Class frmMgtEditCabinet
         Next
     End Sub
     Private Sub CreateNewIndexes()
-        Dim b As New busCabinets
+        Dim objCabinets As New busCabinets
         Dim trN As TreeListNode
         For Each trN In tlstIndexes.Nodes
             ' Each marker tag is replaced by the IndexID that AddCabinetIndex returns, so the node
@@ -425,24 +425,24 @@ Public Class frmMgtEditCabinet
                 Select Case strTag
                     Case "<<<NEWINDEX_STRING>>>"
                         'Create as a string type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, 0)
+                        trN.Tag = objCabinets.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.TEXT)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), 0)
+                        objCabinets.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.TEXT)
                     Case "<<<NEWINDEX_NUMERIC>>>"
                         'Create as a numeric type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, 1)
+                        trN.Tag = objCabinets.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.NUMERIC)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), 1)
+                        objCabinets.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.NUMERIC)
                     Case "<<<NEWINDEX_DATETIME>>>"
                         'Create as a datetime type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, 3)
+                        trN.Tag = objCabinets.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.DATE)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), 3)
+                        objCabinets.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.DATE)
                     Case "<<<NEWINDEX_AUTOID>>>"
                         'Create as a autoid type index
-                        trN.Tag = b.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, 2)
+                        trN.Tag = objCabinets.AddCabinetIndex(CabinetIDProperty, trN.GetDisplayText("tcolIndexName").Trim, 0, SharedItems.DataTypeFields.INTEGER)
                         'Also add a column on the folder table to store the data
-                        b.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), 2)
+                        objCabinets.AddFolderColumn(CabinetIDProperty, CInt(trN.Tag), SharedItems.DataTypeFields.INTEGER)
                 End Select
             End If
         Next
@@ -453,10 +453,10 @@ Public Class frmMgtEditCabinet
     ''' </summary>
     Private Sub SetIndexOrder()
         Dim c As Integer = 0
-        Dim b As New busCabinets
+        Dim objCabinets As New busCabinets
         Dim trN As TreeListNode
         For Each trN In tlstIndexes.Nodes
-            b.SetIndexOrderID(CType(trN.Tag, Integer), c)
+            objCabinets.SetIndexOrderID(CType(trN.Tag, Integer), c)
             c += 1
         Next
     End Sub
@@ -467,8 +467,8 @@ Public Class frmMgtEditCabinet
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
             If CabinetNameIsDirty Then
-                Dim b As New busCabinets
-                b.RenameCabinet(CabinetID, txtCabinetName.Text.Trim)
+                Dim objCabinets As New busCabinets
+                objCabinets.RenameCabinet(CabinetID, txtCabinetName.Text.Trim)
             End If
             If IndexesDirty Then
                 SaveIndexChanges()

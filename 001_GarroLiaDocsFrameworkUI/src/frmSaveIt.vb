@@ -32,12 +32,10 @@ Partial Public Class frmSaveIt
     ''' can leave only part of the selection applied.
     ''' </summary>
     Public Sub SetInfo(ByVal CabinetID As Integer, ByVal FolderID As Integer)
-        Dim xBus As busCabinets
-        Dim xCon As Integer
+        Dim objCabinets As busCabinets
         Try
-            xBus = New busCabinets
-            xCon = xBus.GetCabinetInfo(CabinetID).ContainerID
-            lupContainers.EditValue = xCon
+            objCabinets = New busCabinets
+            lupContainers.EditValue = objCabinets.GetCabinetInfo(CabinetID).ContainerID
             lupCabinets.EditValue = CabinetID
             IFolders.SetFolderByID = FolderID
         Catch ex As Exception
@@ -102,8 +100,8 @@ Partial Public Class frmSaveIt
             Me.Update()
             Me.Refresh()
             Dim dt As DataTable = New DataTable
-            Dim xBus As busCabinets = New busCabinets
-            xBus.GetContainerList(dt)
+            Dim objCabinets As busCabinets = New busCabinets
+            objCabinets.GetContainerList(dt)
             With lupContainers
                 .Properties.DataSource = dt
                 .Properties.DisplayMember = "Name"
@@ -240,8 +238,8 @@ Partial Public Class frmSaveIt
     ''' </summary>
     Private Sub lupContainers_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lupContainers.EditValueChanged
         Dim dt As DataTable = New DataTable
-        Dim xBus As busCabinets = New busCabinets
-        xBus.GetCabinetList(CInt(lupContainers.EditValue), dt)
+        Dim objCabinets As busCabinets = New busCabinets
+        objCabinets.GetCabinetList(CInt(lupContainers.EditValue), dt)
         With lupCabinets
             .Properties.DataSource = dt
             .Properties.DisplayMember = "Name"
