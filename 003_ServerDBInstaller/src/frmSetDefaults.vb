@@ -83,7 +83,7 @@ Public Class frmSetDefaults
         ' is ignored because the designer already sets TopMost on the form.
         Try
             'Force this to be the toppmost window
-            Dim result As Boolean = SetWindowPos(Me.Handle, _
+            SetWindowPos(Me.Handle, _
                 New IntPtr(-1), _
                 0, _
                 0, _
@@ -100,8 +100,7 @@ Public Class frmSetDefaults
         tctlMain.ShowTabHeader = DevExpress.Utils.DefaultBoolean.False
         ' The default root is a GarroLia folder under the current user's roaming application-data
         ' folder. It is not created here; the user may keep or replace it on page 1.
-        Dim myDocsPath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "GarroLia")
-        txtContainerRoot.Text = myDocsPath
+        txtContainerRoot.Text = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "GarroLia")
         ' Focus plus Select so the user can type the first username at once.
         txtUsername.Focus()
         txtUsername.Select()
@@ -549,10 +548,8 @@ Public Class frmSetDefaults
             ' Activator.GetObject only builds a proxy for the URL from SharedItems. No network
             ' call happens until CreateInitialCabinetFolder, so an unreachable server shows up
             ' there, usually as a RemotingException.
-            Dim myType As Type = GetType(busDocumentTransfer)
-
             Dim docTrf As busDocumentTransfer = _
-                CType(Activator.GetObject(myType, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+                CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
             ''Create cabinet folder.
             docTrf.CreateInitialCabinetFolder(CabinetFullPath)
 
@@ -633,10 +630,8 @@ Public Class frmSetDefaults
             CabinetFullPath = tmpBus.GetCabinetContainerPath(CabinetID)
             CabinetFullPath = Path.Combine(CabinetFullPath, String.Concat("DocContainer\C", CabinetID.ToString))
 
-            Dim myType As Type = GetType(busDocumentTransfer)
-
             Dim docTrf As busDocumentTransfer = _
-                CType(Activator.GetObject(myType, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+                CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
             ''Create cabinet folder.
             docTrf.CreateInitialCabinetFolder(CabinetFullPath)
 
@@ -711,10 +706,8 @@ Public Class frmSetDefaults
             CabinetFullPath = tmpBus.GetCabinetContainerPath(CabinetID)
             CabinetFullPath = Path.Combine(CabinetFullPath, String.Concat("DocContainer\C", CabinetID.ToString))
 
-            Dim myType As Type = GetType(busDocumentTransfer)
-
             Dim docTrf As busDocumentTransfer = _
-                CType(Activator.GetObject(myType, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+                CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
             ''Create cabinet folder.
             docTrf.CreateInitialCabinetFolder(CabinetFullPath)
 
@@ -801,10 +794,8 @@ Public Class frmSetDefaults
             CabinetFullPath = tmpBus.GetCabinetContainerPath(CabinetID)
             CabinetFullPath = Path.Combine(CabinetFullPath, String.Concat("DocContainer\C", CabinetID.ToString))
 
-            Dim myType As Type = GetType(busDocumentTransfer)
-
             Dim docTrf As busDocumentTransfer = _
-                CType(Activator.GetObject(myType, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+                CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
             ''Create cabinet folder.
             docTrf.CreateInitialCabinetFolder(CabinetFullPath)
         Catch ssex As Microsoft.SqlServer.Management.Smo.SmoException
@@ -885,10 +876,8 @@ Public Class frmSetDefaults
             CabinetFullPath = tmpBus.GetCabinetContainerPath(CabinetID)
             CabinetFullPath = Path.Combine(CabinetFullPath, String.Concat("DocContainer\C", CabinetID.ToString))
 
-            Dim myType As Type = GetType(busDocumentTransfer)
-
             Dim docTrf As busDocumentTransfer = _
-                CType(Activator.GetObject(myType, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+                CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
             ''Create cabinet folder.
             docTrf.CreateInitialCabinetFolder(CabinetFullPath)
         Catch ssex As Microsoft.SqlServer.Management.Smo.SmoException
@@ -966,10 +955,8 @@ Public Class frmSetDefaults
             CabinetFullPath = tmpBus.GetCabinetContainerPath(CabinetID)
             CabinetFullPath = Path.Combine(CabinetFullPath, String.Concat("DocContainer\C", CabinetID.ToString))
 
-            Dim myType As Type = GetType(busDocumentTransfer)
-
             Dim docTrf As busDocumentTransfer = _
-                CType(Activator.GetObject(myType, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+                CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
             ''Create cabinet folder.
             docTrf.CreateInitialCabinetFolder(CabinetFullPath)
         Catch ssex As Microsoft.SqlServer.Management.Smo.SmoException
@@ -1058,10 +1045,8 @@ Public Class frmSetDefaults
             CabinetFullPath = tmpBus.GetCabinetContainerPath(CabinetID)
             CabinetFullPath = Path.Combine(CabinetFullPath, String.Concat("DocContainer\C", CabinetID.ToString))
 
-            Dim myType As Type = GetType(busDocumentTransfer)
-
             Dim docTrf As busDocumentTransfer = _
-                CType(Activator.GetObject(myType, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+                CType(Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
             ''Create cabinet folder.
             docTrf.CreateInitialCabinetFolder(CabinetFullPath)
         Catch ssex As Microsoft.SqlServer.Management.Smo.SmoException
