@@ -499,27 +499,27 @@ Public Class frmSetDefaults
 
             CabinetID = tmpBus.AddCabinet("Human Resources", ContainerID)
             ' Cabinet Index Creation.
-            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, 2)
-            ' AddCabinetIndex takes cabinet ID, field name, position and a type value. Here the
-            ' type value is 2 only for "ID", 3 for the date fields and 0 for the rest.
-            tmpBus.AddCabinetIndex(CabinetID, "SS#", 1, 0)
+            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, SharedItems.DataTypeFields.INTEGER)
+            ' AddCabinetIndex takes cabinet ID, field name, position and a type. Here the type is
+            ' INTEGER only for "ID", DATE for the date fields and TEXT for the rest.
+            tmpBus.AddCabinetIndex(CabinetID, "SS#", 1, SharedItems.DataTypeFields.TEXT)
 
             ' Cabinet Search Index Creation.
-            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Name (L,F,M)", 2, 0)
+            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Name (L,F,M)", 2, SharedItems.DataTypeFields.TEXT)
             ' The "Name (L,F,M)" index ID was kept above because SetPrimaryIdx needs the ID
             ' returned by AddCabinetIndex, not the position.
-            tmpBus.AddCabinetIndex(CabinetID, "Address", 3, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "City", 4, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "State", 5, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Zip", 6, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Phone Number", 7, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Email Address", 8, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Department", 9, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Contact Date", 10, 3)
-            tmpBus.AddCabinetIndex(CabinetID, "Date Of Birth", 11, 3)
-            tmpBus.AddCabinetIndex(CabinetID, "Hire Date", 12, 3)
-            tmpBus.AddCabinetIndex(CabinetID, "Term Date", 13, 3)
-            tmpBus.AddCabinetIndex(CabinetID, "Date Terminated", 14, 3)
+            tmpBus.AddCabinetIndex(CabinetID, "Address", 3, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "City", 4, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "State", 5, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Zip", 6, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Phone Number", 7, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Email Address", 8, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Department", 9, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Contact Date", 10, SharedItems.DataTypeFields.DATE)
+            tmpBus.AddCabinetIndex(CabinetID, "Date Of Birth", 11, SharedItems.DataTypeFields.DATE)
+            tmpBus.AddCabinetIndex(CabinetID, "Hire Date", 12, SharedItems.DataTypeFields.DATE)
+            tmpBus.AddCabinetIndex(CabinetID, "Term Date", 13, SharedItems.DataTypeFields.DATE)
+            tmpBus.AddCabinetIndex(CabinetID, "Date Terminated", 14, SharedItems.DataTypeFields.DATE)
 
             ' Cabinet Folder Table Creation.
             tmpBus.CreateFolderTable(CabinetID)
@@ -590,23 +590,23 @@ Public Class frmSetDefaults
 
             CabinetID = tmpBus.AddCabinet("CPA", ContainerID)
             ' Cabinet Index Creation.
-            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, 2)
+            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, SharedItems.DataTypeFields.INTEGER)
 
             ' Cabinet Search Index Creation.
-            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "First Name", 1, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Last Name", 2, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Address 1", 3, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Address 2", 4, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "City", 5, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "State", 6, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Zip", 7, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Home Phone", 8, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Work Phone", 9, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Cell Phone", 10, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Company Name", 11, 0)
-            ' Twelve text fields after "ID". Only "ID" has a type value other than 0 in this
+            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "First Name", 1, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Last Name", 2, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Address 1", 3, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Address 2", 4, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "City", 5, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "State", 6, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Zip", 7, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Home Phone", 8, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Work Phone", 9, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Cell Phone", 10, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Company Name", 11, SharedItems.DataTypeFields.TEXT)
+            ' Twelve text fields after "ID". Only "ID" has a type other than TEXT in this
             ' cabinet.
-            tmpBus.AddCabinetIndex(CabinetID, "Personal", 12, 0)
+            tmpBus.AddCabinetIndex(CabinetID, "Personal", 12, SharedItems.DataTypeFields.TEXT)
 
             ' Cabinet Folder Table Creation.
             tmpBus.CreateFolderTable(CabinetID)
@@ -670,21 +670,21 @@ Public Class frmSetDefaults
 
             CabinetID = tmpBus.AddCabinet("Home Health", ContainerID)
             ' Cabinet Index Creation.
-            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, 2)
+            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, SharedItems.DataTypeFields.INTEGER)
 
             ' A customer number field placed ahead of the name field.
-            tmpBus.AddCabinetIndex(CabinetID, "Customer #", 1, 0)
+            tmpBus.AddCabinetIndex(CabinetID, "Customer #", 1, SharedItems.DataTypeFields.TEXT)
             ' Cabinet Search Index Creation.
-            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Name (L,F,M)", 2, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Address 1", 3, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Address 2", 4, 0)
+            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Name (L,F,M)", 2, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Address 1", 3, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Address 2", 4, SharedItems.DataTypeFields.TEXT)
 
-            tmpBus.AddCabinetIndex(CabinetID, "City", 5, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "State", 6, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Zip", 7, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Home Phone", 8, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Work Phone", 9, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Cell Phone", 10, 0)
+            tmpBus.AddCabinetIndex(CabinetID, "City", 5, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "State", 6, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Zip", 7, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Home Phone", 8, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Work Phone", 9, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Cell Phone", 10, SharedItems.DataTypeFields.TEXT)
 
 
             ' Cabinet Folder Table Creation.
@@ -746,24 +746,24 @@ Public Class frmSetDefaults
 
             CabinetID = tmpBus.AddCabinet("Health Care", ContainerID)
             ' Cabinet Index Creation.
-            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, 2)
+            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, SharedItems.DataTypeFields.INTEGER)
 
             ' Cabinet Search Index Creation.
 
-            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Name (L,F,M)", 2, 0)
+            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Name (L,F,M)", 2, SharedItems.DataTypeFields.TEXT)
 
             ' The field name is passed exactly as written, including its trailing space.
-            tmpBus.AddCabinetIndex(CabinetID, "Address ", 3, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "City", 4, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "State", 5, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Zip", 6, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Primary Ins", 7, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Secondary Ins", 8, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Spouse", 9, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Home Phone", 10, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Cell Phone", 11, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Email Address", 12, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Doctor Name", 13, 0)
+            tmpBus.AddCabinetIndex(CabinetID, "Address ", 3, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "City", 4, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "State", 5, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Zip", 6, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Primary Ins", 7, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Secondary Ins", 8, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Spouse", 9, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Home Phone", 10, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Cell Phone", 11, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Email Address", 12, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Doctor Name", 13, SharedItems.DataTypeFields.TEXT)
 
             ' Cabinet Folder Table Creation.
             tmpBus.CreateFolderTable(CabinetID)
@@ -809,7 +809,7 @@ Public Class frmSetDefaults
 
     ''' <summary>
     ''' Builds the Financial Advisor cabinet. "Name (L,F,M)" at position 1 is the primary index, and
-    ''' "Date Of Birth" and "Work On Date" have type value 3.
+    ''' "Date Of Birth" and "Work On Date" have the DATE type.
     ''' </summary>
     Private Sub CreateFinancialAdvisorCabinet()
         Try
@@ -833,22 +833,22 @@ Public Class frmSetDefaults
 
             CabinetID = tmpBus.AddCabinet("Financial Advisor", ContainerID)
             ' Cabinet Index Creation.
-            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, 2)
+            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, SharedItems.DataTypeFields.INTEGER)
 
             ' Cabinet Search Index Creation.
-            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Name (L,F,M)", 1, 0)
+            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Name (L,F,M)", 1, SharedItems.DataTypeFields.TEXT)
             ' The following fields use positions 3 to 13.
-            tmpBus.AddCabinetIndex(CabinetID, "Address ", 3, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "City", 4, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "State", 5, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Zip", 6, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Home Phone", 7, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Work Phone", 8, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Cell Phone", 9, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "SS#", 10, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Date Of Birth", 11, 3)
-            tmpBus.AddCabinetIndex(CabinetID, "Employer", 12, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Work On Date", 13, 3)
+            tmpBus.AddCabinetIndex(CabinetID, "Address ", 3, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "City", 4, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "State", 5, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Zip", 6, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Home Phone", 7, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Work Phone", 8, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Cell Phone", 9, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "SS#", 10, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Date Of Birth", 11, SharedItems.DataTypeFields.DATE)
+            tmpBus.AddCabinetIndex(CabinetID, "Employer", 12, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Work On Date", 13, SharedItems.DataTypeFields.DATE)
             ' Cabinet Folder Table Creation.
             tmpBus.CreateFolderTable(CabinetID)
             ' Primary index is the name field created at position 1.
@@ -891,7 +891,7 @@ Public Class frmSetDefaults
 
     ''' <summary>
     ''' Builds the Contractor cabinet. "Job #" at position 1 is the primary index, and "Start Date"
-    ''' and "Competion Date" have type value 3.
+    ''' and "Competion Date" have the DATE type.
     ''' </summary>
     Private Sub CreateContractorCabinet()
         Try
@@ -915,20 +915,20 @@ Public Class frmSetDefaults
 
             CabinetID = tmpBus.AddCabinet("Contractor", ContainerID)
             ' Cabinet Index Creation.
-            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, 2)
+            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, SharedItems.DataTypeFields.INTEGER)
 
             ' Cabinet Search Index Creation.
-            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Job #", 1, 0)
+            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Job #", 1, SharedItems.DataTypeFields.TEXT)
             ' The following fields use positions 3 to 11.
-            tmpBus.AddCabinetIndex(CabinetID, "Company Name", 3, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Estimator", 4, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "PM", 5, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Customer #", 6, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Contact Name", 7, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Contact Phone", 8, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Start Date", 9, 3)
-            tmpBus.AddCabinetIndex(CabinetID, "Competion Date", 10, 3)
-            tmpBus.AddCabinetIndex(CabinetID, "Job Status", 11, 0)
+            tmpBus.AddCabinetIndex(CabinetID, "Company Name", 3, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Estimator", 4, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "PM", 5, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Customer #", 6, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Contact Name", 7, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Contact Phone", 8, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Start Date", 9, SharedItems.DataTypeFields.DATE)
+            tmpBus.AddCabinetIndex(CabinetID, "Competion Date", 10, SharedItems.DataTypeFields.DATE)
+            tmpBus.AddCabinetIndex(CabinetID, "Job Status", 11, SharedItems.DataTypeFields.TEXT)
 
             ' Cabinet Folder Table Creation.
             tmpBus.CreateFolderTable(CabinetID)
@@ -970,7 +970,7 @@ Public Class frmSetDefaults
 
     ''' <summary>
     ''' Builds the Insurance cabinet. "Client ID" at position 1 is the primary index, the name field
-    ''' sits at position 3, and "Date Found" has type value 3.
+    ''' sits at position 3, and "Date Found" has the DATE type.
     ''' </summary>
     Private Sub CreateInsuranceCabinet()
         Try
@@ -994,24 +994,24 @@ Public Class frmSetDefaults
 
             CabinetID = tmpBus.AddCabinet("Insurance", ContainerID)
             ' Cabinet Index Creation.
-            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, 2)
+            tmpBus.AddCabinetIndex(CabinetID, "ID", 0, SharedItems.DataTypeFields.INTEGER)
 
             ' Cabinet Search Index Creation.
-            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Client ID", 1, 0)
+            Dim CabinetPrimaryKeyIndexID As Integer = tmpBus.AddCabinetIndex(CabinetID, "Client ID", 1, SharedItems.DataTypeFields.TEXT)
             ' The name field here is an ordinary index, not the primary one.
-            tmpBus.AddCabinetIndex(CabinetID, "Name (L,F,M)", 3, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Address", 4, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "City", 5, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "State", 6, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Zip", 7, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Spouse", 8, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Home Phone", 9, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Cell Phone", 10, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Work Phone", 11, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Fax", 12, 0)
+            tmpBus.AddCabinetIndex(CabinetID, "Name (L,F,M)", 3, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Address", 4, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "City", 5, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "State", 6, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Zip", 7, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Spouse", 8, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Home Phone", 9, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Cell Phone", 10, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Work Phone", 11, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Fax", 12, SharedItems.DataTypeFields.TEXT)
 
-            tmpBus.AddCabinetIndex(CabinetID, "Status", 13, 0)
-            tmpBus.AddCabinetIndex(CabinetID, "Date Found", 14, 3)
+            tmpBus.AddCabinetIndex(CabinetID, "Status", 13, SharedItems.DataTypeFields.TEXT)
+            tmpBus.AddCabinetIndex(CabinetID, "Date Found", 14, SharedItems.DataTypeFields.DATE)
 
             ' Cabinet Folder Table Creation.
             tmpBus.CreateFolderTable(CabinetID)
