@@ -388,9 +388,7 @@ Public Class frmContainer
                 ISaveIt.Location = New Point(0, My.Computer.Screen.WorkingArea.Height - ISaveIt.Height)
 
                 ISaveIt.Show()
-                Dim intLastOpenedCabinetID As Integer = Me.ICabinetContainer.GetCurrentCabinetID
-                Dim intLastOpenedFolderID As Integer = Me.ICabinetContainer.GetCurrentFolderID
-                ISaveIt.SetInfo(intLastOpenedCabinetID, intLastOpenedFolderID)
+                ISaveIt.SetInfo(Me.ICabinetContainer.GetCurrentCabinetID, Me.ICabinetContainer.GetCurrentFolderID)
 
 
             Else
