@@ -183,13 +183,13 @@ Public Class datDocuments
                 For i As Integer = 0 To 8
                     Parameters(i) = New SqlCeParameter(Names(i), Values(i))
                 Next
-                datAccess.ExecSQLCE(Sql, Value, Parameters, Nothing, 1, 90, True)
+                datAccess.ExecSQLCE(Sql, Value, Parameters, Nothing, SharedItems.execType.NonQuery, 90, True)
             Case SharedItems.DataConnectionType.SQLSERVER
                 Dim Parameters(8) As SqlClient.SqlParameter
                 For i As Integer = 0 To 8
                     Parameters(i) = New SqlClient.SqlParameter(Names(i), Values(i))
                 Next
-                datAccess.ExecSQLServer(Sql & ";SELECT SCOPE_IDENTITY();", Value, Parameters, Nothing, 1)
+                datAccess.ExecSQLServer(Sql & ";SELECT SCOPE_IDENTITY();", Value, Parameters, Nothing, SharedItems.execType.NonQuery)
         End Select
         Return Value
     End Function
@@ -391,7 +391,7 @@ Public Class datDocuments
                 ' discarded; dtDocument is handed on for the rows.
                 Dim v As Integer
 
-                datAccess.ExecSQLCE(Sql.ToString, v, Parameters, dtDocument, 0)
+                datAccess.ExecSQLCE(Sql.ToString, v, Parameters, dtDocument, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.SQLSERVER
                 With Sql
                     .Append("Select [Documents].*,Accounts.UserName AS CreatedUserName ")
@@ -409,7 +409,7 @@ Public Class datDocuments
 
                 ' The table argument is passed through so the server rows land in the same
                 ' dtDocument the caller gave.
-                datAccess.ExecSQLServer(Sql.ToString, v, Parameters, dtDocument, 0)
+                datAccess.ExecSQLServer(Sql.ToString, v, Parameters, dtDocument, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.MYSQL
                 With Sql
                     .Append("Select Documents.*, Accounts.UserName AS CreatedUserName ")
@@ -451,7 +451,7 @@ Public Class datDocuments
 
                 Dim v As Integer
 
-                datAccess.ExecSQLCE(Sql.ToString, v, Parameters, dtDocuments, 0)
+                datAccess.ExecSQLCE(Sql.ToString, v, Parameters, dtDocuments, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.SQLSERVER
                 With Sql
                     .Append("Select [Documents].*,Accounts.UserName AS CreatedUserName ")
@@ -474,7 +474,7 @@ Public Class datDocuments
 
                 ' The server applies ORDER BY [Documents].[Name], so dtDocuments is sorted by
                 ' the server's collation.
-                datAccess.ExecSQLServer(Sql.ToString, v, Parameters, dtDocuments, 0)
+                datAccess.ExecSQLServer(Sql.ToString, v, Parameters, dtDocuments, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.MYSQL
                 With Sql
                     .Append("Select Documents.*, Accounts.UserName AS CreatedUserName ")
@@ -516,7 +516,7 @@ Public Class datDocuments
 
                 Dim v As Integer
 
-                datAccess.ExecSQLCE(Sql.ToString, v, Parameters, dtDocuments, 0)
+                datAccess.ExecSQLCE(Sql.ToString, v, Parameters, dtDocuments, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.SQLSERVER
                 With Sql
                     .Append("Select [Documents].*,Accounts.UserName AS CreatedUserName ")
@@ -542,7 +542,7 @@ Public Class datDocuments
 
                 ' dtDocuments is passed on to the executor, so the caller receives the
                 ' filtered rows in the table it supplied.
-                datAccess.ExecSQLServer(Sql.ToString, v, Parameters, dtDocuments, 0)
+                datAccess.ExecSQLServer(Sql.ToString, v, Parameters, dtDocuments, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.MYSQL
                 With Sql
                     .Append("Select Documents.*, Accounts.UserName AS CreatedUserName ")

@@ -105,7 +105,7 @@ Public Class datFolders
                     Next
                     .Append(")")
                 End With
-                datAccess.ExecSQLCE(sql.ToString, result, Nothing, Nothing, 1, 90, True)
+                datAccess.ExecSQLCE(sql.ToString, result, Nothing, Nothing, SharedItems.execType.NonQuery, 90, True)
 
             Case SharedItems.DataConnectionType.SQLSERVER
                 With sql
@@ -125,7 +125,7 @@ Public Class datFolders
                     Next
                     .Append(");SELECT SCOPE_IDENTITY();")
                 End With
-                datAccess.ExecSQLServer(sql.ToString, result, Nothing, Nothing, 1)
+                datAccess.ExecSQLServer(sql.ToString, result, Nothing, Nothing, SharedItems.execType.NonQuery)
 
         End Select
         Return result
@@ -140,14 +140,14 @@ Public Class datFolders
                 sql.Append("Select * FROM [Folders" & CabinetID.ToString & "] WHERE FolderID = @FolderID")
                 ReDim parameters(0)
                 parameters(0) = New System.Data.SqlServerCe.SqlCeParameter("@FolderID", FolderID)
-                datAccess.ExecSQLCE(sql.ToString, Nothing, parameters, dtFolder, 0)
+                datAccess.ExecSQLCE(sql.ToString, Nothing, parameters, dtFolder, SharedItems.execType.Data)
 
             Case SharedItems.DataConnectionType.SQLSERVER
                 sql.Append("Select * FROM [Folders" & CabinetID.ToString & "] WHERE FolderID = @FolderID")
                 ReDim ParametersSqlServer(0)
                 ParametersSqlServer(0) = New SqlClient.SqlParameter("@FolderID", SqlDbType.VarChar)
                 ParametersSqlServer(0).Value = FolderID
-                datAccess.ExecSQLServer(sql.ToString, Nothing, ParametersSqlServer, dtFolder, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, ParametersSqlServer, dtFolder, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.FirstFiler
                 sql.Append("Select * FROM Folders" & CabinetID.ToString & " WHERE FolderID = " & FolderID.ToString & "")
         End Select
@@ -160,11 +160,11 @@ Public Class datFolders
                 With sql
                     .Append("SELECT * FROM Folders" & CabinetID.ToString)
                 End With
-                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
 
             Case SharedItems.DataConnectionType.SQLSERVER
                 sql.Append("Select * FROM [Folders" & CabinetID.ToString & "] ")
-                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
         End Select
     End Sub
 
@@ -180,7 +180,7 @@ Public Class datFolders
                 ReDim ParametersSqlServer(0)
                 ParametersSqlServer(0) = New SqlClient.SqlParameter("@FolderID", SqlDbType.VarChar)
                 ParametersSqlServer(0).Value = FolderID
-                datAccess.ExecSQLServer(sql.ToString, Nothing, ParametersSqlServer, dtFolders, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, ParametersSqlServer, dtFolders, SharedItems.execType.Data)
 
         End Select
     End Sub
@@ -197,7 +197,7 @@ Public Class datFolders
                     .Append("SELECT * FROM Folders" & CabinetID.ToString)
                     .Append(" Where IndexID" & PrimaryIndexID.ToString & " LIKE '" & SearchValue.Trim.Replace("'", "''") & "%' ")
                 End With
-                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
 
             Case SharedItems.DataConnectionType.SQLSERVER
                 With sql
@@ -217,7 +217,7 @@ Public Class datFolders
                     .Append("WHERE RowNum BETWEEN ((@PageNum - 1) * @PageSize + 1) AND (@PageNum * @PageSize) ")
                     .Append("ORDER BY RowNum;")
                 End With
-                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
 
             Case SharedItems.DataConnectionType.FirstFiler
                 With sql
@@ -237,13 +237,13 @@ Public Class datFolders
                 With sql
                     .Append(String.Format("SELECT TOP ({0})" & " * FROM Folders{1} Where IndexID{2} LIKE '{3}%' ", MaxReturnCount.ToString, CabinetID.ToString, PrimaryIndexID.ToString, SearchValue.Trim.Replace("'", "''")))
                 End With
-                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
 
             Case SharedItems.DataConnectionType.SQLSERVER
                 With sql
                     .Append(String.Format("SELECT TOP {0}" & " * FROM Folders{1} Where IndexID{2} LIKE '{3}%' ", MaxReturnCount.ToString, CabinetID.ToString, PrimaryIndexID.ToString, SearchValue.Trim.Replace("'", "''")))
                 End With
-                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
 
         End Select
     End Sub

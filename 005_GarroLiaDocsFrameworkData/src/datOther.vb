@@ -5,9 +5,9 @@ Public Class datOther
     Public Sub DoGenericSQLFillDatatable(ByVal SqlQuery As String, ByRef dtResults As System.Data.DataTable)
         Select Case SharedItems.DataConnType
             Case SharedItems.DataConnectionType.SQLCE
-                datAccess.ExecSQLCE(SqlQuery, Nothing, Nothing, dtResults, 0)
+                datAccess.ExecSQLCE(SqlQuery, Nothing, Nothing, dtResults, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.SQLSERVER
-                datAccess.ExecSQLServer(SqlQuery, Nothing, Nothing, dtResults, 0)
+                datAccess.ExecSQLServer(SqlQuery, Nothing, Nothing, dtResults, SharedItems.execType.Data)
         End Select
     End Sub
 

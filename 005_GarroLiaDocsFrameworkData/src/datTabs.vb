@@ -11,10 +11,10 @@ Public Class datTabs
         Select Case SharedItems.DataConnType
             Case SharedItems.DataConnectionType.SQLCE
                 sql.Append("Select * FROM Tabs Order By Name")
-                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtTabs, 0)
+                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtTabs, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.SQLSERVER
                 sql.Append("Select * FROM [Tabs] Order By Name")
-                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtTabs, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtTabs, SharedItems.execType.Data)
         End Select
     End Sub
 
@@ -96,13 +96,13 @@ Public Class datTabs
                 sql.Append("Select * FROM Tabs Where CabinetID = @CabinetID Order By Name")
                 ReDim parameters(0)
                 parameters(0) = New System.Data.SqlServerCe.SqlCeParameter("@CabinetID", CabinetID)
-                datAccess.ExecSQLCE(sql.ToString, Nothing, parameters, dtTabs, 0)
+                datAccess.ExecSQLCE(sql.ToString, Nothing, parameters, dtTabs, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.SQLSERVER
                 sql.Append("Select * FROM [Tabs] Where CabinetID = @CabinetID Order By Name")
                 ReDim parametersSqlServer(0)
                 parametersSqlServer(0) = New SqlClient.SqlParameter("@CabinetID", SqlDbType.Int)
                 parametersSqlServer(0).Value = CabinetID
-                datAccess.ExecSQLServer(sql.ToString, Nothing, parametersSqlServer, dtTabs, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, parametersSqlServer, dtTabs, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.FirstFiler
                 sql.Append("Select * FROM Tabs Where CabinetID = " & CabinetID.ToString & " Order By Name")
         End Select

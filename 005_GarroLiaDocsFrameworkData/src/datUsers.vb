@@ -14,9 +14,9 @@ Public Class datUsers
         sb.Append("Select * FROM Accounts ORDER BY UserName")
         Select Case DataConnType
             Case DataConnectionType.SQLCE
-                datAccess.ExecSQLCE(sb.ToString, intRowsReturned, Nothing, dtUsers, 0, 90, False)
+                datAccess.ExecSQLCE(sb.ToString, intRowsReturned, Nothing, dtUsers, execType.Data, 90, False)
             Case DataConnectionType.SQLServer
-                datAccess.ExecSQLServer(sb.ToString, intRowsReturned, Nothing, dtUsers, 0, 90)
+                datAccess.ExecSQLServer(sb.ToString, intRowsReturned, Nothing, dtUsers, execType.Data, 90)
         End Select
     End Sub
 
@@ -34,12 +34,12 @@ Public Class datUsers
                 Dim parmArray(0) As SqlCeParameter
                 parmArray(0) = New SqlCeParameter("@UserID", SqlDbType.Int)
                 parmArray(0).Value = UserID
-                datAccess.ExecSQLCE(sb.ToString, intRowsReturned, parmArray, Nothing, 1, 90, False)
+                datAccess.ExecSQLCE(sb.ToString, intRowsReturned, parmArray, Nothing, execType.NonQuery, 90, False)
             Case DataConnectionType.SQLServer
                 Dim parmArray(0) As SqlParameter
                 parmArray(0) = New SqlParameter("@UserID", SqlDbType.Int)
                 parmArray(0).Value = UserID
-                datAccess.ExecSQLServer(sb.ToString, intRowsReturned, parmArray, Nothing, 1, 90)
+                datAccess.ExecSQLServer(sb.ToString, intRowsReturned, parmArray, Nothing, execType.NonQuery, 90)
         End Select
     End Sub
 
@@ -57,7 +57,7 @@ Public Class datUsers
                 Dim parmArray(0) As SqlCeParameter
                 parmArray(0) = New SqlCeParameter("@UserID", SqlDbType.Int)
                 parmArray(0).Value = UserID
-                datAccess.ExecSQLCE(sb.ToString, intRowsReturned, parmArray, Nothing, 1, 90, False)
+                datAccess.ExecSQLCE(sb.ToString, intRowsReturned, parmArray, Nothing, execType.NonQuery, 90, False)
             Case DataConnectionType.SQLServer
                 With sb
                     .Append("UPDATE Accounts SET ")
@@ -67,7 +67,7 @@ Public Class datUsers
                 Dim parmArray(0) As SqlParameter
                 parmArray(0) = New SqlParameter("@UserID", SqlDbType.Int)
                 parmArray(0).Value = UserID
-                datAccess.ExecSQLServer(sb.ToString, intRowsReturned, parmArray, Nothing, 1, 90)
+                datAccess.ExecSQLServer(sb.ToString, intRowsReturned, parmArray, Nothing, execType.NonQuery, 90)
         End Select
     End Sub
 
@@ -91,7 +91,7 @@ Public Class datUsers
                 parmArray(2).Value = UserID
                 parmArray(3) = New SqlCeParameter("@IsDisabled", SqlDbType.Bit)
                 parmArray(3).Value = IsDisabled
-                datAccess.ExecSQLCE(sb.ToString, intRowsReturned, parmArray, Nothing, 1, 90, False)
+                datAccess.ExecSQLCE(sb.ToString, intRowsReturned, parmArray, Nothing, execType.NonQuery, 90, False)
             Case DataConnectionType.SQLServer
                 With sb
                     .Append("UPDATE Accounts SET ")
@@ -107,7 +107,7 @@ Public Class datUsers
                 parmArray(2).Value = UserID
                 parmArray(3) = New SqlParameter("@IsDisabled", SqlDbType.Bit)
                 parmArray(3).Value = IsDisabled
-                datAccess.ExecSQLServer(sb.ToString, intRowsReturned, parmArray, Nothing, 1, 90)
+                datAccess.ExecSQLServer(sb.ToString, intRowsReturned, parmArray, Nothing, execType.NonQuery, 90)
         End Select
     End Sub
 
@@ -130,7 +130,7 @@ Public Class datUsers
                 parmArray(1).Value = EncryptedPassword
                 parmArray(2) = New SqlCeParameter("@IsDisabled", SqlDbType.Bit)
                 parmArray(2).Value = IsDisabled
-                datAccess.ExecSQLCE(sb.ToString, intRowsReturned, parmArray, Nothing, 1, 90, False)
+                datAccess.ExecSQLCE(sb.ToString, intRowsReturned, parmArray, Nothing, execType.NonQuery, 90, False)
             Case DataConnectionType.SQLServer
                 With sb
                     .Append("INSERT INTO Accounts ")
@@ -145,7 +145,7 @@ Public Class datUsers
                 parmArray(1).Value = EncryptedPassword
                 parmArray(2) = New SqlParameter("@IsDisabled", SqlDbType.Bit)
                 parmArray(2).Value = IsDisabled
-                datAccess.ExecSQLServer(sb.ToString, intRowsReturned, parmArray, Nothing, 1, 90)
+                datAccess.ExecSQLServer(sb.ToString, intRowsReturned, parmArray, Nothing, execType.NonQuery, 90)
         End Select
         Return intRowsReturned
     End Function
