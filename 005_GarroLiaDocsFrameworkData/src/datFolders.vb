@@ -96,7 +96,7 @@ Public Class datFolders
                     .Append(") VALUES (")
                     .Append(UserID.ToString & ",getdate(),0,getdate(),0")
                     For i = 0 To IndexInfo.Count - 1
-                        If IndexInfo(i).IndexType = 2 Then
+                        If IndexInfo(i).IndexType = SharedItems.DataTypeFields.INTEGER Then
                             .Append("," & Convert.ToString(GetMaxIndexID(CabinetID, IndexInfo(i).IndexID) + 1) & "")
                         Else
                             .Append(",'" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
@@ -117,7 +117,7 @@ Public Class datFolders
                     .Append(") VALUES (")
                     .Append(UserID.ToString & ",getdate(),0,getdate(),0")
                     For i = 0 To IndexInfo.Count - 1
-                        If IndexInfo(i).IndexType = 2 Then
+                        If IndexInfo(i).IndexType = SharedItems.DataTypeFields.INTEGER Then
                             .Append("," & Convert.ToString(GetMaxIndexID(CabinetID, IndexInfo(i).IndexID) + 1) & "")
                         Else
                             .Append(",'" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
