@@ -99,7 +99,7 @@ Public Class datFolders
                         If IndexInfo(i).IndexType = SharedItems.DataTypeFields.INTEGER Then
                             .Append("," & Convert.ToString(GetMaxIndexID(CabinetID, IndexInfo(i).IndexID) + 1) & "")
                         Else
-                            .Append(",'" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
+                            .Append(",'" & IndexInfo(i).IndexValue.Trim.Replace("'", "''") & "'")
                         End If
 
                     Next
@@ -120,7 +120,7 @@ Public Class datFolders
                         If IndexInfo(i).IndexType = SharedItems.DataTypeFields.INTEGER Then
                             .Append("," & Convert.ToString(GetMaxIndexID(CabinetID, IndexInfo(i).IndexID) + 1) & "")
                         Else
-                            .Append(",'" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
+                            .Append(",'" & IndexInfo(i).IndexValue.Trim.Replace("'", "''") & "'")
                         End If
                     Next
                     .Append(");SELECT SCOPE_IDENTITY();")
@@ -259,7 +259,7 @@ Public Class datFolders
                     .Append("UPDATE Folders" & CabinetID.ToString & " SET ")
                     .Append("UpdatedBy=" & UserID.ToString & ",UpdatedOn=getdate(),")
                     For i = 0 To IndexInfo.Count - 1
-                        .Append("IndexID" & IndexInfo(i).IndexID.ToString & "='" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
+                        .Append("IndexID" & IndexInfo(i).IndexID.ToString & "='" & IndexInfo(i).IndexValue.Trim.Replace("'", "''") & "'")
                         If i <> IndexInfo.Count - 1 Then
                             .Append(",")
                         End If
@@ -276,7 +276,7 @@ Public Class datFolders
                     .Append("UPDATE [Folders" & CabinetID.ToString & "] SET ")
                     .Append("[UpdatedBy]=" & UserID.ToString & ",[UpdatedOn]=getdate(),")
                     For i = 0 To IndexInfo.Count - 1
-                        .Append("[IndexID" & IndexInfo(i).IndexID.ToString & "]='" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
+                        .Append("[IndexID" & IndexInfo(i).IndexID.ToString & "]='" & IndexInfo(i).IndexValue.Trim.Replace("'", "''") & "'")
                         If i <> IndexInfo.Count - 1 Then
                             .Append(",")
                         End If
