@@ -6,7 +6,7 @@ Public Class datFolders
 
     Public Function GetCabinetFolderCount(ByVal CabinetID As Integer) As Integer
         Dim sql As New StringBuilder
-        Dim filecount As Integer
+        Dim folderCount As Integer
         Dim parameters() As System.Data.SqlServerCe.SqlCeParameter
         Dim parametersSqlServer() As SqlClient.SqlParameter
         Select Case SharedItems.DataConnType
@@ -14,16 +14,16 @@ Public Class datFolders
                 sql.Append("Select count(*) From Folders" & CabinetID & "")
                 ReDim parameters(0)
                 parameters(0) = New System.Data.SqlServerCe.SqlCeParameter("@CabinetID", CabinetID)
-                datAccess.ExecSQLCE(sql.ToString, filecount, parameters)
-                Return filecount
+                datAccess.ExecSQLCE(sql.ToString, folderCount, parameters)
+                Return folderCount
             Case SharedItems.DataConnectionType.SQLSERVER
                 sql.Append("Select count(*) From Folders" & CabinetID & "")
                 ReDim parametersSqlServer(0)
                 parametersSqlServer(0) = New SqlClient.SqlParameter("@CabinetID", SqlDbType.Int)
                 parametersSqlServer(0).Value = CabinetID
-                datAccess.ExecSQLServer(sql.ToString, filecount, parametersSqlServer)
+                datAccess.ExecSQLServer(sql.ToString, folderCount, parametersSqlServer)
 
-                Return filecount
+                Return folderCount
         End Select
     End Function
 
