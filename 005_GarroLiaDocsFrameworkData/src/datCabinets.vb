@@ -577,12 +577,12 @@ Public Class datCabinets
                 sb.Append("(CabinetID,Name) ")
                 sb.Append(" VALUES ")
                 sb.Append("(@CabinetID,@TabName)")
-                Dim sqliteparams(1) As SqlCeParameter
-                sqliteparams(0) = New SqlCeParameter("@CabinetID", SqlDbType.Int)
-                sqliteparams(0).Value = CabinetID
-                sqliteparams(1) = New SqlCeParameter("@TabName", SqlDbType.NVarChar)
-                sqliteparams(1).Value = TabName
-                datAccess.ExecSQLCE(sb.ToString, intErr, sqliteparams, Nothing, execType.NonQuery, 90)
+                Dim sqlceparams(1) As SqlCeParameter
+                sqlceparams(0) = New SqlCeParameter("@CabinetID", SqlDbType.Int)
+                sqlceparams(0).Value = CabinetID
+                sqlceparams(1) = New SqlCeParameter("@TabName", SqlDbType.NVarChar)
+                sqlceparams(1).Value = TabName
+                datAccess.ExecSQLCE(sb.ToString, intErr, sqlceparams, Nothing, execType.NonQuery, 90)
             Case DataConnectionType.SQLSERVER
                 sb.Append("INSERT INTO [Tabs] ")
                 sb.Append("([CabinetID],[Name]) ")
