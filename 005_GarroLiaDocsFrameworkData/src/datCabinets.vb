@@ -427,8 +427,8 @@ Public Class datCabinets
         Select Case DataConnType
             Case DataConnectionType.SQLCE
 
-                Dim str As String
-                Dim str2 As String
+                Dim sql As String
+                Dim indexSql As String
 
                 ' The CE text is assembled with a trailing comma after every column. For example,
                 ' CabinetID 7 with rows for IndexID 3 of type TEXT and IndexID 5 of type INTEGER
@@ -468,23 +468,23 @@ Public Class datCabinets
                 ' swapped for the closing parenthesis. In the example above, the text ends with
                 ' [IndexID5] [int] NOT NULL). When there are no index rows, the comma removed is
                 ' the one after StatusID.
-                str = sb.ToString.Trim
-                str = str.Remove(str.Length - 1, 1) & ")"
+                sql = sb.ToString.Trim
+                sql = sql.Remove(sql.Length - 1, 1) & ")"
 
-                datAccess.ExecSQLCE(str.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
+                datAccess.ExecSQLCE(sql.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
 
                 ' On CE, the primary key and each index are added by separate commands after the
                 ' table exists, in place of the inline constraint the SQL Server branch uses.
-                str = "ALTER TABLE [Folders" & CabinetID.ToString & "] ADD PRIMARY KEY ([FolderID])"
-                datAccess.ExecSQLCE(str.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
-                str2 = String.Empty
+                sql = "ALTER TABLE [Folders" & CabinetID.ToString & "] ADD PRIMARY KEY ([FolderID])"
+                datAccess.ExecSQLCE(sql.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
+                indexSql = String.Empty
 
                 Dim drI2 As DataRow
                 For Each drI2 In dtIndexes.Rows
                     ' One index per index column, named only from the IndexID. For IndexID 3 on
                     ' cabinet 7, it creates IX_FoldersIdx3 on [Folders7]([IndexID3]).
-                    str2 = "CREATE NONCLUSTERED INDEX [IX_FoldersIdx" & drI2.Item("IndexID").ToString.Trim & "] ON [Folders" & CabinetID.ToString & "]([IndexID" & drI2.Item("IndexID").ToString.Trim & "] ASC)"
-                    datAccess.ExecSQLCE(str2.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
+                    indexSql = "CREATE NONCLUSTERED INDEX [IX_FoldersIdx" & drI2.Item("IndexID").ToString.Trim & "] ON [Folders" & CabinetID.ToString & "]([IndexID" & drI2.Item("IndexID").ToString.Trim & "] ASC)"
+                    datAccess.ExecSQLCE(indexSql.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
 
                 Next
 
@@ -838,9 +838,9 @@ Public Class datCabinets
 
                 datAccess.ExecSQLCE(sb.ToString, intErr, Nothing, Nothing, execType.NonQuery, 90)
 
-                Dim str As String = "CREATE NONCLUSTERED INDEX [IX_FoldersIdx" & IndexID.ToString & "] ON [Folders" & CabinetID.ToString & "]([IndexID" & IndexID.ToString & "] ASC);"
+                Dim indexSql As String = "CREATE NONCLUSTERED INDEX [IX_FoldersIdx" & IndexID.ToString & "] ON [Folders" & CabinetID.ToString & "]([IndexID" & IndexID.ToString & "] ASC);"
 
-                datAccess.ExecSQLCE(str.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
+                datAccess.ExecSQLCE(indexSql.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
 
             Case DataConnectionType.SQLSERVER
 
