@@ -537,7 +537,7 @@ Public Class datCabinets
                 ' last column directly. The closing parenthesis here ends the column list, so no
                 ' comma trimming is needed, unlike in the CE branch.
                 sb.Append("( [FolderID] ASC ) WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, IGNORE_DUP_KEY = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]) ON [PRIMARY]")
-                sb.Append((";"))
+                sb.Append(";")
 
                 'ADD AN INDEX FOREACH FIELD ON THE FOLDER
                 Dim dr2 As DataRow
