@@ -387,11 +387,11 @@ Public Class datDocuments
                 Parameters(0) = New SqlCeParameter("@DocumentID", SqlDbType.Int)
                 Parameters(0).Value = DocumentID
 
-                ' v is passed only because the executor takes that argument and is then
+                ' Value is passed only because the executor takes that argument and is then
                 ' discarded; dtDocument is handed on for the rows.
-                Dim v As Integer
+                Dim Value As Integer
 
-                datAccess.ExecSQLCE(Sql.ToString, v, Parameters, dtDocument, SharedItems.execType.Data)
+                datAccess.ExecSQLCE(Sql.ToString, Value, Parameters, dtDocument, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.SQLSERVER
                 With Sql
                     .Append("Select [Documents].*,Accounts.UserName AS CreatedUserName ")
@@ -405,11 +405,11 @@ Public Class datDocuments
                 Parameters(0) = New SqlClient.SqlParameter("@DocumentID", SqlDbType.Int)
                 Parameters(0).Value = DocumentID
 
-                Dim v As Integer
+                Dim Value As Integer
 
                 ' The table argument is passed through so the server rows land in the same
                 ' dtDocument the caller gave.
-                datAccess.ExecSQLServer(Sql.ToString, v, Parameters, dtDocument, SharedItems.execType.Data)
+                datAccess.ExecSQLServer(Sql.ToString, Value, Parameters, dtDocument, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.MYSQL
                 With Sql
                     .Append("Select Documents.*, Accounts.UserName AS CreatedUserName ")
@@ -449,9 +449,9 @@ Public Class datDocuments
                 Parameters(0) = New SqlCeParameter("@CabinetID", CabinetID)
                 Parameters(1) = New SqlCeParameter("@FolderID", FolderID)
 
-                Dim v As Integer
+                Dim Value As Integer
 
-                datAccess.ExecSQLCE(Sql.ToString, v, Parameters, dtDocuments, SharedItems.execType.Data)
+                datAccess.ExecSQLCE(Sql.ToString, Value, Parameters, dtDocuments, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.SQLSERVER
                 With Sql
                     .Append("Select [Documents].*,Accounts.UserName AS CreatedUserName ")
@@ -470,11 +470,11 @@ Public Class datDocuments
                 Parameters(1) = New SqlClient.SqlParameter("@FolderID", SqlDbType.Int)
                 Parameters(1).Value = FolderID
 
-                Dim v As Integer
+                Dim Value As Integer
 
                 ' The server applies ORDER BY [Documents].[Name], so dtDocuments is sorted by
                 ' the server's collation.
-                datAccess.ExecSQLServer(Sql.ToString, v, Parameters, dtDocuments, SharedItems.execType.Data)
+                datAccess.ExecSQLServer(Sql.ToString, Value, Parameters, dtDocuments, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.MYSQL
                 With Sql
                     .Append("Select Documents.*, Accounts.UserName AS CreatedUserName ")
@@ -514,9 +514,9 @@ Public Class datDocuments
                 ' types rather than an explicit SqlDbType.
                 Parameters(2) = New SqlCeParameter("@AttachedToID", AttachedToID)
 
-                Dim v As Integer
+                Dim Value As Integer
 
-                datAccess.ExecSQLCE(Sql.ToString, v, Parameters, dtDocuments, SharedItems.execType.Data)
+                datAccess.ExecSQLCE(Sql.ToString, Value, Parameters, dtDocuments, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.SQLSERVER
                 With Sql
                     .Append("Select [Documents].*,Accounts.UserName AS CreatedUserName ")
@@ -538,11 +538,11 @@ Public Class datDocuments
                 Parameters(2) = New SqlClient.SqlParameter("@AttachedToID", SqlDbType.Int)
                 Parameters(2).Value = AttachedToID
 
-                Dim v As Integer
+                Dim Value As Integer
 
                 ' dtDocuments is passed on to the executor, so the caller receives the
                 ' filtered rows in the table it supplied.
-                datAccess.ExecSQLServer(Sql.ToString, v, Parameters, dtDocuments, SharedItems.execType.Data)
+                datAccess.ExecSQLServer(Sql.ToString, Value, Parameters, dtDocuments, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.MYSQL
                 With Sql
                     .Append("Select Documents.*, Accounts.UserName AS CreatedUserName ")
