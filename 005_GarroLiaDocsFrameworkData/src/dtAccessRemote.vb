@@ -14,11 +14,10 @@ Public Class dtAccessRemote
             'get our parameter array
             Dim parmArray(ht.Count - 1) As SqlCeParameter
             Dim d As DictionaryEntry
-            Dim x As Integer = 0
+            Dim index As Integer = 0
             For Each d In ht
-                Dim parm As New SqlCeParameter(d.Key.ToString, If(d.Value, DBNull.Value))
-                parmArray(x) = parm
-                x += 1
+                parmArray(index) = New SqlCeParameter(d.Key.ToString, If(d.Value, DBNull.Value))
+                index += 1
             Next
             Return parmArray
         End If
@@ -256,11 +255,10 @@ ByVal TimeoutSeconds As Integer) As Integer
             'get our parameter array
             Dim parmArray(ht.Count - 1) As SqlParameter
             Dim d As DictionaryEntry
-            Dim x As Integer = 0
+            Dim index As Integer = 0
             For Each d In ht
-                Dim parm As New SqlParameter(d.Key.ToString, If(d.Value, DBNull.Value))
-                parmArray(x) = parm
-                x += 1
+                parmArray(index) = New SqlParameter(d.Key.ToString, If(d.Value, DBNull.Value))
+                index += 1
             Next
             Return parmArray
         End If
