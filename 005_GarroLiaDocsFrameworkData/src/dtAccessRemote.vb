@@ -463,6 +463,6 @@ ByVal TimeoutSeconds As Integer) As DataTable
     'Test web method
     Public Function TestListSQLP(ByVal ht As Hashtable) As String
         Dim parmArray() As SqlParameter = BuildSqlServerParamArray(ht)
-        Return parmArray(2).ParameterName.ToString
+        Return parmArray(2).ParameterName
     End Function
 End Class
