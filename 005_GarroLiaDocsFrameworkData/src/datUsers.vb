@@ -155,10 +155,9 @@ Public Class datUsers
             'Ask the remote server what DB type it is running
             'and set accordingly so the client will connect to the same DB type
             'as the server.
-            Dim datType As Type = GetType(dtAccessRemote)
-            Dim dt As dtAccessRemote = _
-            CType(Activator.GetObject(datType, GetRemotingPath_AccessRemote), dtAccessRemote)
-            SharedItems.DataConnType = CType(dt.GetDBConnectionTypeOnTheServer, DataConnectionType)
+            Dim accessRemote As dtAccessRemote = _
+            CType(Activator.GetObject(GetType(dtAccessRemote), GetRemotingPath_AccessRemote), dtAccessRemote)
+            SharedItems.DataConnType = CType(accessRemote.GetDBConnectionTypeOnTheServer, DataConnectionType)
         Catch ex As Exception
             'Default to SQL SERVER
             SharedItems.DataConnType = DataConnectionType.SQLServer
