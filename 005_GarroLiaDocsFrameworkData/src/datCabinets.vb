@@ -427,8 +427,8 @@ Public Class datCabinets
         Select Case DataConnType
             Case DataConnectionType.SQLCE
 
-                Dim str As String
-                Dim str2 As String
+                Dim sql As String
+                Dim indexSql As String
 
                 ' The CE text is assembled with a trailing comma after every column. For example,
                 ' CabinetID 7 with rows for IndexID 3 of type TEXT and IndexID 5 of type INTEGER
@@ -468,23 +468,23 @@ Public Class datCabinets
                 ' swapped for the closing parenthesis. In the example above, the text ends with
                 ' [IndexID5] [int] NOT NULL). When there are no index rows, the comma removed is
                 ' the one after StatusID.
-                str = sb.ToString.Trim
-                str = str.Remove(str.Length - 1, 1) & ")"
+                sql = sb.ToString.Trim
+                sql = sql.Remove(sql.Length - 1, 1) & ")"
 
-                datAccess.ExecSQLCE(str.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
+                datAccess.ExecSQLCE(sql.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
 
                 ' On CE, the primary key and each index are added by separate commands after the
                 ' table exists, in place of the inline constraint the SQL Server branch uses.
-                str = "ALTER TABLE [Folders" & CabinetID.ToString & "] ADD PRIMARY KEY ([FolderID])"
-                datAccess.ExecSQLCE(str.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
-                str2 = String.Empty
+                sql = "ALTER TABLE [Folders" & CabinetID.ToString & "] ADD PRIMARY KEY ([FolderID])"
+                datAccess.ExecSQLCE(sql.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
+                indexSql = String.Empty
 
                 Dim drI2 As DataRow
                 For Each drI2 In dtIndexes.Rows
                     ' One index per index column, named only from the IndexID. For IndexID 3 on
                     ' cabinet 7, it creates IX_FoldersIdx3 on [Folders7]([IndexID3]).
-                    str2 = "CREATE NONCLUSTERED INDEX [IX_FoldersIdx" & drI2.Item("IndexID").ToString.Trim & "] ON [Folders" & CabinetID.ToString & "]([IndexID" & drI2.Item("IndexID").ToString.Trim & "] ASC)"
-                    datAccess.ExecSQLCE(str2.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
+                    indexSql = "CREATE NONCLUSTERED INDEX [IX_FoldersIdx" & drI2.Item("IndexID").ToString.Trim & "] ON [Folders" & CabinetID.ToString & "]([IndexID" & drI2.Item("IndexID").ToString.Trim & "] ASC)"
+                    datAccess.ExecSQLCE(indexSql.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
 
                 Next
 
@@ -537,7 +537,7 @@ Public Class datCabinets
                 ' last column directly. The closing parenthesis here ends the column list, so no
                 ' comma trimming is needed, unlike in the CE branch.
                 sb.Append("( [FolderID] ASC ) WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, IGNORE_DUP_KEY = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]) ON [PRIMARY]")
-                sb.Append((";"))
+                sb.Append(";")
 
                 'ADD AN INDEX FOREACH FIELD ON THE FOLDER
                 Dim dr2 As DataRow
@@ -577,12 +577,12 @@ Public Class datCabinets
                 sb.Append("(CabinetID,Name) ")
                 sb.Append(" VALUES ")
                 sb.Append("(@CabinetID,@TabName)")
-                Dim sqliteparams(1) As SqlCeParameter
-                sqliteparams(0) = New SqlCeParameter("@CabinetID", SqlDbType.Int)
-                sqliteparams(0).Value = CabinetID
-                sqliteparams(1) = New SqlCeParameter("@TabName", SqlDbType.NVarChar)
-                sqliteparams(1).Value = TabName
-                datAccess.ExecSQLCE(sb.ToString, intErr, sqliteparams, Nothing, execType.NonQuery, 90)
+                Dim sqlceparams(1) As SqlCeParameter
+                sqlceparams(0) = New SqlCeParameter("@CabinetID", SqlDbType.Int)
+                sqlceparams(0).Value = CabinetID
+                sqlceparams(1) = New SqlCeParameter("@TabName", SqlDbType.NVarChar)
+                sqlceparams(1).Value = TabName
+                datAccess.ExecSQLCE(sb.ToString, intErr, sqlceparams, Nothing, execType.NonQuery, 90)
             Case DataConnectionType.SQLSERVER
                 sb.Append("INSERT INTO [Tabs] ")
                 sb.Append("([CabinetID],[Name]) ")
@@ -838,9 +838,9 @@ Public Class datCabinets
 
                 datAccess.ExecSQLCE(sb.ToString, intErr, Nothing, Nothing, execType.NonQuery, 90)
 
-                Dim str As String = "CREATE NONCLUSTERED INDEX [IX_FoldersIdx" & IndexID.ToString & "] ON [Folders" & CabinetID.ToString & "]([IndexID" & IndexID.ToString & "] ASC);"
+                Dim indexSql As String = "CREATE NONCLUSTERED INDEX [IX_FoldersIdx" & IndexID.ToString & "] ON [Folders" & CabinetID.ToString & "]([IndexID" & IndexID.ToString & "] ASC);"
 
-                datAccess.ExecSQLCE(str.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
+                datAccess.ExecSQLCE(indexSql.Trim, intErr, Nothing, Nothing, execType.NonQuery, 90, False)
 
             Case DataConnectionType.SQLSERVER
 

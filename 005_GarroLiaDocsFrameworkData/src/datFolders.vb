@@ -6,7 +6,7 @@ Public Class datFolders
 
     Public Function GetCabinetFolderCount(ByVal CabinetID As Integer) As Integer
         Dim sql As New StringBuilder
-        Dim filecount As Integer
+        Dim folderCount As Integer
         Dim parameters() As System.Data.SqlServerCe.SqlCeParameter
         Dim parametersSqlServer() As SqlClient.SqlParameter
         Select Case SharedItems.DataConnType
@@ -14,16 +14,16 @@ Public Class datFolders
                 sql.Append("Select count(*) From Folders" & CabinetID & "")
                 ReDim parameters(0)
                 parameters(0) = New System.Data.SqlServerCe.SqlCeParameter("@CabinetID", CabinetID)
-                datAccess.ExecSQLCE(sql.ToString, filecount, parameters)
-                Return filecount
+                datAccess.ExecSQLCE(sql.ToString, folderCount, parameters)
+                Return folderCount
             Case SharedItems.DataConnectionType.SQLSERVER
                 sql.Append("Select count(*) From Folders" & CabinetID & "")
                 ReDim parametersSqlServer(0)
                 parametersSqlServer(0) = New SqlClient.SqlParameter("@CabinetID", SqlDbType.Int)
                 parametersSqlServer(0).Value = CabinetID
-                datAccess.ExecSQLServer(sql.ToString, filecount, parametersSqlServer)
+                datAccess.ExecSQLServer(sql.ToString, folderCount, parametersSqlServer)
 
-                Return filecount
+                Return folderCount
         End Select
     End Function
 
@@ -96,16 +96,16 @@ Public Class datFolders
                     .Append(") VALUES (")
                     .Append(UserID.ToString & ",getdate(),0,getdate(),0")
                     For i = 0 To IndexInfo.Count - 1
-                        If IndexInfo(i).IndexType = 2 Then
+                        If IndexInfo(i).IndexType = SharedItems.DataTypeFields.INTEGER Then
                             .Append("," & Convert.ToString(GetMaxIndexID(CabinetID, IndexInfo(i).IndexID) + 1) & "")
                         Else
-                            .Append(",'" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
+                            .Append(",'" & IndexInfo(i).IndexValue.Trim.Replace("'", "''") & "'")
                         End If
 
                     Next
                     .Append(")")
                 End With
-                datAccess.ExecSQLCE(sql.ToString, result, Nothing, Nothing, 1, 90, True)
+                datAccess.ExecSQLCE(sql.ToString, result, Nothing, Nothing, SharedItems.execType.NonQuery, 90, True)
 
             Case SharedItems.DataConnectionType.SQLSERVER
                 With sql
@@ -117,15 +117,15 @@ Public Class datFolders
                     .Append(") VALUES (")
                     .Append(UserID.ToString & ",getdate(),0,getdate(),0")
                     For i = 0 To IndexInfo.Count - 1
-                        If IndexInfo(i).IndexType = 2 Then
+                        If IndexInfo(i).IndexType = SharedItems.DataTypeFields.INTEGER Then
                             .Append("," & Convert.ToString(GetMaxIndexID(CabinetID, IndexInfo(i).IndexID) + 1) & "")
                         Else
-                            .Append(",'" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
+                            .Append(",'" & IndexInfo(i).IndexValue.Trim.Replace("'", "''") & "'")
                         End If
                     Next
                     .Append(");SELECT SCOPE_IDENTITY();")
                 End With
-                datAccess.ExecSQLServer(sql.ToString, result, Nothing, Nothing, 1)
+                datAccess.ExecSQLServer(sql.ToString, result, Nothing, Nothing, SharedItems.execType.NonQuery)
 
         End Select
         Return result
@@ -140,14 +140,14 @@ Public Class datFolders
                 sql.Append("Select * FROM [Folders" & CabinetID.ToString & "] WHERE FolderID = @FolderID")
                 ReDim parameters(0)
                 parameters(0) = New System.Data.SqlServerCe.SqlCeParameter("@FolderID", FolderID)
-                datAccess.ExecSQLCE(sql.ToString, Nothing, parameters, dtFolder, 0)
+                datAccess.ExecSQLCE(sql.ToString, Nothing, parameters, dtFolder, SharedItems.execType.Data)
 
             Case SharedItems.DataConnectionType.SQLSERVER
                 sql.Append("Select * FROM [Folders" & CabinetID.ToString & "] WHERE FolderID = @FolderID")
                 ReDim ParametersSqlServer(0)
                 ParametersSqlServer(0) = New SqlClient.SqlParameter("@FolderID", SqlDbType.VarChar)
                 ParametersSqlServer(0).Value = FolderID
-                datAccess.ExecSQLServer(sql.ToString, Nothing, ParametersSqlServer, dtFolder, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, ParametersSqlServer, dtFolder, SharedItems.execType.Data)
             Case SharedItems.DataConnectionType.FirstFiler
                 sql.Append("Select * FROM Folders" & CabinetID.ToString & " WHERE FolderID = " & FolderID.ToString & "")
         End Select
@@ -160,11 +160,11 @@ Public Class datFolders
                 With sql
                     .Append("SELECT * FROM Folders" & CabinetID.ToString)
                 End With
-                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
 
             Case SharedItems.DataConnectionType.SQLSERVER
                 sql.Append("Select * FROM [Folders" & CabinetID.ToString & "] ")
-                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
         End Select
     End Sub
 
@@ -180,7 +180,7 @@ Public Class datFolders
                 ReDim ParametersSqlServer(0)
                 ParametersSqlServer(0) = New SqlClient.SqlParameter("@FolderID", SqlDbType.VarChar)
                 ParametersSqlServer(0).Value = FolderID
-                datAccess.ExecSQLServer(sql.ToString, Nothing, ParametersSqlServer, dtFolders, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, ParametersSqlServer, dtFolders, SharedItems.execType.Data)
 
         End Select
     End Sub
@@ -197,7 +197,7 @@ Public Class datFolders
                     .Append("SELECT * FROM Folders" & CabinetID.ToString)
                     .Append(" Where IndexID" & PrimaryIndexID.ToString & " LIKE '" & SearchValue.Trim.Replace("'", "''") & "%' ")
                 End With
-                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
 
             Case SharedItems.DataConnectionType.SQLSERVER
                 With sql
@@ -217,7 +217,7 @@ Public Class datFolders
                     .Append("WHERE RowNum BETWEEN ((@PageNum - 1) * @PageSize + 1) AND (@PageNum * @PageSize) ")
                     .Append("ORDER BY RowNum;")
                 End With
-                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
 
             Case SharedItems.DataConnectionType.FirstFiler
                 With sql
@@ -237,13 +237,13 @@ Public Class datFolders
                 With sql
                     .Append(String.Format("SELECT TOP ({0})" & " * FROM Folders{1} Where IndexID{2} LIKE '{3}%' ", MaxReturnCount.ToString, CabinetID.ToString, PrimaryIndexID.ToString, SearchValue.Trim.Replace("'", "''")))
                 End With
-                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLCE(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
 
             Case SharedItems.DataConnectionType.SQLSERVER
                 With sql
                     .Append(String.Format("SELECT TOP {0}" & " * FROM Folders{1} Where IndexID{2} LIKE '{3}%' ", MaxReturnCount.ToString, CabinetID.ToString, PrimaryIndexID.ToString, SearchValue.Trim.Replace("'", "''")))
                 End With
-                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, 0)
+                datAccess.ExecSQLServer(sql.ToString, Nothing, Nothing, dtFolders, SharedItems.execType.Data)
 
         End Select
     End Sub
@@ -259,7 +259,7 @@ Public Class datFolders
                     .Append("UPDATE Folders" & CabinetID.ToString & " SET ")
                     .Append("UpdatedBy=" & UserID.ToString & ",UpdatedOn=getdate(),")
                     For i = 0 To IndexInfo.Count - 1
-                        .Append("IndexID" & IndexInfo(i).IndexID.ToString & "='" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
+                        .Append("IndexID" & IndexInfo(i).IndexID.ToString & "='" & IndexInfo(i).IndexValue.Trim.Replace("'", "''") & "'")
                         If i <> IndexInfo.Count - 1 Then
                             .Append(",")
                         End If
@@ -276,7 +276,7 @@ Public Class datFolders
                     .Append("UPDATE [Folders" & CabinetID.ToString & "] SET ")
                     .Append("[UpdatedBy]=" & UserID.ToString & ",[UpdatedOn]=getdate(),")
                     For i = 0 To IndexInfo.Count - 1
-                        .Append("[IndexID" & IndexInfo(i).IndexID.ToString & "]='" & IndexInfo(i).IndexValue.ToString.Trim.Replace("'", "''") & "'")
+                        .Append("[IndexID" & IndexInfo(i).IndexID.ToString & "]='" & IndexInfo(i).IndexValue.Trim.Replace("'", "''") & "'")
                         If i <> IndexInfo.Count - 1 Then
                             .Append(",")
                         End If
