@@ -239,7 +239,7 @@ Public Class frmCabinetSearch
                 'if the document is checked out by the current user, then open the
                 'file from their local applicationdata folder
                 If oDocument.CheckedOut AndAlso oDocument.CheckedOutByUserID = SharedItems.UserID Then
-                    'BUG FIX 41.6 - Changed the file name to include the "C" and the "D" in the file name
+                    'Changed the file name to include the "C" and the "D" in the file name
                     strCorrectNameAndExt = "C" & oDocument.CabinetID.ToString & "D" & oDocument.DocumentID.ToString & "." & oDocument.Extension.Trim
                     ' A checked-out document is looked for in the user's application data
                     ' folder under a name built from its cabinet and document IDs. For
