@@ -140,7 +140,7 @@ Public Class frmCabinetSearch
                 If oDocument.CheckedOut Then
                     oCurrentSubFolderNode.StateImageIndex = 1
                 Else
-                    oCurrentSubFolderNode.StateImageIndex = CInt(oDocs.GetImageIndex(oDocument.Extension))
+                    oCurrentSubFolderNode.StateImageIndex = oDocs.GetImageIndex(oDocument.Extension)
                 End If
             Next
 
