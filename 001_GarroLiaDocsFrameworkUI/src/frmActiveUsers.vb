@@ -14,11 +14,10 @@ Public Class frmActiveUsers
             ' Clearing first makes each refresh replace the list instead of appending to it.
             Me.TreeList1.ClearNodes()
 
-            Dim objType As Type = GetType(GarroLia.Docs.Framework.Business.busDocumentTransfer)
             ' This only builds a proxy from the shared remoting path, without contacting the
             ' server. Connection failures therefore surface at GetActiveUsrs.
             Dim objDocumentTransfer As GarroLia.Docs.Framework.Business.busDocumentTransfer = _
-            Activator.GetObject(objType, GarroLia.Docs.Framework.Core.SharedItems.GetRemotingPath_DocumentTransfer)
+            Activator.GetObject(GetType(GarroLia.Docs.Framework.Business.busDocumentTransfer), GarroLia.Docs.Framework.Core.SharedItems.GetRemotingPath_DocumentTransfer)
 
             Dim dtUsers As DataTable
 

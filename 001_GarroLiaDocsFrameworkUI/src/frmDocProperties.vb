@@ -84,11 +84,9 @@ Public Class frmDocProperties
             OSDocPath = IO.Path.Combine(OSFolderPath, SerPath)
 
             'Get remoting object
-            Dim DocTransType As Type
-            DocTransType = GetType(busDocumentTransfer)
             ' Activator.GetObject only builds a proxy for the configured URL, so connection errors
             ' show up at the GetFileInfo call.
-            DocTransfer = CType(System.Activator.GetObject(DocTransType, SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
+            DocTransfer = CType(System.Activator.GetObject(GetType(busDocumentTransfer), SharedItems.GetRemotingPath_DocumentTransfer), busDocumentTransfer)
 
             'Get file info
             FI = DocTransfer.GetFileInfo(OSDocPath)

@@ -14,11 +14,10 @@ Public Class frmFullTextSearch
             ' Activator.GetObject only builds a proxy for this type at the configured remoting
             ' URL. The server is first contacted by GetTextFromFile, so connection errors are
             ' raised there and reach the Catch.
-            Dim remotingPath As Type = GetType(Business.busDocumentTransfer)
             Dim objRemote As Business.busDocumentTransfer
 
             'Call the GetObject method on the remote type.
-            objRemote = CType(Activator.GetObject(remotingPath, Core.SharedItems.GetRemotingPath_DocumentTransfer), Business.busDocumentTransfer)
+            objRemote = CType(Activator.GetObject(GetType(Business.busDocumentTransfer), Core.SharedItems.GetRemotingPath_DocumentTransfer), Business.busDocumentTransfer)
 
             RichTextBox1.Text = objRemote.GetTextFromFile(TextBox1.Text.Trim)
 
