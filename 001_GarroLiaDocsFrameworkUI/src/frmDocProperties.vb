@@ -70,7 +70,7 @@ Public Class frmDocProperties
             Dim SerPath As String
             Dim CabBus As New busCabinets
             Dim FI As IO.FileInfo
-            Dim n As Decimal
+            Dim SizeKB As Decimal
 
             'Get the cabinet path
             Path = CabBus.GetCabinetContainerPath(DocInfo.CabinetID)
@@ -95,8 +95,8 @@ Public Class frmDocProperties
             Me.lblName.Text = DocInfo.Name.Trim
             ' The unit is chosen from the rounded KB value: 500,000 bytes gives 488.3 KB, while
             ' 2,000,000 bytes gives 1953.1, which is over 999, so it shows as 1.9 MB.
-            n = Math.Round(FI.Length / 1024, 1)
-            If n <= 999 Then
+            SizeKB = Math.Round(FI.Length / 1024, 1)
+            If SizeKB <= 999 Then
                 Me.lblSize.Text = Math.Round(FI.Length / 1024, 1).ToString.Trim & " KB"
             Else
                 Me.lblSize.Text = Math.Round(FI.Length / 1024 / 1024, 1).ToString.Trim & " MB"
