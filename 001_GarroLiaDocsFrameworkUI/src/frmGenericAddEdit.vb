@@ -69,17 +69,17 @@ Public Class frmGenericAddEdit
 
 #Region "Handles"
 
-    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal eventArgA As System.EventArgs) Handles btnOk.Click
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         ' On a form shown with ShowDialog, setting DialogResult closes it and returns this value
         ' to the caller.
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal eventArgA As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
-    Private Sub btnPick_Click(ByVal sender As System.Object, ByVal eventArgA As System.EventArgs) Handles btnPick.Click
+    Private Sub btnPick_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPick.Click
         Try
             Dim folderDlg As New FolderBrowserDialog
             Dim pickResult As DialogResult = folderDlg.ShowDialog
