@@ -82,10 +82,9 @@ Public Class frmGenericAddEdit
     Private Sub btnPick_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPick.Click
         Try
             Dim folderDlg As New FolderBrowserDialog
-            Dim pickResult As DialogResult = folderDlg.ShowDialog
 
             ' Cancelling the folder browser leaves the previous path unchanged.
-            If pickResult = Windows.Forms.DialogResult.OK Then
+            If folderDlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Assigning through the property trims the path again and writes it to txtPick.
                 UserInput2Property = folderDlg.SelectedPath.Trim
             End If
