@@ -35,7 +35,7 @@ Public Class frmImportFolders
             End If
 
             ' Only the column names are used, so one row is enough.
-            Dim sql As String = "Select Top 1 * FROM [" & fi.Name.ToString.Trim & "]"
+            Dim sql As String = "Select Top 1 * FROM [" & fi.Name.Trim & "]"
 
             Dim DT As New DataTable
             ' Mono's OleDb stub throws from its finalizer too, which would end the program later.
@@ -59,7 +59,7 @@ Public Class frmImportFolders
                 Node = TreeList1.AppendNode(Nothing, cnodeexist)
                 ' Periods in column names come back from the Jet text driver as "#", so they are
                 ' turned back into "." for display.
-                Node.SetValue("tcolCSVValue", DT.Columns(i).ColumnName.ToString.Replace("#", "."))
+                Node.SetValue("tcolCSVValue", DT.Columns(i).ColumnName.Replace("#", "."))
                 ' The mapping starts blank; the user picks a value through replupIndexes, which
                 ' stores an IndexID.
                 Node.SetValue("tcolFilerExpressIndex", "")
