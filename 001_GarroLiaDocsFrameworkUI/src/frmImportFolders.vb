@@ -44,7 +44,7 @@ Public Class frmImportFolders
             Dim AD As New OleDbDataAdapter(sql, oconn)
             AD.Fill(DT)
 
-            Dim cnodeexist As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
+            Dim ParentNode As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
 
             Dim cNode As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
 
@@ -56,7 +56,7 @@ Public Class frmImportFolders
             For i = 0 To DT.Columns.Count - 1
 
                 Dim Node As DevExpress.XtraTreeList.Nodes.TreeListNode
-                Node = TreeList1.AppendNode(Nothing, cnodeexist)
+                Node = TreeList1.AppendNode(Nothing, ParentNode)
                 ' Periods in column names come back from the Jet text driver as "#", so they are
                 ' turned back into "." for display.
                 Node.SetValue("tcolCSVValue", DT.Columns(i).ColumnName.Replace("#", "."))
