@@ -353,7 +353,7 @@ Public Class frmAddEditFolder
                     'Obtain the readonly PropertyBag and assign folder param
                     folderObj = New GarroLia.Docs.Framework.Core.CommomStructures.FolderIndex()
                     folderObj.IndexID = DirectCast(xtraEditor.Tag, Folder).IndexID
-                    folderObj.IndexValue = xtraEditor.Text.ToString().Trim()
+                    folderObj.IndexValue = xtraEditor.Text.Trim()
 
                     lstFolderIndexes.Add(folderObj)
                 End If
