@@ -310,7 +310,7 @@ Public Class frmAddEditFolder
     Private Sub CreateFolder()
         'Variables
         Dim busFolderObj As busFolders
-        Dim certFolderObj As Folder
+        Dim indexFolderObj As Folder
 
         'Container Index Objects
         Dim lstFolderIndexes As List(Of Folder) = New List(Of Folder)
@@ -320,9 +320,9 @@ Public Class frmAddEditFolder
             If TypeOf (item) Is XtraEditors.ComboBoxEdit Then
                 Dim xtraEditor As XtraEditors.ComboBoxEdit = DirectCast(item, XtraEditors.ComboBoxEdit)
                 'Obtain the readonly PropertyBag and assign folder param
-                certFolderObj = DirectCast(xtraEditor.Tag, Folder)
-                certFolderObj.IndexValue = xtraEditor.Text.Trim()
-                lstFolderIndexes.Add(certFolderObj)
+                indexFolderObj = DirectCast(xtraEditor.Tag, Folder)
+                indexFolderObj.IndexValue = xtraEditor.Text.Trim()
+                lstFolderIndexes.Add(indexFolderObj)
             End If
         Next
 
