@@ -241,15 +241,15 @@ Public Class frmCabinetContainer
     Private Sub OpenManagement()
 
         Try
-            Dim myflag As Boolean = False
+            Dim IsManagementOpen As Boolean = False
             For intLoop As Integer = 0 To tabctrlCabinets.TabPages.Count - 1
                 If (TypeOf (tabctrlCabinets.TabPages(intLoop).Tag) Is frmManagement) Then
                     tabctrlCabinets.SelectedTabPage = tabctrlCabinets.TabPages(intLoop)
-                    myflag = True
+                    IsManagementOpen = True
                 End If
             Next
 
-            If myflag = False Then
+            If IsManagementOpen = False Then
                 Dim CabinetPage As New DevExpress.XtraTab.XtraTabPage
                 CabinetPage.Text = "Management"
                 tabctrlCabinets.TabPages.Add(CabinetPage)
@@ -456,15 +456,15 @@ Public Class frmCabinetContainer
 
         Try
 
-            Dim myflag As Boolean = False
+            Dim IsSearchOpen As Boolean = False
             For intLoop As Integer = 0 To tabctrlCabinets.TabPages.Count - 1
                 If (TypeOf (tabctrlCabinets.TabPages(intLoop).Tag) Is frmCabinetSearch) Then
                     tabctrlCabinets.SelectedTabPage = tabctrlCabinets.TabPages(intLoop)
-                    myflag = True
+                    IsSearchOpen = True
                 End If
             Next
 
-            If myflag = False Then
+            If IsSearchOpen = False Then
                 Dim CabinetPage As New DevExpress.XtraTab.XtraTabPage
                 CabinetPage.Text = "Cabinet Search"
                 tabctrlCabinets.TabPages.Add(CabinetPage)
