@@ -168,16 +168,16 @@ Public Class frmCreateCabinetWizard
                 ' 0, the same code as String.
                 Select Case nodIndex.GetDisplayText("tcolType").Trim.ToLower
                     Case "autoid"
-                        newIndexType = 2
+                        newIndexType = SharedItems.DataTypeFields.INTEGER
                     Case "string"
-                        newIndexType = 0
+                        newIndexType = SharedItems.DataTypeFields.TEXT
                     Case "datetime"
-                        newIndexType = 3
+                        newIndexType = SharedItems.DataTypeFields.DATE
                     Case "numeric"
-                        newIndexType = 1
+                        newIndexType = SharedItems.DataTypeFields.NUMERIC
                     Case Else
                         'Default to string type.
-                        newIndexType = 0
+                        newIndexType = SharedItems.DataTypeFields.TEXT
                 End Select
                 ' primaryKeySequence is the zero-based row position, so the order the user set
                 ' with Move Up and Move Down becomes the stored sequence. For example, the seeded
