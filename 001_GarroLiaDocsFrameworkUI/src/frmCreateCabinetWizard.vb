@@ -226,8 +226,8 @@ Public Class frmCreateCabinetWizard
         ' The new row starts with a blank name and the String type, and its editor opens at once
         ' so the user can type the name straight away. A blank name is refused later when leaving
         ' the indexes page.
-        Dim nodNewTab As TreeListNode = Me.tlstIndexes.AppendNode(New String() {"", "String"}, nodParent)
-        Me.tlstIndexes.FocusedNode = nodNewTab
+        Dim nodNewIndex As TreeListNode = Me.tlstIndexes.AppendNode(New String() {"", "String"}, nodParent)
+        Me.tlstIndexes.FocusedNode = nodNewIndex
         Me.tlstIndexes.ShowEditor()
     End Sub
     Private Sub btnPrimaryIdx_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrimaryIdx.Click
@@ -332,9 +332,9 @@ Public Class frmCreateCabinetWizard
         Try
             'Start the cabinet with the default indexes.
             Dim nodParent As TreeListNode = Nothing
-            Dim nodNewTab As TreeListNode = Me.tlstIndexes.AppendNode(New String() {"UniqueID", "AutoID"}, nodParent)
+            Dim nodNewIndex As TreeListNode = Me.tlstIndexes.AppendNode(New String() {"UniqueID", "AutoID"}, nodParent)
             ' This tag marks the row that btnDeleteIndex_Click refuses to remove.
-            nodNewTab.Tag = "UniqueID"
+            nodNewIndex.Tag = "UniqueID"
             Dim nodNewField As TreeListNode = Me.tlstIndexes.AppendNode(New String() {"Name", "String"}, nodParent)
             nodNewField = Me.tlstIndexes.AppendNode(New String() {"Phone", "String"}, nodParent)
             nodNewField = Me.tlstIndexes.AppendNode(New String() {"Address", "String"}, nodParent)
