@@ -150,10 +150,10 @@ Public Class frmCreateCabinetWizard
 
             ' The tag was stored as an Integer in GetContainers, so this conversion relies on the
             ' focused row being a container row.
-            Dim pdcContainerID As Integer = CType(Me.tlstContainers.FocusedNode.Tag, Integer)
+            Dim selectedContainerID As Integer = CType(Me.tlstContainers.FocusedNode.Tag, Integer)
             Dim busCabinet As New busCabinets
             ' The returned cabinet ID links every call that follows, so AddCabinet must run first.
-            Dim newCabinetID As Integer = busCabinet.AddCabinet(Me.txtCabinetName.Text.Trim, pdcContainerID)
+            Dim newCabinetID As Integer = busCabinet.AddCabinet(Me.txtCabinetName.Text.Trim, selectedContainerID)
             'Move through the index collection to build a primary key constructor.
             Dim primaryKeySequence As Integer = 0
             ' Holds the ID returned for the current row; it is copied into newPrimaryIndexID when
