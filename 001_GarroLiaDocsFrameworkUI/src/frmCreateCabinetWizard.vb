@@ -150,10 +150,10 @@ Public Class frmCreateCabinetWizard
 
             ' The tag was stored as an Integer in GetContainers, so this conversion relies on the
             ' focused row being a container row.
-            Dim pdcContainerID As Integer = CType(Me.tlstContainers.FocusedNode.Tag, Integer)
+            Dim selectedContainerID As Integer = CType(Me.tlstContainers.FocusedNode.Tag, Integer)
             Dim busCabinet As New busCabinets
             ' The returned cabinet ID links every call that follows, so AddCabinet must run first.
-            Dim newCabinetID As Integer = busCabinet.AddCabinet(Me.txtCabinetName.Text.Trim, pdcContainerID)
+            Dim newCabinetID As Integer = busCabinet.AddCabinet(Me.txtCabinetName.Text.Trim, selectedContainerID)
             'Move through the index collection to build a primary key constructor.
             Dim primaryKeySequence As Integer = 0
             ' Holds the ID returned for the current row; it is copied into newPrimaryIndexID when
@@ -168,16 +168,16 @@ Public Class frmCreateCabinetWizard
                 ' 0, the same code as String.
                 Select Case nodIndex.GetDisplayText("tcolType").Trim.ToLower
                     Case "autoid"
-                        newIndexType = 2
+                        newIndexType = SharedItems.DataTypeFields.INTEGER
                     Case "string"
-                        newIndexType = 0
+                        newIndexType = SharedItems.DataTypeFields.TEXT
                     Case "datetime"
-                        newIndexType = 3
+                        newIndexType = SharedItems.DataTypeFields.DATE
                     Case "numeric"
-                        newIndexType = 1
+                        newIndexType = SharedItems.DataTypeFields.NUMERIC
                     Case Else
                         'Default to string type.
-                        newIndexType = 0
+                        newIndexType = SharedItems.DataTypeFields.TEXT
                 End Select
                 ' primaryKeySequence is the zero-based row position, so the order the user set
                 ' with Move Up and Move Down becomes the stored sequence. For example, the seeded
@@ -226,8 +226,8 @@ Public Class frmCreateCabinetWizard
         ' The new row starts with a blank name and the String type, and its editor opens at once
         ' so the user can type the name straight away. A blank name is refused later when leaving
         ' the indexes page.
-        Dim nodNewTab As TreeListNode = Me.tlstIndexes.AppendNode(New String() {"", "String"}, nodParent)
-        Me.tlstIndexes.FocusedNode = nodNewTab
+        Dim nodNewIndex As TreeListNode = Me.tlstIndexes.AppendNode(New String() {"", "String"}, nodParent)
+        Me.tlstIndexes.FocusedNode = nodNewIndex
         Me.tlstIndexes.ShowEditor()
     End Sub
     Private Sub btnPrimaryIdx_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrimaryIdx.Click
@@ -332,9 +332,9 @@ Public Class frmCreateCabinetWizard
         Try
             'Start the cabinet with the default indexes.
             Dim nodParent As TreeListNode = Nothing
-            Dim nodNewTab As TreeListNode = Me.tlstIndexes.AppendNode(New String() {"UniqueID", "AutoID"}, nodParent)
+            Dim nodNewIndex As TreeListNode = Me.tlstIndexes.AppendNode(New String() {"UniqueID", "AutoID"}, nodParent)
             ' This tag marks the row that btnDeleteIndex_Click refuses to remove.
-            nodNewTab.Tag = "UniqueID"
+            nodNewIndex.Tag = "UniqueID"
             Dim nodNewField As TreeListNode = Me.tlstIndexes.AppendNode(New String() {"Name", "String"}, nodParent)
             nodNewField = Me.tlstIndexes.AppendNode(New String() {"Phone", "String"}, nodParent)
             nodNewField = Me.tlstIndexes.AppendNode(New String() {"Address", "String"}, nodParent)
