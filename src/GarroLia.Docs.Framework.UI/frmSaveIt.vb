@@ -9,7 +9,7 @@ Partial Public Class frmSaveIt
     ''' <summary>
     ''' Folder tree hosted in PanelControl1. It is created on the first cabinet change and reused
     ''' afterwards. Its GetFolderID gives the target folder for import, where 0 means no folder is
-    ''' picked, and its OpenFolder event drives ucFolders_ChangedFolder.
+    ''' picked, and its OpenFolder event drives IFolders_OpenFolder.
     ''' </summary>
     Private WithEvents IFolders As ucFolderList
     ''' <summary>
@@ -162,7 +162,7 @@ Partial Public Class frmSaveIt
     ''' is hidden so the attach mode cannot change mid-flow; Back shows it again. In attach mode the
     ''' folder's documents are shown, and otherwise the flow skips straight to naming.
     ''' </summary>
-    Private Sub ucFolders_ChangedFolder(ByVal FolderID As Integer) Handles IFolders.OpenFolder
+    Private Sub IFolders_OpenFolder(ByVal FolderID As Integer) Handles IFolders.OpenFolder
         Try
             chkFileAsAttachment.Visible = False
             If Me.chkFileAsAttachment.Checked Then
@@ -342,7 +342,7 @@ Partial Public Class frmSaveIt
             If IFolders.GetFolderID = 0 Then
                 XtraMessageBox.Show("Please select a folder first.", SharedItems.MsgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                ucFolders_ChangedFolder(IFolders.GetFolderID)
+                IFolders_OpenFolder(IFolders.GetFolderID)
             End If
 
         ElseIf Me.barbtnSelect.Caption = "Attach To" Then

@@ -405,7 +405,7 @@ Public Class ucFolderList
     ''' <summary>
     ''' Closes the whole application, not just this panel.
     ''' </summary>
-    Private Sub BarButtonItem4_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnExitApplication.ItemClick
+    Private Sub barbtnExitApplication_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnExitApplication.ItemClick
         Application.Exit()
     End Sub
 

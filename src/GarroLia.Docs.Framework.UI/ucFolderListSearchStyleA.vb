@@ -91,7 +91,7 @@ Public Class ucFolderListSearchStyleA
     ''' </summary>
     Public Event UpdateFolderDisplayOnIndexSortChange(ByVal tcolIndex1_Caption As String)
 
-    Private Sub lupIndexList_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lupDisplayIdx.EditValueChanged
+    Private Sub lupDisplayIdx_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lupDisplayIdx.EditValueChanged
         Try
             RaiseEvent UpdateFolderDisplayOnIndexSortChange("Advanced")
         Catch ex As Exception
